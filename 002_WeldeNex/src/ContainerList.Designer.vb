@@ -1,0 +1,334 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ContainerList
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ContainerList))
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.ActionMerchantCB = New System.Windows.Forms.ComboBox()
+        Me.LinkUnselectAll = New System.Windows.Forms.LinkLabel()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.LinkSelectAll = New System.Windows.Forms.LinkLabel()
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox()
+        Me.chb_FilterByDate = New System.Windows.Forms.CheckBox()
+        Me.DateTimePicker2 = New System.Windows.Forms.DateTimePicker()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.ArrivalStatusCbx = New System.Windows.Forms.ComboBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.LoadFlagLbl = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.SearchTxt = New System.Windows.Forms.TextBox()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.KindContainerCbx = New System.Windows.Forms.ComboBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox5.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.GroupBox5)
+        Me.GroupBox1.Controls.Add(Me.GroupBox3)
+        Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.GroupBox1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.GroupBox1.Location = New System.Drawing.Point(0, 0)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(876, 122)
+        Me.GroupBox1.TabIndex = 15
+        Me.GroupBox1.TabStop = False
+        '
+        'GroupBox5
+        '
+        Me.GroupBox5.Controls.Add(Me.Button5)
+        Me.GroupBox5.Controls.Add(Me.ActionMerchantCB)
+        Me.GroupBox5.Controls.Add(Me.LinkUnselectAll)
+        Me.GroupBox5.Controls.Add(Me.Button2)
+        Me.GroupBox5.Controls.Add(Me.LinkSelectAll)
+        Me.GroupBox5.Location = New System.Drawing.Point(498, 12)
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Size = New System.Drawing.Size(189, 104)
+        Me.GroupBox5.TabIndex = 13
+        Me.GroupBox5.TabStop = False
+        Me.GroupBox5.Text = "Acciones Merchant"
+        '
+        'Button5
+        '
+        Me.Button5.Location = New System.Drawing.Point(9, 72)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(75, 23)
+        Me.Button5.TabIndex = 17
+        Me.Button5.Text = "Exportar"
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'ActionMerchantCB
+        '
+        Me.ActionMerchantCB.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ActionMerchantCB.FormattingEnabled = True
+        Me.ActionMerchantCB.Location = New System.Drawing.Point(6, 17)
+        Me.ActionMerchantCB.Name = "ActionMerchantCB"
+        Me.ActionMerchantCB.Size = New System.Drawing.Size(120, 21)
+        Me.ActionMerchantCB.TabIndex = 4
+        '
+        'LinkUnselectAll
+        '
+        Me.LinkUnselectAll.AutoSize = True
+        Me.LinkUnselectAll.Location = New System.Drawing.Point(49, 47)
+        Me.LinkUnselectAll.Name = "LinkUnselectAll"
+        Me.LinkUnselectAll.Size = New System.Drawing.Size(47, 13)
+        Me.LinkUnselectAll.TabIndex = 14
+        Me.LinkUnselectAll.TabStop = True
+        Me.LinkUnselectAll.Text = "Ninguno"
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(132, 16)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(51, 23)
+        Me.Button2.TabIndex = 3
+        Me.Button2.Text = "Aplicar"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'LinkSelectAll
+        '
+        Me.LinkSelectAll.AutoSize = True
+        Me.LinkSelectAll.Location = New System.Drawing.Point(6, 47)
+        Me.LinkSelectAll.Name = "LinkSelectAll"
+        Me.LinkSelectAll.Size = New System.Drawing.Size(37, 13)
+        Me.LinkSelectAll.TabIndex = 13
+        Me.LinkSelectAll.TabStop = True
+        Me.LinkSelectAll.Text = "Todos"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.chb_FilterByDate)
+        Me.GroupBox3.Controls.Add(Me.DateTimePicker2)
+        Me.GroupBox3.Controls.Add(Me.Label5)
+        Me.GroupBox3.Controls.Add(Me.Label3)
+        Me.GroupBox3.Controls.Add(Me.DateTimePicker1)
+        Me.GroupBox3.Controls.Add(Me.ArrivalStatusCbx)
+        Me.GroupBox3.Controls.Add(Me.Label4)
+        Me.GroupBox3.Controls.Add(Me.LoadFlagLbl)
+        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Controls.Add(Me.SearchTxt)
+        Me.GroupBox3.Controls.Add(Me.Button3)
+        Me.GroupBox3.Controls.Add(Me.KindContainerCbx)
+        Me.GroupBox3.Controls.Add(Me.Label2)
+        Me.GroupBox3.Location = New System.Drawing.Point(6, 12)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(486, 104)
+        Me.GroupBox3.TabIndex = 11
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "Busqueda"
+        '
+        'chb_FilterByDate
+        '
+        Me.chb_FilterByDate.AutoSize = True
+        Me.chb_FilterByDate.Location = New System.Drawing.Point(213, 23)
+        Me.chb_FilterByDate.Name = "chb_FilterByDate"
+        Me.chb_FilterByDate.Size = New System.Drawing.Size(15, 14)
+        Me.chb_FilterByDate.TabIndex = 17
+        Me.chb_FilterByDate.UseVisualStyleBackColor = True
+        '
+        'DateTimePicker2
+        '
+        Me.DateTimePicker2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker2.Location = New System.Drawing.Point(281, 47)
+        Me.DateTimePicker2.Name = "DateTimePicker2"
+        Me.DateTimePicker2.Size = New System.Drawing.Size(97, 20)
+        Me.DateTimePicker2.TabIndex = 16
+        Me.DateTimePicker2.Value = New Date(2018, 2, 12, 13, 58, 14, 0)
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(237, 49)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(38, 13)
+        Me.Label5.TabIndex = 15
+        Me.Label5.Text = "Hasta:"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(234, 24)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(41, 13)
+        Me.Label3.TabIndex = 14
+        Me.Label3.Text = "Desde:"
+        '
+        'DateTimePicker1
+        '
+        Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker1.Location = New System.Drawing.Point(281, 21)
+        Me.DateTimePicker1.Name = "DateTimePicker1"
+        Me.DateTimePicker1.Size = New System.Drawing.Size(97, 20)
+        Me.DateTimePicker1.TabIndex = 13
+        Me.DateTimePicker1.Value = New Date(2018, 2, 12, 0, 0, 0, 0)
+        '
+        'ArrivalStatusCbx
+        '
+        Me.ArrivalStatusCbx.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ArrivalStatusCbx.FormattingEnabled = True
+        Me.ArrivalStatusCbx.Location = New System.Drawing.Point(74, 74)
+        Me.ArrivalStatusCbx.Name = "ArrivalStatusCbx"
+        Me.ArrivalStatusCbx.Size = New System.Drawing.Size(121, 21)
+        Me.ArrivalStatusCbx.TabIndex = 12
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(21, 78)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(51, 13)
+        Me.Label4.TabIndex = 11
+        Me.Label4.Text = "Estatus : "
+        '
+        'LoadFlagLbl
+        '
+        Me.LoadFlagLbl.AutoSize = True
+        Me.LoadFlagLbl.Location = New System.Drawing.Point(9, 24)
+        Me.LoadFlagLbl.Name = "LoadFlagLbl"
+        Me.LoadFlagLbl.Size = New System.Drawing.Size(13, 13)
+        Me.LoadFlagLbl.TabIndex = 10
+        Me.LoadFlagLbl.Text = "0"
+        Me.LoadFlagLbl.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(25, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(43, 13)
+        Me.Label1.TabIndex = 3
+        Me.Label1.Text = "Buscar:"
+        '
+        'SearchTxt
+        '
+        Me.SearchTxt.Location = New System.Drawing.Point(74, 21)
+        Me.SearchTxt.Name = "SearchTxt"
+        Me.SearchTxt.Size = New System.Drawing.Size(121, 20)
+        Me.SearchTxt.TabIndex = 4
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(400, 19)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(75, 21)
+        Me.Button3.TabIndex = 6
+        Me.Button3.Text = "Buscar"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'KindContainerCbx
+        '
+        Me.KindContainerCbx.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.KindContainerCbx.FormattingEnabled = True
+        Me.KindContainerCbx.Items.AddRange(New Object() {"Actualizar", "Activar", "Desactivar"})
+        Me.KindContainerCbx.Location = New System.Drawing.Point(74, 47)
+        Me.KindContainerCbx.Name = "KindContainerCbx"
+        Me.KindContainerCbx.Size = New System.Drawing.Size(121, 21)
+        Me.KindContainerCbx.TabIndex = 1
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(34, 50)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(37, 13)
+        Me.Label2.TabIndex = 7
+        Me.Label2.Text = "Tipo : "
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.DataGridView1)
+        Me.GroupBox2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GroupBox2.Location = New System.Drawing.Point(0, 122)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(876, 300)
+        Me.GroupBox2.TabIndex = 16
+        Me.GroupBox2.TabStop = False
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.AllowUserToOrderColumns = True
+        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridView1.Location = New System.Drawing.Point(3, 16)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.Size = New System.Drawing.Size(870, 281)
+        Me.DataGridView1.TabIndex = 0
+        '
+        'ContainerList
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(876, 422)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "ContainerList"
+        Me.Text = "Listado de Contenedores"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox5.ResumeLayout(False)
+        Me.GroupBox5.PerformLayout()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Button5 As Button
+    Friend WithEvents ActionMerchantCB As ComboBox
+    Friend WithEvents LinkUnselectAll As LinkLabel
+    Friend WithEvents Button2 As Button
+    Friend WithEvents LinkSelectAll As LinkLabel
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents chb_FilterByDate As CheckBox
+    Friend WithEvents DateTimePicker2 As DateTimePicker
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents DateTimePicker1 As DateTimePicker
+    Friend WithEvents ArrivalStatusCbx As ComboBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents LoadFlagLbl As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents SearchTxt As TextBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents KindContainerCbx As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents DataGridView1 As DataGridView
+End Class

@@ -1,0 +1,314 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MOProductivyTraza
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MOProductivyTraza))
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.CBAction = New System.Windows.Forms.ComboBox()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.LinkUnselectAll = New System.Windows.Forms.LinkLabel()
+        Me.LinkSelectAll = New System.Windows.Forms.LinkLabel()
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox()
+        Me.chb_FilterByDate = New System.Windows.Forms.CheckBox()
+        Me.DateTimePicker2 = New System.Windows.Forms.DateTimePicker()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.LoadFlagLbl = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.SearchTxt = New System.Windows.Forms.TextBox()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.CBSupplier_id = New System.Windows.Forms.ComboBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox5.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.DataGridView1)
+        Me.GroupBox2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GroupBox2.Location = New System.Drawing.Point(0, 120)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(976, 302)
+        Me.GroupBox2.TabIndex = 19
+        Me.GroupBox2.TabStop = False
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.AllowUserToOrderColumns = True
+        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.DisplayedCells
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridView1.Location = New System.Drawing.Point(3, 16)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.Size = New System.Drawing.Size(970, 283)
+        Me.DataGridView1.TabIndex = 0
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.GroupBox5)
+        Me.GroupBox1.Controls.Add(Me.GroupBox3)
+        Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.GroupBox1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.GroupBox1.Location = New System.Drawing.Point(0, 0)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(976, 120)
+        Me.GroupBox1.TabIndex = 18
+        Me.GroupBox1.TabStop = False
+        '
+        'GroupBox5
+        '
+        Me.GroupBox5.Controls.Add(Me.Button1)
+        Me.GroupBox5.Controls.Add(Me.CBAction)
+        Me.GroupBox5.Controls.Add(Me.Button5)
+        Me.GroupBox5.Controls.Add(Me.LinkUnselectAll)
+        Me.GroupBox5.Controls.Add(Me.LinkSelectAll)
+        Me.GroupBox5.Location = New System.Drawing.Point(763, 12)
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Size = New System.Drawing.Size(206, 102)
+        Me.GroupBox5.TabIndex = 13
+        Me.GroupBox5.TabStop = False
+        Me.GroupBox5.Text = "Acciones Merchant"
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(131, 22)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(75, 23)
+        Me.Button1.TabIndex = 19
+        Me.Button1.Text = "Aplicar"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'CBAction
+        '
+        Me.CBAction.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CBAction.FormattingEnabled = True
+        Me.CBAction.Items.AddRange(New Object() {"ReCostear", "ImprimirEtiquetas"})
+        Me.CBAction.Location = New System.Drawing.Point(6, 24)
+        Me.CBAction.Name = "CBAction"
+        Me.CBAction.Size = New System.Drawing.Size(121, 21)
+        Me.CBAction.TabIndex = 18
+        '
+        'Button5
+        '
+        Me.Button5.Image = My.Resources.Resources.page_excel
+        Me.Button5.Location = New System.Drawing.Point(0, 50)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(24, 24)
+        Me.Button5.TabIndex = 17
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'LinkUnselectAll
+        '
+        Me.LinkUnselectAll.AutoSize = True
+        Me.LinkUnselectAll.Location = New System.Drawing.Point(73, 55)
+        Me.LinkUnselectAll.Name = "LinkUnselectAll"
+        Me.LinkUnselectAll.Size = New System.Drawing.Size(47, 13)
+        Me.LinkUnselectAll.TabIndex = 14
+        Me.LinkUnselectAll.TabStop = True
+        Me.LinkUnselectAll.Text = "Ninguno"
+        '
+        'LinkSelectAll
+        '
+        Me.LinkSelectAll.AutoSize = True
+        Me.LinkSelectAll.Location = New System.Drawing.Point(30, 55)
+        Me.LinkSelectAll.Name = "LinkSelectAll"
+        Me.LinkSelectAll.Size = New System.Drawing.Size(37, 13)
+        Me.LinkSelectAll.TabIndex = 13
+        Me.LinkSelectAll.TabStop = True
+        Me.LinkSelectAll.Text = "Todos"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.chb_FilterByDate)
+        Me.GroupBox3.Controls.Add(Me.DateTimePicker2)
+        Me.GroupBox3.Controls.Add(Me.Label7)
+        Me.GroupBox3.Controls.Add(Me.Label8)
+        Me.GroupBox3.Controls.Add(Me.DateTimePicker1)
+        Me.GroupBox3.Controls.Add(Me.LoadFlagLbl)
+        Me.GroupBox3.Controls.Add(Me.Label1)
+        Me.GroupBox3.Controls.Add(Me.SearchTxt)
+        Me.GroupBox3.Controls.Add(Me.Button3)
+        Me.GroupBox3.Controls.Add(Me.CBSupplier_id)
+        Me.GroupBox3.Controls.Add(Me.Label2)
+        Me.GroupBox3.Location = New System.Drawing.Point(6, 12)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(751, 102)
+        Me.GroupBox3.TabIndex = 11
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "Busqueda"
+        '
+        'chb_FilterByDate
+        '
+        Me.chb_FilterByDate.AutoSize = True
+        Me.chb_FilterByDate.Location = New System.Drawing.Point(451, 21)
+        Me.chb_FilterByDate.Name = "chb_FilterByDate"
+        Me.chb_FilterByDate.Size = New System.Drawing.Size(15, 14)
+        Me.chb_FilterByDate.TabIndex = 24
+        Me.chb_FilterByDate.UseVisualStyleBackColor = True
+        '
+        'DateTimePicker2
+        '
+        Me.DateTimePicker2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker2.Location = New System.Drawing.Point(519, 45)
+        Me.DateTimePicker2.Name = "DateTimePicker2"
+        Me.DateTimePicker2.Size = New System.Drawing.Size(97, 20)
+        Me.DateTimePicker2.TabIndex = 23
+        Me.DateTimePicker2.Value = New Date(2018, 2, 12, 13, 58, 14, 0)
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(475, 47)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(38, 13)
+        Me.Label7.TabIndex = 22
+        Me.Label7.Text = "Hasta:"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(472, 22)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(41, 13)
+        Me.Label8.TabIndex = 21
+        Me.Label8.Text = "Desde:"
+        '
+        'DateTimePicker1
+        '
+        Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DateTimePicker1.Location = New System.Drawing.Point(519, 19)
+        Me.DateTimePicker1.Name = "DateTimePicker1"
+        Me.DateTimePicker1.Size = New System.Drawing.Size(97, 20)
+        Me.DateTimePicker1.TabIndex = 20
+        Me.DateTimePicker1.Value = New Date(2018, 2, 12, 0, 0, 0, 0)
+        '
+        'LoadFlagLbl
+        '
+        Me.LoadFlagLbl.AutoSize = True
+        Me.LoadFlagLbl.Location = New System.Drawing.Point(9, 24)
+        Me.LoadFlagLbl.Name = "LoadFlagLbl"
+        Me.LoadFlagLbl.Size = New System.Drawing.Size(13, 13)
+        Me.LoadFlagLbl.TabIndex = 10
+        Me.LoadFlagLbl.Text = "0"
+        Me.LoadFlagLbl.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(25, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(43, 13)
+        Me.Label1.TabIndex = 3
+        Me.Label1.Text = "Buscar:"
+        '
+        'SearchTxt
+        '
+        Me.SearchTxt.Location = New System.Drawing.Point(74, 21)
+        Me.SearchTxt.Name = "SearchTxt"
+        Me.SearchTxt.Size = New System.Drawing.Size(121, 20)
+        Me.SearchTxt.TabIndex = 4
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(642, 16)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(75, 21)
+        Me.Button3.TabIndex = 6
+        Me.Button3.Text = "Buscar"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'CBSupplier_id
+        '
+        Me.CBSupplier_id.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CBSupplier_id.FormattingEnabled = True
+        Me.CBSupplier_id.Items.AddRange(New Object() {"Actualizar", "Activar", "Desactivar"})
+        Me.CBSupplier_id.Location = New System.Drawing.Point(74, 47)
+        Me.CBSupplier_id.Name = "CBSupplier_id"
+        Me.CBSupplier_id.Size = New System.Drawing.Size(121, 21)
+        Me.CBSupplier_id.TabIndex = 1
+        Me.CBSupplier_id.Visible = False
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(9, 50)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(59, 13)
+        Me.Label2.TabIndex = 7
+        Me.Label2.Text = "Proveedor:"
+        Me.Label2.Visible = False
+        '
+        'MOProductivyTraza
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(976, 422)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "MOProductivyTraza"
+        Me.Text = "Trazabilidad de Productividad"
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox5.ResumeLayout(False)
+        Me.GroupBox5.PerformLayout()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents GroupBox5 As GroupBox
+    Friend WithEvents Button5 As Button
+    Friend WithEvents LinkUnselectAll As LinkLabel
+    Friend WithEvents LinkSelectAll As LinkLabel
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents chb_FilterByDate As CheckBox
+    Friend WithEvents DateTimePicker2 As DateTimePicker
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents DateTimePicker1 As DateTimePicker
+    Friend WithEvents LoadFlagLbl As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents SearchTxt As TextBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents CBSupplier_id As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents CBAction As ComboBox
+    Friend WithEvents Button1 As Button
+End Class

@@ -1,0 +1,27 @@
+Module ModelSrEnvios
+    Public Function _getSrEnviosQuote(strParams) As Object
+        Dim req As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create("https://api.srenvio.com/v1/quotations")
+
+        req.Headers("Authorization") = "Bearer YOUR_API_TOKEN"
+        req.Headers("cache-control") = "no-cache"
+        req.Method = "POST"
+        req.ContentType = "application/json"
+        Try
+            Dim myStream As IO.Stream = req.GetRequestStream
+            Dim byteData() As Byte = System.Text.Encoding.UTF8.GetBytes(strParams)
+            ' Length is in UTF-8 bytes: "ñ" is one character but two bytes.
+            myStream.Write(byteData, 0, System.Text.Encoding.UTF8.GetByteCount(strParams))
+
+            Dim response As System.Net.HttpWebResponse = req.GetResponse()
+            Dim reader As New IO.StreamReader(response.GetResponseStream)
+            Dim respuesta As String = reader.ReadToEnd()
+            Return respuesta
+        Catch ex As Exception
+            ' Any failure, including an HTTP error status, returns the message text where the
+            ' quote JSON would otherwise be.
+            Return ex.Message
+        End Try
+
+    End Function
+
+End Module
