@@ -351,7 +351,7 @@ Public Class ReturnsForm
                 Dim product_id_replacement As String
                 ' Rows are written one at a time with no transaction. If Exit Sub is hit part way
                 ' through, earlier rows stay written.
-                For x = 0 To DataGridView1.Rows.Count - 1 Step 1
+                For x As Integer = 0 To DataGridView1.Rows.Count - 1 Step 1
                     row_id_secuence = x
                     row_id = DataGridView1.Rows(x).Cells("product_id").Value
                     ' Cell values are converted implicitly, so a non-numeric quantity throws.

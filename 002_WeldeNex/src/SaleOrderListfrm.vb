@@ -465,7 +465,7 @@ Public Class SaleOrderListfrm
         End If
 
         'Exporta el grid
-        For x = 0 To DataGridView1.Rows.Count - 1
+        For x As Integer = 0 To DataGridView1.Rows.Count - 1
 
             ' Cells(0) is the "chk" column inserted at index 0 by the search.
             If DataGridView1.Rows(x).Cells(0).Value() Then

@@ -99,7 +99,7 @@ Public Class WarehouseBitacora
         Dim SearchInput As String
         Dim customerText As String = ""
 
-        For Each x In CustomerIdLB.SelectedItems
+        For Each x As Object In CustomerIdLB.SelectedItems
             ' Each item is a row of the bound table, and ItemArray(0) is its first selected
             ' column: the id, or status_name for the marketplace list.
             customerText += x.Row.ItemArray(0) & ","
@@ -109,19 +109,19 @@ Public Class WarehouseBitacora
         customerText = customerText.Substring(0, customerText.Length - 1)
 
         Dim supplierText As String = ""
-        For Each x In SupplierIdLB.SelectedItems
+        For Each x As Object In SupplierIdLB.SelectedItems
             supplierText += x.Row.ItemArray(0) & ","
         Next
         supplierText = supplierText.Substring(0, supplierText.Length - 1)
 
         Dim statusText As String = ""
-        For Each x In StatusIdLB.SelectedItems
+        For Each x As Object In StatusIdLB.SelectedItems
             statusText += x.Row.ItemArray(0) & ","
         Next
         statusText = statusText.Substring(0, statusText.Length - 1)
 
         Dim channelStatusText As String = ""
-        For Each x In ChannelStatusLB.SelectedItems
+        For Each x As Object In ChannelStatusLB.SelectedItems
             channelStatusText += x.Row.ItemArray(0) & "','"
         Next
         channelStatusText = channelStatusText.Substring(0, channelStatusText.Length - 2)

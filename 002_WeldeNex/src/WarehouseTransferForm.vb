@@ -135,7 +135,7 @@ Public Class WarehouseTransferForm
             Dim _sourcelocation As String, _Destination_location_text As String
             Dim _Source_location_id As Integer, _Destination_location_id As Integer
 
-            For x = 0 To _ds.Tables(0).Rows.Count - 1
+            For x As Integer = 0 To _ds.Tables(0).Rows.Count - 1
                 If IsDBNull(_ds.Tables(0).Rows(x).Item("source_location_name")) Then
                     _sourcelocation = "NA"
                     _Source_location_id = 0
