@@ -10,7 +10,8 @@ CREATE TABLE `user` (
 CREATE TABLE m_configuration (`name` VARCHAR(191) PRIMARY KEY, `value` TEXT, date_upd DATETIME);
 
 -- Tables below: columns the SQL and the by-name reads use (schema-inventory section 8), plus the tables the
--- transfer, pay-note and return modules write (transfer_detail, paynote_detail, paynote_status_tracking).
+-- transfer, pay-note and return modules write (transfer_detail, paynote_detail, paynote_status_tracking) and the
+-- columns the views draw on (supplier contact data and type, sale_order_header.warehouse_id, sale_order_detail.combination).
 CREATE TABLE `accounts_payable_status` (
   `accounts_payable_status_id` INT NOT NULL AUTO_INCREMENT,
   `accounts_payable_status_name` VARCHAR(255),
@@ -1019,6 +1020,7 @@ CREATE TABLE `sale_order_detail` (
   `unit_cost_tax_exc` DECIMAL(18,4),
   `unit_price_tax_exc` DECIMAL(18,4),
   `unit_price_tax_inc` DECIMAL(18,4),
+  `combination` VARCHAR(255),
   PRIMARY KEY (`sale_order_detail_id`)
 );
 CREATE TABLE `sale_order_folio` (
@@ -1064,6 +1066,7 @@ CREATE TABLE `sale_order_header` (
   `total_cost_tax_inc` DECIMAL(18,4),
   `tracking_number` VARCHAR(255),
   `user_id` INT,
+  `warehouse_id` INT,
   PRIMARY KEY (`sale_order_id`)
 );
 CREATE TABLE `sale_order_mediation_customer_service` (
@@ -1216,7 +1219,21 @@ CREATE TABLE `supplier` (
   `active` INT,
   `fiscalname` VARCHAR(255),
   `supplier_name` VARCHAR(255),
+  `supplier_type_id` INT,
+  `supplier_address1` VARCHAR(255),
+  `supplier_address2` VARCHAR(255),
+  `supplier_address3` VARCHAR(255),
+  `supplier_phone` VARCHAR(255),
+  `supplier_zipcode` VARCHAR(16),
+  `contact_name` VARCHAR(255),
+  `contact_email` VARCHAR(255),
+  `contact_phone` VARCHAR(255),
   PRIMARY KEY (`supplier_id`)
+);
+CREATE TABLE `supplier_type` (
+  `supplier_type_id` INT NOT NULL AUTO_INCREMENT,
+  `supplier_type_name` VARCHAR(255),
+  PRIMARY KEY (`supplier_type_id`)
 );
 CREATE TABLE `tblResults` (
   `channel_name` VARCHAR(255),
