@@ -2,14 +2,17 @@
 -- No user row: the README shows the one SQL line that adds one.
 
 INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES
- (1,'Almacen propio'),(2,'Almacen fiscal'),(3,'Dropshipping'),(4,'Manufactura');
+ (1,'Almacen propio'),(2,'Almacen fiscal'),(3,'Dropshipping'),(4,'Manufactura'),(5,'Clientes');
 
 -- 28 = main warehouse (picking, shipping origin), 11/33/43 = fiscal stock columns (ALMEX, CTI, ALMEX2),
--- 53 = Toluca plant (manufacturing), 3 = dropshipping supplier warehouse, 1 = general.
+-- 53 = Toluca plant (manufacturing), 1 and 3 = own warehouses counted in stock_move.balance, 60 = dropshipping
+-- supplier, 90 = customers (the locations stock leaves to; 460 = destruction for sale orders of type 7).
 INSERT INTO warehouse (warehouse_id, active, address_1, address_2, city, company, contact_email, contact_name, contact_phone,
   country, reference, state_2, statecode, warehouse_name, warehouse_type_id, zipcode, zipcode_2) VALUES
  (1,1,'Av. Central 100','Col. Centro','Ciudad de Mexico','WeldeNex','almacen@weldenex.local','Almacen General','5550000001','MX','GENERAL','DF','CDMX','Almacen General',1,'06000','06000'),
- (3,1,'Calle Proveedor 3','Col. Industrial','Guadalajara','Proveedor Dropship','drop@weldenex.local','Dropship','3330000003','MX','DROPSHIP','JA','JAL','Dropshipping Proveedor',3,'44100','44100'),
+ (3,1,'Av. Central 300','Col. Centro','Ciudad de Mexico','WeldeNex','bodega@weldenex.local','Bodega','5550000003','MX','BODEGA','DF','CDMX','Bodega',1,'06000','06000'),
+ (60,1,'Calle Proveedor 60','Col. Industrial','Guadalajara','Proveedor Dropship','drop@weldenex.local','Dropship','3330000060','MX','DROPSHIP','JA','JAL','Dropshipping Proveedor',3,'44100','44100'),
+ (90,1,'N/A','N/A','N/A','WeldeNex','','Clientes','','MX','CLIENTES','DF','CDMX','Clientes',5,'00000','00000'),
  (11,1,'Carretera Almex 11','Parque Industrial','Cuautitlan','ALMEX','almex@weldenex.local','Almex','5550000011','MX','ALMEX','MX','MEX','ALMEX',1,'54800','54800'),
  (28,1,'Av. Merchant 28','Col. Industrial Vallejo','Ciudad de Mexico','WeldeNex','cedis@weldenex.local','CEDIS','5550000028','MX','CEDIS','DF','CDMX','CEDIS Merchant',1,'02300','02300'),
  (33,1,'Calle CTI 33','Parque Logistico','Tepotzotlan','CTI','cti@weldenex.local','CTI','5550000033','MX','CTI','MX','MEX','CTI',1,'54600','54600'),
@@ -17,7 +20,7 @@ INSERT INTO warehouse (warehouse_id, active, address_1, address_2, city, company
  (53,1,'Blvd. Toluca 53','Zona Industrial','Toluca','WeldeNex','toluca@weldenex.local','Planta Toluca','7220000053','MX','TOLUCA','MX','MEX','Planta Toluca',4,'50071','50071');
 
 INSERT INTO location_type (location_type_id, location_type_name) VALUES
- (1,'Almacenaje'),(2,'Devoluciones'),(3,'Recepcion'),(4,'Merma'),(5,'Transito'),(6,'Produccion');
+ (1,'Almacenaje'),(2,'Devoluciones'),(3,'Recepcion'),(4,'Merma'),(5,'Transito'),(6,'Produccion'),(7,'Cliente');
 
 INSERT INTO location (location_id, active, barcode, is_return, is_scrap, location_name, location_type_id, pasillo, warehouse_id, x, y, z) VALUES
  (1,1,'LOC0001',0,0,'GENERAL',1,'A',1,'1','1','1'),
@@ -29,13 +32,20 @@ INSERT INTO location (location_id, active, barcode, is_return, is_scrap, locatio
  (431,1,'LOC0431',1,0,'DEVOLUCIONES',2,'D',28,'0','0','0'),
  (432,1,'LOC0432',0,1,'MERMA',4,'M',28,'0','0','0'),
  (433,1,'LOC0433',0,0,'A-01-01',1,'A',28,'1','1','1'),
+ (434,1,'LOC0434',0,0,'A-01-01',1,'A',3,'1','1','1'),
+ (435,1,'LOC0435',1,0,'DEVOLUCIONES',2,'D',1,'0','0','0'),
+ (460,1,'LOC0460',0,0,'DESTRUCCION',7,'Z',90,'0','0','0'),
+ (461,1,'LOC0461',0,0,'Publico en General',7,'Z',90,'0','0','0'),
+ (462,1,'LOC0462',0,0,'Linio Mexico',7,'Z',90,'0','0','0'),
+ (463,1,'LOC0463',0,0,'Mercado Libre',7,'Z',90,'0','0','0'),
  (4196,1,'LOC4196',0,0,'PARTES',6,'P',53,'0','0','0'),
  (4197,1,'LOC4197',0,0,'STOCK',1,'S',53,'0','0','0'),
  (4589,1,'LOC4589',0,0,'PRODUCCION',6,'F',53,'0','0','0');
 ALTER TABLE location AUTO_INCREMENT = 5000;
 
 INSERT INTO move_type (move_type_id, move_type_name) VALUES
- (1,'Entrada'),(2,'Transferencia'),(3,'Salida'),(4,'Ajuste'),(5,'Devolucion'),(6,'Produccion');
+ (1,'Entrada'),(2,'Transferencia'),(3,'Salida'),(4,'Ajuste'),(5,'Devolucion'),(6,'Produccion'),
+ (7,'Transferencia a produccion'),(8,'Consumo de produccion');
 INSERT INTO move_reason (reason_id, reason_description) VALUES
  (1,'Conteo fisico'),(2,'Merma'),(3,'Danado'),(4,'Error de captura'),(5,'Muestra');
 
@@ -124,6 +134,9 @@ INSERT INTO m_statecode (state_2, state_name) VALUES
  ('TM','Tamaulipas'),('TL','Tlaxcala'),('VE','Veracruz'),('YU','Yucatan'),('ZA','Zacatecas');
 INSERT INTO zipcode_state (state, zipcode) VALUES
  ('Ciudad de Mexico','06000'),('Ciudad de Mexico','02300'),('Estado de Mexico','54800'),('Estado de Mexico','50071'),('Jalisco','44100'),('Nuevo Leon','64000');
+
+INSERT INTO supplier_type (supplier_type_id, supplier_type_name) VALUES (1,'Importacion'),(2,'Nacional'),(3,'Dropshipping');
+UPDATE supplier SET supplier_type_id = 1;
 
 INSERT INTO work_centers (work_center_id, capacity, code, date_created, description, is_active, user_id, warehouse_id, work_center_name) VALUES
  (1,100,'ENS-01',NOW(),'Linea de ensamble 1',1,0,53,'Ensamble 1');
