@@ -35,8 +35,9 @@ INSERT INTO location (location_id, active, barcode, is_return, is_scrap, locatio
  (434,1,'LOC0434',0,0,'A-01-01',1,'A',3,'1','1','1'),
  (435,1,'LOC0435',1,0,'DEVOLUCIONES',2,'D',1,'0','0','0'),
  (460,1,'LOC0460',0,0,'DESTRUCCION',7,'Z',90,'0','0','0'),
- (461,1,'LOC0461',0,0,'Publico en General',7,'Z',90,'0','0','0'),
+ (461,1,'LOC0461',0,0,'MX-Lormelix',7,'Z',90,'0','0','0'),
  (462,1,'LOC0462',0,0,'Linio Mexico',7,'Z',90,'0','0','0'),
+ (464,1,'LOC0464',0,0,'Publico en General',7,'Z',90,'0','0','0'),
  (463,1,'LOC0463',0,0,'Mercado Libre',7,'Z',90,'0','0','0'),
  (4196,1,'LOC4196',0,0,'PARTES',6,'P',53,'0','0','0'),
  (4197,1,'LOC4197',0,0,'STOCK',1,'S',53,'0','0','0'),
@@ -71,7 +72,8 @@ INSERT INTO status_code (carrier_id, status_code, status_code_name) VALUES
  (1,'PU','Recolectado'),(1,'IT','En transito'),(1,'DL','Entregado'),(6,'1','En transito'),(6,'2','Entregado');
 
 INSERT INTO customer (customer_id, customer_address1, customer_address2, customer_address3, customer_name, customer_phone, customer_taxid, enable, grouptype) VALUES
- (1,'Av. Central 100','Col. Centro','Ciudad de Mexico','Publico en General','5550000100','XAXX010101000',1,1),
+ (1,'Blvd. Toluca 53','Zona Industrial','Toluca','MX-Lormelix','7220000001','LOR010101AAA',1,1),
+ (2,'Av. Central 100','Col. Centro','Ciudad de Mexico','Publico en General','5550000100','XAXX010101000',1,1),
  (23,'Av. Linio 23','Col. Juarez','Ciudad de Mexico','Linio Mexico','5550000023','LME120101AAA',1,1),
  (27,'Av. Mercado Libre 27','Col. Napoles','Ciudad de Mexico','Mercado Libre','5550000027','MLM990101AAA',1,1);
 ALTER TABLE customer AUTO_INCREMENT = 100;
