@@ -10,8 +10,25 @@ CREATE TABLE `user` (
 CREATE TABLE m_configuration (`name` VARCHAR(191) PRIMARY KEY, `value` TEXT, date_upd DATETIME);
 
 -- Tables below: columns the SQL and the by-name reads use (schema-inventory section 8), plus the tables the
--- transfer, pay-note and return modules write (transfer_detail, paynote_detail, paynote_status_tracking) and the
--- columns the views draw on (supplier contact data and type, sale_order_header.warehouse_id, sale_order_detail.combination).
+-- transfer, pay-note, accounts-payable and return modules write (transfer_detail, paynote_detail, paynote_status_tracking,
+-- accounts_payable), the columns the views draw on (supplier contact data and type, sale_order_header.warehouse_id,
+-- sale_order_detail.combination) and those the sale order module writes (num_contenedor, freight/insurance cost, zoho ids).
+CREATE TABLE `accounts_payable` (
+  `ap_id` INT NOT NULL AUTO_INCREMENT,
+  `invoice_nbr` VARCHAR(255),
+  `invoice_date` DATETIME,
+  `invoice_pdf` LONGTEXT,
+  `invoice_xml` LONGTEXT,
+  `extended_cost_tax_exc` DECIMAL(18,4),
+  `source_id` INT,
+  `source` VARCHAR(64),
+  `supplier_id` INT,
+  `paynote_id` INT,
+  `current_status_id` INT,
+  `user_id` INT,
+  `date_created` DATETIME,
+  PRIMARY KEY (`ap_id`)
+);
 CREATE TABLE `accounts_payable_status` (
   `accounts_payable_status_id` INT NOT NULL AUTO_INCREMENT,
   `accounts_payable_status_name` VARCHAR(255),
@@ -637,8 +654,9 @@ CREATE TABLE `paynote_detail` (
   `cost_tax_exc` DECIMAL(18,4),
   `purchase_order_id` INT,
   `purchase_order_detail_id` INT,
-  `linio_order_number` VARCHAR(255),
+  `reference_order_number` VARCHAR(255),
   `discount` DECIMAL(18,4),
+  `extended_cost_tax_exc` DECIMAL(18,4),
   `sale_order_id` INT,
   `sale_order_detail_id` INT,
   `supplier_id` INT,
@@ -1021,6 +1039,11 @@ CREATE TABLE `sale_order_detail` (
   `unit_price_tax_exc` DECIMAL(18,4),
   `unit_price_tax_inc` DECIMAL(18,4),
   `combination` VARCHAR(255),
+  `unit_cost_tax_inc` DECIMAL(18,4),
+  `freight_cost` DECIMAL(18,4),
+  `insurance_cost` DECIMAL(18,4),
+  `zoho_quote_id` VARCHAR(64),
+  `zoho_product_id` VARCHAR(64),
   PRIMARY KEY (`sale_order_detail_id`)
 );
 CREATE TABLE `sale_order_folio` (
@@ -1067,6 +1090,7 @@ CREATE TABLE `sale_order_header` (
   `tracking_number` VARCHAR(255),
   `user_id` INT,
   `warehouse_id` INT,
+  `num_contenedor` VARCHAR(255),
   PRIMARY KEY (`sale_order_id`)
 );
 CREATE TABLE `sale_order_mediation_customer_service` (

@@ -238,8 +238,8 @@ CREATE VIEW mu_v_paynote_detail AS
 SELECT pd.line_id, pd.paynote_id, pd.purchase_order_id, pd.purchase_order_detail_id, pd.product_id, p.product_name,
        IFNULL(pd.seller_sku, p.seller_sku) AS seller_sku, IFNULL(pd.supplier_name, s.supplier_name) AS supplier_name,
        pd.quantity, pd.cost_tax_inc, pd.cost_tax_exc, pd.discount,
-       (pd.quantity * (pd.cost_tax_exc - IFNULL(pd.discount,0))) AS extended_cost_tax_exc,
-       pd.linio_order_number AS reference_order_number, pd.sale_order_id, pd.sale_order_detail_id,
+       IFNULL(pd.extended_cost_tax_exc, pd.quantity * pd.cost_tax_exc * (1 - IFNULL(pd.discount,0) / 100)) AS extended_cost_tax_exc,
+       pd.reference_order_number, pd.sale_order_id, pd.sale_order_detail_id,
        pos.status_name AS purchase_status_name, pt.purchase_type_name,
        (SELECT h.shipping_status FROM sale_order_header AS h WHERE h.sale_order_id = pd.sale_order_id) AS shipping_status
 FROM paynote_detail AS pd
@@ -249,14 +249,14 @@ LEFT JOIN purchase_order_detail AS pod ON pod.purchase_order_detail_id = pd.purc
 LEFT JOIN purchase_order_status AS pos ON pos.purchase_order_status_id = pod.purchase_order_status_id
 LEFT JOIN purchase_type AS pt ON pt.id_purchase_type = pod.purchase_type;
 
--- Accounts payable: the pay notes, with their status in the payable list.
+-- Accounts payable: the supplier invoices recorded from pay notes (accounts_payable), with their status.
 CREATE VIEW mu_v_accounts_payable AS
-SELECT ph.paynote_id AS ap_id, ph.paynote_id, ph.supplier_id, s.supplier_name, ph.invoice_nbr, ph.invoice_date,
-       ph.extended_cost_tax_exc, ph.current_status_id, aps.accounts_payable_status_name, u.user_name, ph.date_created
-FROM paynote_header AS ph
-LEFT JOIN supplier AS s ON s.supplier_id = ph.supplier_id
-LEFT JOIN accounts_payable_status AS aps ON aps.accounts_payable_status_id = ph.current_status_id
-LEFT JOIN `user` AS u ON u.user_id = ph.user_id;
+SELECT ap.ap_id, ap.paynote_id, ap.source, ap.source_id, ap.supplier_id, s.supplier_name, ap.invoice_nbr, ap.invoice_date,
+       ap.extended_cost_tax_exc, ap.current_status_id, aps.accounts_payable_status_name, ap.user_id, u.user_name, ap.date_created
+FROM accounts_payable AS ap
+LEFT JOIN supplier AS s ON s.supplier_id = ap.supplier_id
+LEFT JOIN accounts_payable_status AS aps ON aps.accounts_payable_status_id = ap.current_status_id
+LEFT JOIN `user` AS u ON u.user_id = ap.user_id;
 
 -- Purchase lines with header, product, supplier, status, type and the sale (dropshipping) they serve.
 CREATE VIEW v_getPurchaseOrderDetailByPOID2 AS

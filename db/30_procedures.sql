@@ -122,9 +122,9 @@ BEGIN
    WHERE l.location_name = p_contenedor AND pl.product_id = p_sku LIMIT 1;
   SELECT IFNULL(CAST(`value` AS DECIMAL(18,4)), 0) INTO v_tasa FROM m_configuration WHERE `name` = 'INTERCO_TME';
 
-  INSERT INTO sale_order_header (customer_id, sale_order_type_id, sale_order_status_id, payment_id, reference_order_number,
+  INSERT INTO sale_order_header (customer_id, sale_order_type_id, sale_order_status_id, payment_id, reference_order_number, num_contenedor,
     pedimento_original, pedimento_g1, comments, count_items, date_add, user_id, warehouse_id)
-  VALUES (1, 4, 1, 1, p_contenedor, p_pedimento, '0', CONCAT('Extraccion ', p_contenedor), 1, NOW(), p_usuario, v_warehouse_id);
+  VALUES (1, 4, 1, 1, p_contenedor, p_contenedor, p_pedimento, '0', CONCAT('Extraccion ', p_contenedor), 1, NOW(), p_usuario, v_warehouse_id);
   SET v_sale_order_id = LAST_INSERT_ID();
   INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, c1, c2, c3, c4, dof,
     tasa_interco, unit_cost_tax_exc, unit_price_tax_exc, unit_price_tax_inc, date_created)
