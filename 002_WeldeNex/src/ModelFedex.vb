@@ -79,6 +79,7 @@ Module ModelFedex
         binding.MaxReceivedMessageSize = 10485760
         binding.SendTimeout = TimeSpan.FromMinutes(2)
         Dim client As New RatePortTypeClient(binding, New System.ServiceModel.EndpointAddress(url))
+        client.Endpoint.Behaviors.Add(New FedexBodyNamespace())
         Dim reply As RateReply
         Try
             reply = client.getRates(request)
@@ -151,5 +152,63 @@ Module ModelFedex
         End If
         Return result
     End Function
+
+    ''' <summary>
+    ''' Mono's WCF writes the RateRequest body element without the namespace that its
+    ''' MessageBodyMember asks for (its content is in the right namespace), and reads the reply's
+    ''' RateReply only without it, so the service would reject the request and the reply would come
+    ''' back Nothing. This puts the request's body element into the v24 namespace when it was sent
+    ''' without one, and then takes the namespace off the reply's body element. On .NET, which
+    ''' writes the namespace, it changes nothing.
+    ''' </summary>
+    Private Class FedexBodyNamespace
+        Implements System.ServiceModel.Description.IEndpointBehavior, System.ServiceModel.Dispatcher.IClientMessageInspector
+
+        Private Const V24 As String = "http://fedex.com/ws/rate/v24"
+
+        Private Shared Function _withBodyNamespace(ByRef message As System.ServiceModel.Channels.Message, ns As String) As Boolean
+            Dim buffer = message.CreateBufferedCopy(Integer.MaxValue)
+            Dim original = buffer.CreateMessage()
+            message = buffer.CreateMessage()
+            If original.IsEmpty Then Return False
+            Dim doc As New System.Xml.XmlDocument()
+            Dim reader As System.Xml.XmlReader = original.GetReaderAtBodyContents()
+            reader.MoveToContent()
+            Dim body As System.Xml.XmlElement = doc.ReadNode(reader)
+            If body.NamespaceURI = ns Then Return False
+            Dim moved As System.Xml.XmlElement = doc.CreateElement(body.LocalName, ns)
+            While body.HasChildNodes
+                moved.AppendChild(body.FirstChild)
+            End While
+            Dim rewritten = System.ServiceModel.Channels.Message.CreateMessage(original.Version, original.Headers.Action, New System.Xml.XmlNodeReader(moved))
+            For i As Integer = 0 To original.Headers.Count - 1
+                If rewritten.Headers.FindHeader(original.Headers(i).Name, original.Headers(i).Namespace) < 0 Then rewritten.Headers.CopyHeaderFrom(original, i)
+            Next
+            rewritten.Properties.CopyProperties(original.Properties)
+            message = rewritten
+            Return True
+        End Function
+
+        Public Function BeforeSendRequest(ByRef request As System.ServiceModel.Channels.Message, channel As System.ServiceModel.IClientChannel) As Object Implements System.ServiceModel.Dispatcher.IClientMessageInspector.BeforeSendRequest
+            Return _withBodyNamespace(request, V24)
+        End Function
+
+        Public Sub AfterReceiveReply(ByRef reply As System.ServiceModel.Channels.Message, correlationState As Object) Implements System.ServiceModel.Dispatcher.IClientMessageInspector.AfterReceiveReply
+            If CBool(correlationState) AndAlso Not reply.IsFault Then _withBodyNamespace(reply, "")
+        End Sub
+
+        Public Sub ApplyClientBehavior(endpoint As System.ServiceModel.Description.ServiceEndpoint, clientRuntime As System.ServiceModel.Dispatcher.ClientRuntime) Implements System.ServiceModel.Description.IEndpointBehavior.ApplyClientBehavior
+            clientRuntime.MessageInspectors.Add(Me)
+        End Sub
+
+        Public Sub AddBindingParameters(endpoint As System.ServiceModel.Description.ServiceEndpoint, bindingParameters As System.ServiceModel.Channels.BindingParameterCollection) Implements System.ServiceModel.Description.IEndpointBehavior.AddBindingParameters
+        End Sub
+
+        Public Sub ApplyDispatchBehavior(endpoint As System.ServiceModel.Description.ServiceEndpoint, endpointDispatcher As System.ServiceModel.Dispatcher.EndpointDispatcher) Implements System.ServiceModel.Description.IEndpointBehavior.ApplyDispatchBehavior
+        End Sub
+
+        Public Sub Validate(endpoint As System.ServiceModel.Description.ServiceEndpoint) Implements System.ServiceModel.Description.IEndpointBehavior.Validate
+        End Sub
+    End Class
 
 End Module
