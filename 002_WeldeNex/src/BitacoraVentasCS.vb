@@ -924,13 +924,13 @@ Public Class BitacoraVentasCS
                 ' other customer stops the loop, and rows already sent before it stay sent.
                 warehouse_id = DataGridView1.Rows(i).Cells("customer_id").Value
                 If warehouse_id = 27 Then
-                    url_server = "http://orders.example/_dashboard/go/pilotoautomatico/sendOrderML.php?ref=" & SO_Ref
+                    url_server = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") & "sendOrderML.php?ref=" & SO_Ref
 
                 ElseIf warehouse_id = 81 Then
-                    url_server = "http://orders.example/_dashboard/go/pilotoautomatico/sendOrderWM.php?ref=" & SO_Ref
+                    url_server = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") & "sendOrderWM.php?ref=" & SO_Ref
 
                 ElseIf warehouse_id = 53 Then
-                    url_server = "http://orders.example/_dashboard/go/pilotoautomatico/sendOrderAZ.php?ref=" & SO_Ref
+                    url_server = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") & "sendOrderAZ.php?ref=" & SO_Ref
 
                 Else
                     MsgBox("Aun no podemos facturar los pedidos de esta plataforma", vbInformation, "Aviso")

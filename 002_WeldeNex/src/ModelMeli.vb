@@ -37,7 +37,7 @@ Module ModelMeli
         Dim sku_msg As String
 
         Dim restring = ""
-        sku_request = DirectCast(WebRequest.Create("https://api.mercadolibre.com/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
+        sku_request = DirectCast(WebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("MeliApiUrl") + "/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
 
         ' A status other than "active" sends only the status, and NewStock is ignored. For
         ' "active", a variation_id of "0" means the item has no variation. Then quantity and
@@ -95,7 +95,7 @@ Module ModelMeli
         Dim sku_response As HttpWebResponse 'Transporte
         Dim sku_msg As String
 
-        sku_request = DirectCast(WebRequest.Create("https://api.mercadolibre.com/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
+        sku_request = DirectCast(WebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("MeliApiUrl") + "/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
         Dim restring As String
         restring = "{""price"":""" + NewPrice + """}"
 
@@ -142,7 +142,7 @@ Module ModelMeli
         Dim sku_msg As String
 
 
-        sku_request = DirectCast(WebRequest.Create("https://api.mercadolibre.com/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
+        sku_request = DirectCast(WebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("MeliApiUrl") + "/items/" + itemID + "?access_token=" + access_token), HttpWebRequest)
         Dim restring As String
         restring = "{""available_quantity"":""" + CStr(NewStock) + """}"
 
@@ -196,7 +196,7 @@ Module ModelMeli
         Dim sku_response As HttpWebResponse 'Transporte
         Dim sku_msg As String
 
-        sku_request = DirectCast(WebRequest.Create("https://api.mercadolibre.com/shipments/" + shipping_id_number + "?access_token=" + access_token), HttpWebRequest)
+        sku_request = DirectCast(WebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("MeliApiUrl") + "/shipments/" + shipping_id_number + "?access_token=" + access_token), HttpWebRequest)
         Dim restring As String
         ' The carrier is joined to the tracking number with no separator. Carrier "ABC" and number
         ' "123" give "ABC123". Speed is always "240".
@@ -240,7 +240,7 @@ Module ModelMeli
         Dim sku_response As HttpWebResponse 'Transporte
         Dim sku_msg As String
 
-        sku_request = DirectCast(WebRequest.Create("https://api.mercadolibre.com/oauth/token"), HttpWebRequest)
+        sku_request = DirectCast(WebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("MeliApiUrl") + "/oauth/token"), HttpWebRequest)
         Dim restring As String
         restring = "{""grant_type"":""client_credentials"", """ + "client_id"":""" & client_id & """, """ + "client_secret"":""" & client_secret & """}"
 

@@ -376,8 +376,8 @@ Module ModelPurchase
             Dim SmtpServer As New System.Net.Mail.SmtpClient()
             Dim Mail As New System.Net.Mail.MailMessage()
             SmtpServer.Credentials = New Net.NetworkCredential("sender@company.example", "SMTP_PASSWORD_PLACEHOLDER")
-            SmtpServer.Port = 465
-            SmtpServer.Host = "smtp.zoho.com"
+            SmtpServer.Port = System.Configuration.ConfigurationManager.AppSettings("SmtpPort")
+            SmtpServer.Host = System.Configuration.ConfigurationManager.AppSettings("SmtpHost")
 
             Mail = New System.Net.Mail.MailMessage()
             Mail.From = New System.Net.Mail.MailAddress("sender@company.example")

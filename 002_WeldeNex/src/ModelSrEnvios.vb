@@ -1,6 +1,6 @@
 Module ModelSrEnvios
     Public Function _getSrEnviosQuote(strParams) As Object
-        Dim req As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create("https://api.srenvio.com/v1/quotations")
+        Dim req As System.Net.HttpWebRequest = System.Net.HttpWebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("SrEnviosApiUrl") & "/v1/quotations")
 
         req.Headers("Authorization") = "Bearer YOUR_API_TOKEN"
         req.Headers("cache-control") = "no-cache"

@@ -603,7 +603,7 @@ Partial Class SaleOrderDetailForm
             Try
                 codigoPostal = TxtShippingPostalcode.Text
                 NewAddress.Encoding = System.Text.Encoding.UTF8
-                Dim result = NewAddress.DownloadString("https://api-codigos-postales.herokuapp.com/v2/codigo_postal/" & codigoPostal)
+                Dim result = NewAddress.DownloadString(System.Configuration.ConfigurationManager.AppSettings("PostalCodeApiUrl") & codigoPostal)
                 Dim jObject = Newtonsoft.Json.Linq.JObject.Parse(result)
                 ' City and state are written before the database lookup runs. If the lookup then
                 ' throws, the form shows the new city and state next to the old state code.

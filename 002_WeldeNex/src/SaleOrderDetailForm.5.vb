@@ -59,17 +59,17 @@ Partial Public Class SaleOrderDetailForm
         ' The label text is converted to a number for each comparison, which throws outside the
         ' Try if the text is not numeric.
         If CustomerIdLBL.Text = 27 Then
-            url = "http://dashboard.example/_dashboard/go/pilotoautomatico/sendOrderML.php?ref=" + reference_order
+            url = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") + "sendOrderML.php?ref=" + reference_order
         ElseIf CustomerIdLBL.Text = 81 Then
-            url = "http://dashboard.example/_dashboard/go/pilotoautomatico/sendOrderWM.php?ref=" + reference_order
+            url = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") + "sendOrderWM.php?ref=" + reference_order
         ElseIf CustomerIdLBL.Text = 53 Then
-            url = "http://dashboard.example/_dashboard/go/pilotoautomatico/sendOrderAZ.php?ref=" + reference_order
+            url = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") + "sendOrderAZ.php?ref=" + reference_order
         ElseIf CustomerIdLBL.Text = 96 Then
-            url = "http://dashboard.example/_dashboard/go/pilotoautomatico/sendOrderEK.php?ref=" + reference_order
+            url = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") + "sendOrderEK.php?ref=" + reference_order
         Else
             ' Customer ids without their own endpoint use the generic one, keyed by sale order id
             ' instead of reference order.
-            url = "http://dashboard.example/_dashboard/go/pilotoautomatico/sendOrderGen.php?ref=" + SaleOrderIdTxt.Text
+            url = System.Configuration.ConfigurationManager.AppSettings("AutoInvoiceUrl") + "sendOrderGen.php?ref=" + SaleOrderIdTxt.Text
         End If
 
         Try
@@ -292,7 +292,7 @@ Partial Public Class SaleOrderDetailForm
                     ""user_id"":""" & MDIParent1.UserID_lbl.Text & """                  
                     }"
             Try
-                Dim req As HttpWebRequest = HttpWebRequest.Create("https://www.dashboard.example/_dashboard/go/fedex/createTrackingLabel.php")
+                Dim req As HttpWebRequest = HttpWebRequest.Create(System.Configuration.ConfigurationManager.AppSettings("FedexLabelUrl") & "createTrackingLabel.php")
                 req.Method = "POST"
                 req.ContentType = "application/json"
 
@@ -326,7 +326,7 @@ Partial Public Class SaleOrderDetailForm
                 mySqlCmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
                 _execScalar(mySqlCmd)
                 ' The returned url is relative to the fedex path and opens in the default browser.
-                Process.Start("https://www.dashboard.example/_dashboard/go/fedex/" & json.SelectToken("url").ToString())
+                Process.Start(System.Configuration.ConfigurationManager.AppSettings("FedexLabelUrl") & json.SelectToken("url").ToString())
                 _loadReturnLabels()
 
             Catch ex As Exception

@@ -96,7 +96,7 @@ Module ModelZoho
 
         ' The search parameters are appended after "?" as given, so the caller must URL-encode
         ' them. The app and report names also go into the path unescaped.
-        address = "https://creator.zoho.com/api/v2/calrolin/" & zoho_creator_app_name & "/report/" & zoho_creator_form_name & "?" & zoho_search_params
+        address = System.Configuration.ConfigurationManager.AppSettings("ZohoCreatorUrl") & "/api/v2/calrolin/" & zoho_creator_app_name & "/report/" & zoho_creator_form_name & "?" & zoho_search_params
 
         _token = _getZohoToken()
 
@@ -143,7 +143,7 @@ Module ModelZoho
         Dim address As String
         Dim _token As String
 
-        address = "https://creator.zoho.com/api/v2/calrolin/" & zoho_creator_app_name & "/report/" & zoho_creator_form_name & "/" & IDParam
+        address = System.Configuration.ConfigurationManager.AppSettings("ZohoCreatorUrl") & "/api/v2/calrolin/" & zoho_creator_app_name & "/report/" & zoho_creator_form_name & "/" & IDParam
 
         _token = _getZohoToken()
 
@@ -196,7 +196,7 @@ Module ModelZoho
 
         ' Adding posts to the form path, while search and update use the report path. The name
         ' passed here must therefore be a form's name, not a report's.
-        address = "https://creator.zoho.com/api/v2/calrolin/" & zoho_creator_app_name & "/form/" & zoho_creator_form_name
+        address = System.Configuration.ConfigurationManager.AppSettings("ZohoCreatorUrl") & "/api/v2/calrolin/" & zoho_creator_app_name & "/form/" & zoho_creator_form_name
 
         _token = _getZohoToken()
 
