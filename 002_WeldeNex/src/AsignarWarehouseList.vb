@@ -24,7 +24,7 @@ Public Class AsignarWarehouseList
         Dim warehouse_id As String = WarehouseIdCB.SelectedValue.ToString
 
 
-        WarehouseDeliveryOrderList.asignar_warehouse_id = CInt(warehouse_id)
+        BitacoraVentasCS.asignar_warehouse_id = CInt(warehouse_id)
         SaleOrderDetailForm.asignar_warehouse_id = CInt(warehouse_id)
 
         Me.Dispose()

@@ -17,6 +17,11 @@ Imports System.Web.HttpUtility
 ''' total, export to text, a detail view and sending checked orders to the invoicing endpoints.
 ''' </summary>
 Public Class BitacoraVentasCS
+    ' Set by the AsignarWarehouseList, WarehouseCancelationList and
+    ' WarehouseDeliveryOrderListDropshippingWarehouseList pickers.
+    Public asignar_warehouse_id As Integer
+    Public cancel_reason As String
+    Public dropshipping_warehouse_id As Integer
 
     Private Sub CSSaleOrderList_Load(sender As Object, e As EventArgs) Handles Me.Load
 

@@ -10,7 +10,7 @@ Imports Newtonsoft.Json
 Partial Public Class SaleOrderDetailForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub SaleOrderDetailForm_Load(sender As Object, e As EventArgs)
+    Private Sub SaleOrderDetailForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The order id text is converted to a number for this comparison, so the box must hold a
         ' numeric id; an id of 0 skips all loading and leaves every control as the designer set
         ' it.

@@ -391,7 +391,7 @@ Partial Class SaleOrderDetailForm
         Me.Dispose()
     End Sub
 
-    Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Me.Dispose()
     End Sub
 
@@ -431,7 +431,7 @@ Partial Class SaleOrderDetailForm
 
                 _InsertUpdateData(oSqlBitacora)
 
-                WarehouseDeliveryOrderList._SearchWarehouseDeliveryOrderList()
+                BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
                 MsgBox("El cambio se realizo correctamente", MsgBoxStyle.Information, "Aviso")
 
                 ' ProductIdTXT still holds the SKU from before the update because the form is not

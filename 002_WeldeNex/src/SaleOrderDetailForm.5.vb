@@ -169,7 +169,7 @@ Partial Public Class SaleOrderDetailForm
     ''' The checks run in a fixed order, and the first failure shows a message and exits. Nothing is
     ''' sent until every field passes.
     ''' </summary>
-    Private Sub BtnReturnLabel_Click(sender As Object, e As EventArgs)
+    Private Sub BtnReturnLabel_Click(sender As Object, e As EventArgs) Handles BtnShippmentReturnList.Click
         Dim shipper_weight As String
         If IsNumeric(ShipperWeightTxt.Text) = True Then
             shipper_weight = ShipperWeightTxt.Text

@@ -17,7 +17,7 @@ Public Class WarehouseCancelationList
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Value and display share one column, so this is the reason text.
         Dim cancel_reason As String = Me.CBCancelationReason.SelectedValue.ToString
-        WarehouseDeliveryOrderList.cancel_reason = cancel_reason
+        BitacoraVentasCS.cancel_reason = cancel_reason
         Me.Dispose()
     End Sub
 End Class

@@ -26,7 +26,7 @@ Public Class WarehouseDeliveryOrderListDropshippingWarehouseList
         Dim dropshipping_warehouse_id = CStr(Me.WarehouseIdCB.SelectedValue.ToString)
 
         ' SelectedValue holds the row's warehouse_id because ValueMember is set on load.
-        WarehouseDeliveryOrderList.dropshipping_warehouse_id = CInt(dropshipping_warehouse_id)
+        BitacoraVentasCS.dropshipping_warehouse_id = CInt(dropshipping_warehouse_id)
         Me.Dispose()
     End Sub
 End Class
