@@ -367,6 +367,55 @@ Module ModelPurchase
     End Sub
 
     ''' <summary>
+    ''' QuoteList "CrearOC": opens one pre-order header (status 10) per supplier. A supplier that
+    ''' already has a header in status 10 keeps it, so its quotes land on one order; QuoteList then
+    ''' moves every status-10 header to 1.
+    ''' </summary>
+    Public Sub _InsertPurchaseOrderHeader(ByVal user_id, ByVal supplier_id)
+        Dim cmd As New MySqlCommand
+        cmd.CommandText = "INSERT INTO purchase_order_header (purchase_order_status_id, user_id, supplier_id, date_add, date_created) " &
+            "SELECT 10, @user_id, @supplier_id, NOW(), NOW() FROM DUAL WHERE NOT EXISTS " &
+            "(SELECT 1 FROM purchase_order_header WHERE purchase_order_status_id = 10 AND supplier_id = @supplier_id)"
+        cmd.Parameters.AddWithValue("@user_id", user_id)
+        cmd.Parameters.AddWithValue("@supplier_id", supplier_id)
+        _InsertUpdateData(cmd)
+    End Sub
+
+    ''' <summary>
+    ''' QuoteList "CrearOC": adds the quote as a line (status 1) of the supplier's status-10 header
+    ''' made by _InsertPurchaseOrderHeader, carrying the quote's costs.
+    ''' </summary>
+    Public Sub _InsertPurchaseOrderDetail(ByVal quote_id, ByVal date_production, ByVal product_id, ByVal supplier_id, ByVal quantity, ByVal unit_cost, ByVal special_price, ByVal exchange_type, ByVal cbm, ByVal m3, ByVal arancel, ByVal dta, ByVal seafreight, ByVal landfreight, ByVal aduana, ByVal nom, ByVal aditional_cost, ByVal production_days)
+        Dim cmd As New MySqlCommand
+        cmd.CommandText = "INSERT INTO purchase_order_detail (purchase_order_id, quote_id, product_id, quantity, expected_quantity, " &
+            "unit_cost_tax_exc, special_price, exchange_type, cbm, m3, arancel, dta, seafreight, landfreight, aduana, nom, " &
+            "aditional_cost, production_days, date_production, date_add, purchase_order_status_id) " &
+            "SELECT purchase_order_id, @quote_id, @product_id, @quantity, @quantity, @unit_cost, @special_price, @exchange_type, " &
+            "@cbm, @m3, @arancel, @dta, @seafreight, @landfreight, @aduana, @nom, @aditional_cost, @production_days, @date_production, NOW(), 1 " &
+            "FROM purchase_order_header WHERE purchase_order_status_id = 10 AND supplier_id = @supplier_id " &
+            "ORDER BY purchase_order_id DESC LIMIT 1"
+        cmd.Parameters.AddWithValue("@quote_id", quote_id)
+        cmd.Parameters.AddWithValue("@date_production", date_production)
+        cmd.Parameters.AddWithValue("@product_id", product_id)
+        cmd.Parameters.AddWithValue("@supplier_id", supplier_id)
+        cmd.Parameters.AddWithValue("@quantity", quantity)
+        cmd.Parameters.AddWithValue("@unit_cost", unit_cost)
+        cmd.Parameters.AddWithValue("@special_price", special_price)
+        cmd.Parameters.AddWithValue("@exchange_type", exchange_type)
+        cmd.Parameters.AddWithValue("@cbm", cbm)
+        cmd.Parameters.AddWithValue("@m3", m3)
+        cmd.Parameters.AddWithValue("@arancel", arancel)
+        cmd.Parameters.AddWithValue("@dta", dta)
+        cmd.Parameters.AddWithValue("@seafreight", seafreight)
+        cmd.Parameters.AddWithValue("@landfreight", landfreight)
+        cmd.Parameters.AddWithValue("@aduana", aduana)
+        cmd.Parameters.AddWithValue("@nom", nom)
+        cmd.Parameters.AddWithValue("@aditional_cost", aditional_cost)
+        cmd.Parameters.AddWithValue("@production_days", production_days)
+        _InsertUpdateData(cmd)
+    End Sub
+
+    ''' <summary>
     ''' Sends a fixed test message. Any failure is shown in a message box and is never passed to the
     ''' caller.
     ''' </summary>

@@ -482,7 +482,7 @@ Public Class PurchaseSaleOrderList
 
         If _sel_action = "Dropshipping" Then
             '----------DROPSHIPPING---------'
-            DropshippingWarehouseList.ShowDialog()
+            WarehouseDeliveryOrderListDropshippingWarehouseList.ShowDialog()
             ' warehouse_id is read after the dialog closes, and 0 is taken to mean no warehouse
             ' was chosen.
             If warehouse_id = 0 Then

@@ -27,6 +27,7 @@ Public Class WarehouseDeliveryOrderListDropshippingWarehouseList
 
         ' SelectedValue holds the row's warehouse_id because ValueMember is set on load.
         WarehouseDeliveryOrderList.dropshipping_warehouse_id = CInt(dropshipping_warehouse_id)
+        PurchaseSaleOrderList.warehouse_id = CInt(dropshipping_warehouse_id)
         Me.Dispose()
     End Sub
 End Class
