@@ -24,10 +24,11 @@ Public Class WarehouseDeliveryOrderListDropshippingWarehouseList
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim dropshipping_warehouse_id = CStr(Me.WarehouseIdCB.SelectedValue.ToString)
+        ' PurchaseSaleOrderList (Dropshipping action) opens this picker too and reads its warehouse_id.
+        PurchaseSaleOrderList.warehouse_id = CInt(dropshipping_warehouse_id)
 
         ' SelectedValue holds the row's warehouse_id because ValueMember is set on load.
         WarehouseDeliveryOrderList.dropshipping_warehouse_id = CInt(dropshipping_warehouse_id)
-        PurchaseSaleOrderList.warehouse_id = CInt(dropshipping_warehouse_id)
         Me.Dispose()
     End Sub
 End Class
