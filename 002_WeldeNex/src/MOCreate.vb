@@ -493,11 +493,12 @@ Public Class MOCreate
 
         page.Size = PdfEdit.PageSize.Letter
 
+        PdfEditFontResolver.Register()
         Dim gfx = PdfEdit.Drawing.XGraphics.FromPdfPage(page)
         Dim font As New PdfEdit.Drawing.XFont("Arial", 12, PdfEdit.Drawing.XFontStyle.Regular)
         Dim fontBold As New PdfEdit.Drawing.XFont("Arial", 14, PdfEdit.Drawing.XFontStyle.Bold)
         Dim fontSmall As New PdfEdit.Drawing.XFont("Arial", 9)
-        Dim pen As New PdfEdit.Drawing.XPen(Color.Black, 1)
+        Dim pen As New PdfEdit.Drawing.XPen(PdfEdit.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1)
 
         ' Coordenadas iniciales
         Dim xInicio As Integer = 40

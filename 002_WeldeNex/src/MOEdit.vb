@@ -225,13 +225,14 @@ Public Class MOEdit
             Dim Doc As New PdfEdit.Pdf.PdfDocument
             Dim Page As PdfEdit.Pdf.PdfPage = Doc.AddPage
             Page.Size = PdfEdit.PageSize.Letter
+            PdfEditFontResolver.Register()
             Dim g As PdfEdit.Drawing.XGraphics = PdfEdit.Drawing.XGraphics.FromPdfPage(Page)
 
             ' Crear fuentes y configuraciones de estilo
             Dim font As New PdfEdit.Drawing.XFont("Arial", 12, PdfEdit.Drawing.XFontStyle.Regular)
             Dim fontBold As New PdfEdit.Drawing.XFont("Arial", 14, PdfEdit.Drawing.XFontStyle.Bold)
             Dim fontSmall As New PdfEdit.Drawing.XFont("Arial", 9)
-            Dim linePen As New PdfEdit.Drawing.XPen(Color.Black, 1.0)
+            Dim linePen As New PdfEdit.Drawing.XPen(PdfEdit.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1.0)
             Dim col1X As Integer = 40  ' Coordenada X para la primera columna
             Dim col2X As Integer = 230 ' Coordenada X para la segunda columna
             Dim colImgX As Integer = 430
