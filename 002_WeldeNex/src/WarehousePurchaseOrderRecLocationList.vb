@@ -20,6 +20,7 @@ Public Class WarehousePurchaseOrderRecLocationList
         id = WarehouseIdCB.SelectedValue.ToString
         ' Handed back through the receiving form's location_id.
         WarehousePurchaseOrderFormOLD.location_id = CInt(id)
+        WarehousePurchaseOrderForm.location_id = CInt(id)
         Me.Dispose()
     End Sub
 End Class
