@@ -19,6 +19,8 @@ Public Class ProductFormfrm
                               `a`.`weight` AS `weight`,
                               `a`.`height` AS `height`,
                               `a`.`width` AS `width`,
+                              `a`.`length` AS `length`,
+                              `a`.`cost_tax_exc` AS `cost_tax_exc`,
                               `a`.`active` AS `active`,
                               (fiscal.InvFiscal_CTI+fiscal.InvFiscal_ALMEX+fiscal.InvFiscal_ALMEX2+fiscal.Toluca_Partes) as 'total_inv',
                               a.is_manufacturing
@@ -54,6 +56,14 @@ Public Class ProductFormfrm
             Else
                 TXTBarCode.Text = dsItem.Tables(0).Rows(0)("codebar")
             End If
+
+            ' The other fields Guardar writes back, so that saving keeps what is stored.
+            WeightTXT.Text = dsItem.Tables(0).Rows(0)("weight").ToString
+            HeightTXT.Text = dsItem.Tables(0).Rows(0)("height").ToString
+            WidthTXT.Text = dsItem.Tables(0).Rows(0)("width").ToString
+            LenghtTXT.Text = dsItem.Tables(0).Rows(0)("length").ToString
+            TXTCostTaxExc.Text = dsItem.Tables(0).Rows(0)("cost_tax_exc").ToString
+            CheckBox1.Checked = dsItem.Tables(0).Rows(0)("active").ToString = "1"
 
             If IsDBNull(dsItem.Tables(0).Rows(0)("v_weight")) Then
                 VWeightTXT.Text = "0"
@@ -278,7 +288,26 @@ Public Class ProductFormfrm
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BtnUpdProductInfo.Click
-
+        ' Id 0 creates the product; otherwise the card's fields overwrite it and the fields the card
+        ' does not show are written back as stored. Cost is before tax; with tax it is 1.16 times.
+        Dim cost As Decimal = Val(TXTCostTaxExc.Text)
+        Dim active As Integer = If(CheckBox1.Checked, 1, 0)
+        Dim result As String = "UPDATED"
+        If TXTProductID.Text = 0 Then
+            TXTProductID.Text = ModelProduct._addProduct(TXTProductName.Text, 1, "", TXTSellerSku.Text, TXTSellerSku.Text, TXTBarCode.Text, "", active, 0, 0, cost * 1.16, cost, 0, Val(VWeightTXT.Text), Val(WeightTXT.Text), Val(HeightTXT.Text), Val(LenghtTXT.Text), Val(WidthTXT.Text), MDIParent1.UserID_lbl.Text, cost * 1.16, cost, 0, 0)
+            result = "INSERTED"
+        Else
+            Dim cmd As New MySqlCommand
+            cmd.CommandText = "SELECT * FROM product WHERE product_id = @product_id"
+            cmd.Parameters.AddWithValue("@product_id", TXTProductID.Text)
+            Dim p As DataRow = ModelMain._GetDataSet(cmd, "ds_product").Tables(0).Rows(0)
+            If Not ModelProduct._ProductFullUpdate(TXTProductName.Text, p("product_type_id"), "", p("partnumber"), TXTSellerSku.Text, TXTBarCode.Text, p("upc"), active, p("category_id"), p("supplier_id"), cost * 1.16, cost, p("default_price"), Val(VWeightTXT.Text), Val(WeightTXT.Text), Val(HeightTXT.Text), Val(LenghtTXT.Text), Val(WidthTXT.Text), MDIParent1.UserID_lbl.Text, TXTProductID.Text, p("full_cost_tax_inc"), p("full_cost_tax_exc"), p("discount"), p("is_kit")) Then
+                ' The full update hides its error; name and cost still go through the simple update.
+                result = "PARCIAL " & ModelProduct._PrductSimpleUpdate(TXTProductID.Text, cost * 1.16, TXTProductName.Text)
+            End If
+        End If
+        ModelProduct._ProductChangeLog(TXTProductID.Text, TXTSellerSku.Text & "|" & TXTProductName.Text & "|" & cost, result, 0, Val(MDIParent1.UserID_lbl.Text))
+        MsgBox("Se guardo correctamente la información: " & TXTProductID.Text & " (" & result & ")", MsgBoxStyle.Information, "Producto")
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
