@@ -142,6 +142,16 @@ Public Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        ' Screens that were shown as dialogs and closed stay as default instances: dispose them
+        ' here too (Mono's finalizer cannot dispose a form whose owner is gone).
+        Dim forms = Global.WeldeNex.My.MyProject.Forms
+        For Each field In forms.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            Dim f = TryCast(field.GetValue(forms), Form)
+            If f IsNot Nothing Then
+                f.Dispose()
+                field.SetValue(forms, Nothing)
+            End If
+        Next
         handled.Clear()
         Pump(50)
     End Sub
