@@ -36,12 +36,23 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub MenuOpensScreensAsChildren()
+    Public Sub MenuOpensEveryScreenAsAChild()
         Db.AddUser("admin@test.local", "admin")
         Dim main = StartProgram("admin@test.local", "admin")
-        Dim child = OpenMenu(main.MerchantVersionMenuItem)
-        Assert.IsType(Of MerchantVersion)(child)
-        Assert.Same(main, child.MdiParent)
+        Dim failures As New List(Of String)
+        For Each area As ToolStripMenuItem In main.MenuStrip.Items
+            For Each item As ToolStripMenuItem In area.DropDownItems
+                Ui.Messages.Clear()
+                Dim child = OpenMenu(item)
+                If child Is Nothing OrElse Not item.Name.StartsWith(child.GetType().Name) OrElse child.MdiParent IsNot main Then
+                    failures.Add(item.Name & ": no child")
+                ElseIf Ui.Messages.Count > 0 Then
+                    failures.Add(item.Name & ": " & String.Join(" | ", Ui.Messages))
+                End If
+                If child IsNot Nothing Then child.Close()
+            Next
+        Next
+        Assert.Empty(failures)
     End Sub
 
     <Theory>
