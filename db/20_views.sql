@@ -458,3 +458,22 @@ FROM container_oc_product AS co
 JOIN purchase_order_detail AS d ON d.purchase_order_id = co.purchase_order_id AND d.product_id = co.product_id
 LEFT JOIN product AS p ON p.product_id = d.product_id
 LEFT JOIN purchase_order_status AS st ON st.purchase_order_status_id = d.purchase_order_status_id;
+
+-- QuoteList: the Zoho quotations (m_zohoquotations) and the program's own (quotation_items, written by QuoteForm and
+-- QuoteList's Clonar) in one list. The program's rows carry the ids and costs QuoteList's actions read (status,
+-- container, CrearOC, Clonar); Zoho rows have them NULL.
+CREATE VIEW ralvenor_v_quotelist AS
+SELECT z.zoho_id, z.quote_number, z.usd_cost, z.invoice_cost, z.comercial_cost, z.invoice_ralvenor_cost, z.sobre, z.sub, z.exchange_type, z.product_zoho_id, z.product_name, z.seller_sku, z.quantity_real, z.quantity, z.shipment_quantity, z.supplier_zoho_id, z.supplier_name, z.container_zoho_id, z.container_number, z.quote_type, z.container_name, z.`user`, z.date_created, z.date_update, z.date_delivery, z.quantity_supplier, z.quantity_sbe, z.date_sbe, z.container_sbe, z.zoho_date_created, z.date_shipped, z.real_container_name, z.country, z.cbm, z.m_cubico, z.verify, z.reference_sbe, z.link_sbe, z.password_sbe, z.quote_status, z.eta, z.zoho_delivered_estimated_date, z.zoho_arrival_warehouse_estimated_date, z.pedimento, z.zoho_quote_status,
+       NULL AS quote_id, NULL AS product_id, NULL AS supplier_id, NULL AS container_id, NULL AS date_production, NULL AS unit_cost, NULL AS special_price, NULL AS m3, NULL AS arancel, NULL AS dta, NULL AS seafreight, NULL AS landfreight, NULL AS aduana, NULL AS nom, NULL AS aditional_cost, NULL AS production_days
+FROM m_zohoquotations AS z
+UNION ALL
+SELECT NULL AS zoho_id, q.quote_id AS quote_number, q.unit_cost AS usd_cost, NULL AS invoice_cost, NULL AS comercial_cost, NULL AS invoice_ralvenor_cost, NULL AS sobre, NULL AS sub, q.exchange_type AS exchange_type, NULL AS product_zoho_id, p.product_name AS product_name, p.seller_sku AS seller_sku, NULL AS quantity_real, q.quantity AS quantity, NULL AS shipment_quantity, NULL AS supplier_zoho_id, s.supplier_name AS supplier_name, NULL AS container_zoho_id, c.container_id AS container_number, 'Merchant' AS quote_type, c.container_name AS container_name, u.user_name AS `user`, q.date_created AS date_created, NULL AS date_update, c.date_delivery AS date_delivery, NULL AS quantity_supplier, NULL AS quantity_sbe, NULL AS date_sbe, NULL AS container_sbe, NULL AS zoho_date_created, NULL AS date_shipped, c.container_name AS real_container_name, NULL AS country, q.cbm AS cbm, q.m3 AS m_cubico, NULL AS verify, NULL AS reference_sbe, NULL AS link_sbe, NULL AS password_sbe, qs.status_name AS quote_status, c.date_arrival AS eta, NULL AS zoho_delivered_estimated_date, NULL AS zoho_arrival_warehouse_estimated_date, c.nbr_pediment AS pedimento, qs.status_name AS zoho_quote_status,
+       q.quote_id AS quote_id, q.product_id AS product_id, q.supplier_id AS supplier_id, co.container_id AS container_id, q.date_production AS date_production, q.unit_cost AS unit_cost, q.special_price AS special_price, q.m3 AS m3, q.arancel AS arancel, q.dta AS dta, q.seafreight AS seafreight, q.landfreight AS landfreight, q.aduana AS aduana, q.nom AS nom, q.aditional_cost AS aditional_cost, q.production_days AS production_days
+FROM quotation_items AS q
+LEFT JOIN product AS p ON p.product_id = q.product_id
+LEFT JOIN supplier AS s ON s.supplier_id = q.supplier_id
+LEFT JOIN quotation_status AS qs ON qs.status_id = q.current_status_id
+LEFT JOIN `user` AS u ON u.user_id = q.user_id
+LEFT JOIN (SELECT quote_id, MAX(purchase_order_id) AS purchase_order_id FROM purchase_order_detail WHERE quote_id IS NOT NULL GROUP BY quote_id) AS d ON d.quote_id = q.quote_id
+LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = q.product_id
+LEFT JOIN container AS c ON c.container_id = co.container_id;

@@ -387,15 +387,14 @@ Module ModelPurchase
     ''' </summary>
     Public Sub _InsertPurchaseOrderDetail(ByVal quote_id, ByVal date_production, ByVal product_id, ByVal supplier_id, ByVal quantity, ByVal unit_cost, ByVal special_price, ByVal exchange_type, ByVal cbm, ByVal m3, ByVal arancel, ByVal dta, ByVal seafreight, ByVal landfreight, ByVal aduana, ByVal nom, ByVal aditional_cost, ByVal production_days)
         Dim cmd As New MySqlCommand
+        ' The quote's freight, duty and production figures stay on quotation_items and reach the
+        ' order through quote_id; the line keeps quantity, cost, special price, exchange type and CBM.
         cmd.CommandText = "INSERT INTO purchase_order_detail (purchase_order_id, quote_id, product_id, quantity, expected_quantity, " &
-            "unit_cost_tax_exc, special_price, exchange_type, cbm, m3, arancel, dta, seafreight, landfreight, aduana, nom, " &
-            "aditional_cost, production_days, date_production, date_add, purchase_order_status_id) " &
-            "SELECT purchase_order_id, @quote_id, @product_id, @quantity, @quantity, @unit_cost, @special_price, @exchange_type, " &
-            "@cbm, @m3, @arancel, @dta, @seafreight, @landfreight, @aduana, @nom, @aditional_cost, @production_days, @date_production, NOW(), 1 " &
+            "unit_cost_tax_exc, special_price, exchange_type, cbm, date_add, purchase_order_status_id) " &
+            "SELECT purchase_order_id, @quote_id, @product_id, @quantity, @quantity, @unit_cost, @special_price, @exchange_type, @cbm, NOW(), 1 " &
             "FROM purchase_order_header WHERE purchase_order_status_id = 10 AND supplier_id = @supplier_id " &
             "ORDER BY purchase_order_id DESC LIMIT 1"
         cmd.Parameters.AddWithValue("@quote_id", quote_id)
-        cmd.Parameters.AddWithValue("@date_production", date_production)
         cmd.Parameters.AddWithValue("@product_id", product_id)
         cmd.Parameters.AddWithValue("@supplier_id", supplier_id)
         cmd.Parameters.AddWithValue("@quantity", quantity)
@@ -403,15 +402,6 @@ Module ModelPurchase
         cmd.Parameters.AddWithValue("@special_price", special_price)
         cmd.Parameters.AddWithValue("@exchange_type", exchange_type)
         cmd.Parameters.AddWithValue("@cbm", cbm)
-        cmd.Parameters.AddWithValue("@m3", m3)
-        cmd.Parameters.AddWithValue("@arancel", arancel)
-        cmd.Parameters.AddWithValue("@dta", dta)
-        cmd.Parameters.AddWithValue("@seafreight", seafreight)
-        cmd.Parameters.AddWithValue("@landfreight", landfreight)
-        cmd.Parameters.AddWithValue("@aduana", aduana)
-        cmd.Parameters.AddWithValue("@nom", nom)
-        cmd.Parameters.AddWithValue("@aditional_cost", aditional_cost)
-        cmd.Parameters.AddWithValue("@production_days", production_days)
         _InsertUpdateData(cmd)
     End Sub
 

@@ -119,7 +119,7 @@ Public Class QuoteList
 	                            a.shipment_quantity, 
 	                            a.supplier_zoho_id, 
 	                            a.supplier_name, 
-                                b.supplier_id,
+                                IFNULL(b.supplier_id, a.supplier_id) AS supplier_id,
 	                            a.container_zoho_id, 
 	                            a.container_number, 
 	                            a.quote_type, 
@@ -148,10 +148,12 @@ Public Class QuoteList
                                 a.zoho_delivered_estimated_date,
                                 a.zoho_arrival_warehouse_estimated_date,
                                 a.pedimento,
-                                a.zoho_quote_status
+                                a.zoho_quote_status,
+                                a.quote_id, a.product_id, a.container_id, a.date_production, a.unit_cost, a.special_price, a.m3, a.arancel,
+                                a.dta, a.seafreight, a.landfreight, a.aduana, a.nom, a.aditional_cost, a.production_days
                             FROM
-	                            m_zohoquotations AS a
-                            LEFT JOIN ralvenor_v_purchase_order_detail_list as b on a.zoho_id = b.zoho_quote_id
+	                            ralvenor_v_quotelist AS a
+                            LEFT JOIN ralvenor_v_purchase_order_detail_list as b on (a.zoho_id = b.zoho_quote_id OR a.quote_id = b.quote_id)
                             WHERE 1=1 "
 
         'Busqueda por palabras clave
@@ -191,7 +193,7 @@ Public Class QuoteList
 
         ' final query
         If Len(supplier_id_imploded) > 0 And supplier_id_imploded <> "0" Then
-            cmd.CommandText += " AND (b.supplier_id in (" + supplier_id_imploded + "))"
+            cmd.CommandText += " AND (IFNULL(b.supplier_id, a.supplier_id) in (" + supplier_id_imploded + "))"
         End If
 
         If (dt_Start <> "0" And dt_End <> "0") Then
@@ -348,6 +350,10 @@ Public Class QuoteList
             DataGridView1.Columns(18).HeaderText = "Usuario"
             DataGridView1.Columns(18).DataPropertyName = "user"
             DataGridView1.Columns(18).ReadOnly = True
+            ' Hidden columns for the rest of the query (quote ids and costs) that the actions read by name.
+            For Each c As DataColumn In ds.Tables(0).Columns
+                If Not DataGridView1.Columns.Contains(c.ColumnName) Then DataGridView1.Columns.Add(New DataGridViewTextBoxColumn With {.Name = c.ColumnName, .DataPropertyName = c.ColumnName, .Visible = False})
+            Next
             ' Bound last, after every column has its DataPropertyName, so values land in the
             ' configured columns.
             DataGridView1.DataSource = ds.Tables(0)
@@ -535,7 +541,7 @@ Public Class QuoteList
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         ' Column indexes follow the layout built in _SearchBitacora, where index 0 is the
         ' checkbox. CurrentRow is the row just double-clicked.
-        If (e.ColumnIndex = 1) Then
+        If (e.ColumnIndex = 1) AndAlso Not IsDBNull(Me.DataGridView1.CurrentRow.Cells("quote_id").Value) Then
             QuoteForm.quoteid = Me.DataGridView1.CurrentRow.Cells("quote_id").Value
             ' SourceLBL is 1 here, and 0 from Button1_Click when starting a new quote.
             QuoteForm.SourceLBL.Text = 1

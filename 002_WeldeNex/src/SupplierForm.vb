@@ -5,6 +5,16 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class SupplierForm
 
+    Private Sub SupplierForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim cmd As New MySqlCommand
+        cmd.CommandText = "SELECT supplier_type_id, supplier_type_name FROM supplier_type ORDER BY 1"
+        With SupplierTypeCB
+            .DataSource = _GetDataSet(cmd, "ds_supplier_type").Tables(0)
+            .DisplayMember = "supplier_type_name"
+            .ValueMember = "supplier_type_id"
+        End With
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim cmd As New MySqlCommand
 
@@ -23,8 +33,8 @@ Public Class SupplierForm
         End If
 
         cmd.CommandText = "INSERT INTO supplier (supplier_name, fiscalname, supplier_address1, supplier_address2, supplier_address3, " &
-            "supplier_zipcode, supplier_phone, contact_name, contact_phone, contact_email, active) VALUES (@supplier_name, @fiscalname, " &
-            "@supplier_address1, @supplier_address2, @supplier_address3, @supplier_zipcode, @supplier_phone, @contact_name, @contact_phone, @contact_email, 1)"
+            "supplier_zipcode, supplier_phone, contact_name, contact_phone, contact_email, supplier_type_id, active) VALUES (@supplier_name, @fiscalname, " &
+            "@supplier_address1, @supplier_address2, @supplier_address3, @supplier_zipcode, @supplier_phone, @contact_name, @contact_phone, @contact_email, @supplier_type_id, 1)"
         cmd.Parameters.AddWithValue("@fiscalname", FiscalNameTxt.Text)
         cmd.Parameters.AddWithValue("@supplier_address1", Address1Txt.Text)
         cmd.Parameters.AddWithValue("@supplier_address2", Address2Txt.Text)
@@ -34,6 +44,7 @@ Public Class SupplierForm
         cmd.Parameters.AddWithValue("@contact_name", ContactNameTxt.Text)
         cmd.Parameters.AddWithValue("@contact_phone", ContactPhoneTxt.Text)
         cmd.Parameters.AddWithValue("@contact_email", ContactEmailTxt.Text)
+        cmd.Parameters.AddWithValue("@supplier_type_id", SupplierTypeCB.SelectedValue)
         If _InsertUpdateData(cmd) Then
             MsgBox("Proveedor guardado", MsgBoxStyle.Information, "Aviso")
             SupplierListfrm.LoadDataGridViewSupplierList("Todos")
