@@ -6,6 +6,23 @@ Public Class MDIParent1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves the other windows disabled when a dialog ends with Dispose() instead of Close(), as
+    ''' most dialogs of the program do. When the program is idle, the topmost open dialog, or every
+    ''' window when no dialog is open, is enabled again.
+    ''' </summary>
+    Private Sub MDIParent1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        AddHandler Application.Idle, AddressOf _EnableAfterDialog
+    End Sub
+
+    Private Sub _EnableAfterDialog(sender As Object, e As EventArgs)
+        Dim forms = Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.IsDisposed).ToList()
+        Dim dialog = forms.LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+        For Each f In If(dialog Is Nothing, forms, {dialog}.ToList())
+            If Not f.Enabled Then f.Enabled = True
+        Next
+    End Sub
+
     ''' <summary>Opens a screen of the menu as a child of this window, or brings it to the front.</summary>
     Public Sub _OpenChild(ByVal child As Form)
         child.MdiParent = Me

@@ -19,10 +19,33 @@ Public Class PurchasingTests
         Db.AddUser("compras@test.local", "compras", "menu_quotation=1, menu_purchase=1, menu_container=1, menu_payment=1")
         Db.AddUser("jefe@test.local", "jefe", "alpha=1")
         main = StartProgram("compras@test.local", "compras")
+        Ui.Seen.Clear()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseProgram()
+        If errors.Count > 0 Then Throw New Exception("in a dialog: " & errors(0).ToString())
+    End Sub
+
+    Private ReadOnly errors As New List(Of Exception)
+
+    ''' <summary>The program goes idle, as between two clicks of a user.</summary>
+    Private Sub Idle()
+        Application.RaiseIdle(EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Answers the next dialog, a T, with the action; the dialog is closed afterwards.</summary>
+    Private Sub OnDialog(Of T As Form)(act As Action(Of T))
+        Ui.Dialogs.Enqueue(Sub(f)
+                               Try
+                                   act(DirectCast(f, T))
+                               Catch ex As Exception
+                                   errors.Add(ex)
+                               Finally
+                                   Idle()
+                                   If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                               End Try
+                           End Sub)
     End Sub
 
     ''' <summary>A quotation_items row of this test's supplier and product (status 1 unless given).</summary>
@@ -86,8 +109,7 @@ Public Class PurchasingTests
         Dim row = RowOf(ql.DataGridView1, "quote_id", quoteId)
         ql.DataGridView1.CurrentCell = row.Cells("quote_number")
         Dim loadedQuantity As String = Nothing
-        Ui.Dialogs.Enqueue(Sub(f)
-                               Dim form = DirectCast(f, QuoteForm)
+        OnDialog(Of QuoteForm)(Sub(form)
                                loadedQuantity = form.QuantityTxt.Text
                                form.QuantityTxt.Text = "15"
                                form.Button1.PerformClick()
@@ -137,6 +159,92 @@ Public Class PurchasingTests
         Assert.Equal(8D, CDec(lines.Rows(1)("unit_cost_tax_exc")))
         ' The list shows the order on both quotes.
         Assert.Equal(poId, CInt(RowOf(ql.DataGridView1, "quote_id", q1).Cells("purchase_order_id").Value))
+    End Sub
+
+    ''' <summary>Picks the item of a bound combo or list whose value is the given one.</summary>
+    Private Sub Pick(list As ListControl, value As Object)
+        Dim items As IList = If(TypeOf list Is ComboBox, DirectCast(DirectCast(list, ComboBox).Items, IList), DirectCast(DirectCast(list, ListBox).Items, IList))
+        For i = 0 To items.Count - 1
+            If CStr(DirectCast(items(i), DataRowView)(list.ValueMember)) = CStr(value) Then list.SelectedIndex = i : Return
+        Next
+        Throw New ArgumentException("no item " & CStr(value))
+    End Sub
+
+    ''' <summary>A purchase order (status 1) of this test's supplier with one line made from the quote.</summary>
+    Private Function AddPurchaseOrder(quoteId As Integer, Optional quantity As Integer = 10) As Integer
+        Dim po = CInt(Db.Exec("INSERT INTO purchase_order_header (supplier_id, purchase_order_status_id, user_id, date_add, date_created) VALUES (@p0, 1, 1, NOW(), NOW())", supplierId))
+        Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, quote_id, product_id, quantity, unit_cost_tax_exc, exchange_type, purchase_order_status_id, date_add) " &
+                "VALUES (@p0, @p1, @p2, @p3, 5, 20, 1, NOW())", po, quoteId, productId, quantity)
+        Return po
+    End Function
+
+    ' ---------- Purchase order, containers ----------
+
+    ''' <summary>
+    ''' QuoteList opens the order (PurchaseOrderFormOLD); its ticked line goes to a container through
+    ''' PurchaseAssignContainer, which first refuses a container without room (rule: CBM check), then
+    ''' takes a new one made through ContainerForm.
+    ''' </summary>
+    <Fact>
+    Public Sub PurchaseOrder_AssignLineToANewContainerAfterTheCbmCheck()
+        Dim q = AddQuote(m3:=20)
+        Dim po = AddPurchaseOrder(q)
+        Dim small = AddContainer(10)
+        Dim ql = SearchQuotes()
+        Dim row = RowOf(ql.DataGridView1, "quote_id", q)
+        ql.DataGridView1.CurrentCell = row.Cells("zoho_quote_status")
+        Dim containerShown As Object = Nothing
+        OnDialog(Of PurchaseOrderFormOLD)(Sub(pof)
+                               pof.DataGridView1.Rows(0).Cells("chk").Value = True
+                               pof.AssignContainerBtn.PerformClick()
+                               Idle()
+                               containerShown = pof.DataGridView1.Rows(0).Cells("container_name").Value
+                           End Sub)
+        OnDialog(Of PurchaseAssignContainer)(Sub(pac)
+                               Assert.Equal("20.0000", pac.totalCBMtxt.Text)
+                               Pick(pac.containerCbx, small)
+                               pac.saveAssingContainerBtn.PerformClick()
+                               pac.btnAddContainer.PerformClick()
+                               Idle()
+                               Pick(pac.containerCbx, Db.Scalar("SELECT container_id FROM container WHERE container_name = @p0", "NUEVO-" & tag))
+                               pac.saveAssingContainerBtn.PerformClick()
+                           End Sub)
+        OnDialog(Of ContainerForm)(Sub(cf)
+                               cf.nameContainerTxt.Text = "NUEVO-" & tag
+                               cf.DepartureCityTxt.Text = "Ningbo"
+                               Pick(cf.KindContainerCbx, 3)
+                               Pick(cf.ArrivalStatusCbx, 1)
+                               Pick(cf.warehouseCbx, 28)
+                               Pick(cf.companyCbx, 1)
+                               cf.SaveContainerBtn.PerformClick()
+                           End Sub)
+        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(2, row.Index))
+        Assert.Equal({"PurchaseOrderFormOLD", "PurchaseAssignContainer", "ContainerForm"}, Ui.Seen)
+        Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Espacio insuficiente"))
+        Assert.Contains("Contenedor Guardado", Ui.Messages)
+        Dim created = Db.Table("SELECT container_id, CBM FROM container WHERE container_name = @p0", "NUEVO-" & tag)
+        Assert.Equal(68D, CDec(created.Rows(0)("CBM")))
+        Dim assigned = Db.Table("SELECT container_id, m3_used FROM container_oc_product WHERE purchase_order_id = @p0 AND product_id = @p1", po, productId)
+        Assert.Equal(1, assigned.Rows.Count)
+        Assert.Equal(CInt(created.Rows(0)("container_id")), CInt(assigned.Rows(0)("container_id")))
+        Assert.Equal(20D, CDec(assigned.Rows(0)("m3_used")))
+        Assert.Equal("NUEVO-" & tag, CStr(containerShown))
+    End Sub
+
+    ''' <summary>QuoteList "->AsignarContenedor": the quote's order line goes into the picked container.</summary>
+    <Fact>
+    Public Sub QuoteList_AsignarContenedorPutsTheOrderLineInTheContainer()
+        Dim q = AddQuote()
+        Dim po = AddPurchaseOrder(q)
+        Dim c = AddContainer(68)
+        Dim ql = SearchQuotes()
+        OnDialog(Of QuoteAssignContainer)(Sub(qac)
+                               Pick(qac.containerIdLBL, c)
+                               qac.saveAssingContainerBtn.PerformClick()
+                           End Sub)
+        RunAction(ql, "->AsignarContenedor", q)
+        Assert.Equal(CLng(c), CLng(Db.Scalar("SELECT container_id FROM container_oc_product WHERE purchase_order_id = @p0 AND product_id = @p1", po, productId)))
+        Assert.Equal(CStr(c), CStr(RowOf(ql.DataGridView1, "quote_id", q).Cells("container_id").Value))
     End Sub
 
 End Class
