@@ -79,7 +79,7 @@ CREATE TABLE `company` (
 );
 CREATE TABLE `container` (
   `container_id` INT NOT NULL AUTO_INCREMENT,
-  `CBM` DECIMAL(18,4),
+  `CBM` INT, -- whole cubic metres: ContainerForm saves and re-reads it as an Integer (Convert.ToInt32)
   `company_id` INT,
   `container_name` VARCHAR(255),
   `container_type_id` INT,

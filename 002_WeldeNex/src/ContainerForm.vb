@@ -158,7 +158,7 @@ Public Class ContainerForm
                 .ValueMember = "warehouse_id"
                 ' The stored warehouse is matched by value. It is shown only when it is one of the
                 ' three ids the query lists.
-                .SelectedValue = warehouse_id
+                .SelectedValue = warehouse_id.ToString() ' the list's ids are text (UNION with '0')
             End With
 
             cmd.CommandText =
@@ -173,11 +173,11 @@ Public Class ContainerForm
                 .SelectedIndex = company_id
             End With
 
-            ' The dates pass through ToString and are parsed back as text. Both steps use the
-            ' current culture.
-            DateProductionDtp.Text = production_date
-            DeliverDateDtp.Text = delivery_date
-            ArrivalDateDtp.Text = arrival_date
+            ' The dates pass through ToString and are parsed back with the current culture (through
+            ' Value: Mono's DateTimePicker.Text takes only its own display format).
+            DateProductionDtp.Value = CDate(production_date)
+            DeliverDateDtp.Value = CDate(delivery_date)
+            ArrivalDateDtp.Value = CDate(arrival_date)
         End If
 
         ' Subscribing here, after all lists are bound, keeps load-time selection changes from

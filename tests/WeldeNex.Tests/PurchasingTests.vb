@@ -247,4 +247,98 @@ Public Class PurchasingTests
         Assert.Equal(CStr(c), CStr(RowOf(ql.DataGridView1, "quote_id", q).Cells("container_id").Value))
     End Sub
 
+    Private Function SearchContainers() As ContainerList
+        Dim cl = DirectCast(OpenMenu(main.ContainerListMenuItem), ContainerList)
+        cl.SearchTxt.Text = "CONT-" & tag
+        cl.Button3.PerformClick()
+        Return cl
+    End Function
+
+    Private Function ContainerStatus(id As Integer) As Integer
+        Return CInt(Db.Scalar("SELECT status_id FROM container WHERE container_id = @p0", id))
+    End Function
+
+    Private Sub SetStatus(cl As ContainerList, id As Integer, status As Integer)
+        RowOf(cl.DataGridView1, "container_id", id).Cells("chk").Value = True
+        Pick(cl.ActionMerchantCB, status)
+        cl.Button2.PerformClick()
+        Idle()
+    End Sub
+
+    ''' <summary>
+    ''' ContainerList moves a container one status forward and logs it; going back needs a supervisor
+    ''' (LoginAlphaLevel: refused for a user without alpha, accepted for one with it); jumping ahead
+    ''' is refused (rules of the status workflow).
+    ''' </summary>
+    <Fact>
+    Public Sub ContainerList_StatusMovesOneStepForwardAndBackOnlyWithASupervisor()
+        Dim c = AddContainer(68)
+        Dim cl = SearchContainers()
+        Dim tracked = CLng(Db.Scalar("SELECT COUNT(*) FROM container_status_tracking"))
+        SetStatus(cl, c, 2)
+        Assert.Equal(2, ContainerStatus(c))
+        Assert.Equal(tracked + 1, CLng(Db.Scalar("SELECT COUNT(*) FROM container_status_tracking")))
+
+        SetStatus(cl, c, 4)
+        Assert.Contains("Esa accion no puede ejecutarse", Ui.Messages)
+        Assert.Equal(2, ContainerStatus(c))
+
+        OnDialog(Of LoginAlphaLevel)(Sub(l)
+                                         l.EmailTxt.Text = "compras@test.local" : l.PasswordTxt.Text = "compras"
+                                         l.Button1.PerformClick()
+                                     End Sub)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        SetStatus(cl, c, 1)
+        Assert.Contains("Lo siento muchacho, necesitas ser un alfa", Ui.Messages)
+        Assert.Equal("0", main.AlphaLevelLBL.Text)
+        Assert.Equal(2, ContainerStatus(c))
+
+        OnDialog(Of LoginAlphaLevel)(Sub(l)
+                                         l.EmailTxt.Text = "jefe@test.local" : l.PasswordTxt.Text = "jefe"
+                                         l.Button1.PerformClick()
+                                     End Sub)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        SetStatus(cl, c, 1)
+        Assert.Equal(CStr(Db.Scalar("SELECT user_id FROM `user` WHERE email = 'jefe@test.local'")), main.AlphaLevelLBL.Text)
+        Assert.Equal(1, ContainerStatus(c))
+        Assert.Equal({"LoginAlphaLevel", "LoginAlphaLevel"}, Ui.Seen)
+    End Sub
+
+    ''' <summary>ContainerList opens a container in ContainerForm: edit and save, then a payment (ContainerPayment).</summary>
+    <Fact>
+    Public Sub ContainerList_OpenContainerEditItAndPayIt()
+        Dim c = AddContainer(58)
+        Dim cl = SearchContainers()
+        Dim row = RowOf(cl.DataGridView1, "container_id", c)
+        cl.DataGridView1.CurrentCell = row.Cells("container_id")
+        Dim pdf = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(pdf, "%PDF-1.4 pago")
+        OnDialog(Of ContainerForm)(Sub(cf)
+                                       Assert.Equal("CONT-" & tag & "-58", cf.nameContainerTxt.Text)
+                                       cf.DepartureCityTxt.Text = "Qingdao"
+                                       cf.SaveContainerBtn.PerformClick()
+                                   End Sub)
+        Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        ' Tab "Pagos": "Realizar pago" registers a payment of the container.
+        OnDialog(Of ContainerForm)(Sub(cf)
+                                       cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage3")
+                                       cf.makePaymentBtn.PerformClick()
+                                   End Sub)
+        OnDialog(Of ContainerPayment)(Sub(cp)
+                                          Pick(cp.containerConceptCBX, 2)
+                                          Pick(cp.paymentTypeCBX, 5)
+                                          Pick(cp.bankIdCbx, 1)
+                                          cp.amountUSDtxt.Text = "1500" : cp.exchangeTypeTxt.Text = "18.5"
+                                          cp.rutaFile.Text = pdf
+                                          cp.SavePayBTN.PerformClick()
+                                      End Sub)
+        Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Assert.Contains("Contenedor Actualizado", Ui.Messages)
+        Assert.Equal("Qingdao", CStr(Db.Scalar("SELECT departure_city FROM container WHERE container_id = @p0", c)))
+        Dim pay = Db.Table("SELECT n.amount_usd, n.exchange_type, p.payment_type_id FROM payment_note_purchase p JOIN payment_note n ON n.payment_note_id = p.payment_note_id WHERE p.source = 'CONT' AND p.soource_id = @p0", c)
+        Assert.Equal(1, pay.Rows.Count)
+        Assert.Equal(1500D, CDec(pay.Rows(0)("amount_usd")))
+        Assert.Equal(5, CInt(pay.Rows(0)("payment_type_id")))
+    End Sub
+
 End Class
