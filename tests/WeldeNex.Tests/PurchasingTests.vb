@@ -341,4 +341,85 @@ Public Class PurchasingTests
         Assert.Equal(5, CInt(pay.Rows(0)("payment_type_id")))
     End Sub
 
+    ' ---------- Suppliers, purchase orders, sale orders to buy ----------
+
+    ''' <summary>SupplierListfrm "Nuevo" (SupplierForm) adds a supplier; the list's Desactivar action turns it off.</summary>
+    <Fact>
+    Public Sub SupplierList_NewSupplierThenDeactivateIt()
+        Dim sl = DirectCast(OpenMenu(main.SupplierListfrmMenuItem), SupplierListfrm)
+        OnDialog(Of SupplierForm)(Sub(sf)
+                                      sf.SupplierNameTxt.Text = "Nuevo " & tag
+                                      sf.FiscalNameTxt.Text = "Nuevo " & tag & " SA de CV"
+                                      Pick(sf.SupplierTypeCB, 2)
+                                      sf.ContactEmailTxt.Text = "ventas@nuevo.example"
+                                      sf.Button1.PerformClick()
+                                  End Sub)
+        sl.Button1.PerformClick()
+        Idle()
+        Assert.Contains("Proveedor guardado", Ui.Messages)
+        Dim id = CInt(Db.Scalar("SELECT supplier_id FROM supplier WHERE supplier_name = @p0 AND active = 1 AND supplier_type_id = 2", "Nuevo " & tag))
+        Dim row = RowOf(sl.DataGridView1, "supplier_id", id)
+        Assert.Equal("Nacional", CStr(row.Cells("supplier_type_name").Value))
+
+        ' The same name again is refused.
+        OnDialog(Of SupplierForm)(Sub(sf)
+                                      sf.SupplierNameTxt.Text = "Nuevo " & tag
+                                      sf.Button1.PerformClick()
+                                  End Sub)
+        sl.Button1.PerformClick()
+        Idle()
+        Assert.Contains("Ya existe un proveedor con ese nombre", Ui.Messages)
+
+        row.Cells("chk").Value = True
+        sl.ActionCB.SelectedItem = "Desactivar"
+        sl.Button2.PerformClick()
+        Assert.Equal(0, CInt(Db.Scalar("SELECT active FROM supplier WHERE supplier_id = @p0", id)))
+    End Sub
+
+    ''' <summary>PurchaseOrderList finds the supplier's orders; AplicarPago hands the ticked ones to PurchaseSelectPaymentNote.</summary>
+    <Fact>
+    Public Sub PurchaseOrderList_SearchAndAplicarPagoOpensThePaymentNotes()
+        Dim po = AddPurchaseOrder(AddQuote())
+        Dim pl = DirectCast(OpenMenu(main.PurchaseOrderListMenuItem), PurchaseOrderList)
+        Pick(pl.CBSupplier_id, supplierId)
+        pl.Button3.PerformClick()
+        Dim row = RowOf(pl.DataGridView1, "purchase_order_id", po)
+        Assert.Equal("Abierta", CStr(row.Cells("status_name").Value))
+        row.Cells("chk").Value = True
+        pl.ActionMerchantCB.SelectedItem = "AplicarPago"
+        Dim lines As New List(Of String)
+        OnDialog(Of PurchaseSelectPaymentNote)(Sub(psn)
+                                                   lines.Add(CStr(psn.DataGridView1.Rows(0).Cells(0).Value))
+                                                   lines.Add(psn.SupplierNameTxt.Text)
+                                                   lines.Add(psn.SupplierIDLbl.Text)
+                                               End Sub)
+        pl.Button2.PerformClick()
+        Assert.Equal({CStr(po), "Prov " & tag, CStr(supplierId)}, lines)
+    End Sub
+
+    ''' <summary>
+    ''' PurchaseSaleOrderList "Dropshipping": the dropshipping warehouse picker (joined from the delivery
+    ''' list) hands its warehouse back; the sale line goes to status 8 and its order to that warehouse.
+    ''' </summary>
+    <Fact>
+    Public Sub PurchaseSaleOrderList_DropshippingUsesThePickedWarehouse()
+        Dim so = CInt(Db.Exec("INSERT INTO sale_order_header (reference_order_number, date_add, sale_order_type_id, sale_order_status_id, warehouse_id, customer_id) VALUES (@p0, NOW(), 1, 1, 28, 27)", "REF-" & tag))
+        Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, unit_price_tax_inc) VALUES (@p0, @p1, 1, 1, 100)", so, productId)
+        Dim psl = DirectCast(OpenMenu(main.PurchaseSaleOrderListMenuItem), PurchaseSaleOrderList)
+        psl.SearchTxt.Text = "SKU-" & tag
+        psl.Button3.PerformClick()
+        RowOf(psl.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
+        psl.ActionMerchantCB.SelectedItem = "Dropshipping"
+        OnDialog(Of WarehouseDeliveryOrderListDropshippingWarehouseList)(Sub(p)
+                                                                             Pick(p.WarehouseIdCB, 60)
+                                                                             p.Button1.PerformClick()
+                                                                         End Sub)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        psl.Button1.PerformClick()
+        Assert.Equal(60, psl.warehouse_id)
+        Assert.Contains("Accion Terminada", Ui.Messages)
+        Assert.Equal(60, CInt(Db.Scalar("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @p0", so)))
+        Assert.Equal(8, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
+    End Sub
+
 End Class
