@@ -422,4 +422,46 @@ Public Class PurchasingTests
         Assert.Equal(8, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
     End Sub
 
+    ' ---------- Logs and reports (search) ----------
+
+    ''' <summary>BitacoraCompras, Binacle and PaymentQuoteList find this test's order line / quote by its SKU.</summary>
+    <Fact>
+    Public Sub PurchaseLogs_FindTheOrderLineAndTheQuoteBySku()
+        Dim q = AddQuote()
+        Dim po = AddPurchaseOrder(q)
+        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 20)", AddContainer(68), po, productId)
+
+        Dim bc = DirectCast(OpenMenu(main.BitacoraComprasMenuItem), BitacoraCompras)
+        bc.SearchTxt.Text = "SKU-" & tag
+        bc.Button3.PerformClick()
+        Assert.Equal("Silla " & tag, CStr(RowOf(bc.DataGridView1, "purchase_order_id", po).Cells("product_name").Value))
+
+        Dim bn = DirectCast(OpenMenu(main.BinacleMenuItem), Binacle)
+        bn.SearchTxt.Text = "SKU-" & tag
+        bn.Button3.PerformClick()
+        Assert.Equal("CONT-" & tag & "-68", CStr(RowOf(bn.DataGridView1, "purchase_order_id", po).Cells("container_name").Value))
+
+        Dim pq = DirectCast(OpenMenu(main.PaymentQuoteListMenuItem), PaymentQuoteList)
+        pq.SearchTxt.Text = "SKU-" & tag
+        pq.Button3.PerformClick()
+        Assert.Equal(CStr(po), CStr(RowOf(pq.DataGridView1, "quote_id", q).Cells("purchase_order_id").Value))
+        Assert.Empty(Ui.Messages)
+    End Sub
+
+    ''' <summary>BitacoraPedimentos and ReporteDocumentosPedimentos list a customs declaration paid today.</summary>
+    <Fact>
+    Public Sub CustomsReports_ListTheDeclarationPaidToday()
+        Dim pedimento = "26473" & tag
+        Db.Exec("INSERT INTO pedimentos_ana (clave, fecha_entrada, fecha_pago, pedimento) VALUES ('A1', NOW(), NOW(), @p0)", pedimento)
+        Dim bp = DirectCast(OpenMenu(main.BitacoraPedimentosMenuItem), BitacoraPedimentos)
+        bp.SearchTxt.Text = pedimento
+        bp.Button3.PerformClick()
+        Assert.Equal(pedimento, CStr(bp.DataGridView1.Rows(0).Cells("pedimento").Value))
+        Dim rd = DirectCast(OpenMenu(main.ReporteDocumentosPedimentosMenuItem), ReporteDocumentosPedimentos)
+        rd.SearchTxt.Text = pedimento
+        rd.Button3.PerformClick()
+        Assert.Equal(pedimento, CStr(rd.DataGridView1.Rows(0).Cells("pedimento").Value))
+        Assert.Empty(Ui.Messages)
+    End Sub
+
 End Class
