@@ -65,6 +65,7 @@ Partial Class MDIParent1
         Me.ManufacturaMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MOCreateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MOProductivyTrazaMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MOProductivityFormMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MOBatchReceiptListMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MOConfigureMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MOSalesOrderCreateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -308,7 +309,7 @@ Partial Class MDIParent1
         '
         'ManufacturaMenuItem
         '
-        Me.ManufacturaMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MOCreateMenuItem, Me.MOProductivyTrazaMenuItem, Me.MOBatchReceiptListMenuItem, Me.MOConfigureMenuItem, Me.MOSalesOrderCreateMenuItem, Me.MOWorkCentersCreateMenuItem})
+        Me.ManufacturaMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MOCreateMenuItem, Me.MOProductivyTrazaMenuItem, Me.MOProductivityFormMenuItem, Me.MOBatchReceiptListMenuItem, Me.MOConfigureMenuItem, Me.MOSalesOrderCreateMenuItem, Me.MOWorkCentersCreateMenuItem})
         Me.ManufacturaMenuItem.Name = "ManufacturaMenuItem"
         Me.ManufacturaMenuItem.Text = "Manufactura"
         '
@@ -321,6 +322,11 @@ Partial Class MDIParent1
         '
         Me.MOProductivyTrazaMenuItem.Name = "MOProductivyTrazaMenuItem"
         Me.MOProductivyTrazaMenuItem.Text = "Productividad"
+        '
+        'MOProductivityFormMenuItem
+        '
+        Me.MOProductivityFormMenuItem.Name = "MOProductivityFormMenuItem"
+        Me.MOProductivityFormMenuItem.Text = "Productividad Diaria"
         '
         'MOBatchReceiptListMenuItem
         '
@@ -458,6 +464,7 @@ Partial Class MDIParent1
     Friend WithEvents MOConfigureMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MOSalesOrderCreateMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MOWorkCentersCreateMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MOProductivityFormMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AyudaMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MerchantVersionMenuItem As System.Windows.Forms.ToolStripMenuItem
 

@@ -161,6 +161,10 @@ Public Class MDIParent1
         _OpenChild(MOProductivyTraza)
     End Sub
 
+    Private Sub MOProductivityFormMenuItem_Click(sender As Object, e As EventArgs) Handles MOProductivityFormMenuItem.Click
+        _OpenChild(MOProductivityForm)
+    End Sub
+
     Private Sub MOBatchReceiptListMenuItem_Click(sender As Object, e As EventArgs) Handles MOBatchReceiptListMenuItem.Click
         _OpenChild(MOBatchReceiptList)
     End Sub

@@ -51,7 +51,7 @@ Public Class MOBatchReceiptList
         ' The filter is only added when the code is non-blank after trimming, but the untrimmed
         ' text is what gets sent as the parameter.
         If _ScanCode.Trim() <> "" Then
-            _MySqlCommand.CommandText = _MySqlCommand.CommandText & " AND (p.seller_sku = @seller_sku)"
+            _MySqlCommand.CommandText = _MySqlCommand.CommandText & " AND mrb.batch_id IN (SELECT mbo2.batch_id FROM manufacture_batch_output_plan AS mbo2 INNER JOIN product AS p ON p.product_id = mbo2.product_id WHERE p.seller_sku = @seller_sku)"
             _MySqlCommand.Parameters.AddWithValue("@seller_sku", _ScanCode)
         End If
 
@@ -170,8 +170,8 @@ Public Class MOBatchReceiptList
             If DataGridView1.Columns(e.ColumnIndex).Name = "batch_id" Then
                 Dim clickedColumnValue As Integer = DataGridView1.Rows(e.RowIndex).Cells("batch_id").Value
                 Dim batchName As String = DataGridView1.Rows(e.RowIndex).Cells("name").Value
-                Dim date1 As DateTime = If(IsDBNull(DataGridView1.Rows(e.RowIndex).Cells("estimated_arrival").Value), DateTime.Now, CDate(DataGridView1.Rows(e.RowIndex).Cells("estimated_arrival").Value))
-                Dim date2 As DateTime = If(IsDBNull(DataGridView1.Rows(e.RowIndex).Cells("actual_arrival").Value), DateTime.Now, CDate(DataGridView1.Rows(e.RowIndex).Cells("actual_arrival").Value))
+                Dim date1 As DateTime = If(CStr(DataGridView1.Rows(e.RowIndex).Cells("estimated_arrival").Value) = "", DateTime.Now, DateTime.ParseExact(DataGridView1.Rows(e.RowIndex).Cells("estimated_arrival").Value, "dd/MM/yyyy HH:mm:ss", Nothing))
+                Dim date2 As DateTime = If(CStr(DataGridView1.Rows(e.RowIndex).Cells("actual_arrival").Value) = "", DateTime.Now, DateTime.ParseExact(DataGridView1.Rows(e.RowIndex).Cells("actual_arrival").Value, "dd/MM/yyyy HH:mm:ss", Nothing))
                 ' These values are set on the form before Show is called.
                 Dim EditForm As New MOBatchReceiptEdit
                 EditForm.batch_id = clickedColumnValue

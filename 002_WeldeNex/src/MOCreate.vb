@@ -475,7 +475,7 @@ Public Class MOCreate
         Dim centroTrabajo As String = WorkCenterIDCB.Text
 
         ' Ruta del archivo PDF
-        Dim carpetaDestino As String = "C:\MerchantExportRALVENOR\ordenes_manufactura"
+        Dim carpetaDestino As String = "\MerchantExportRALVENOR\ordenes_manufactura"
         If Not Directory.Exists(carpetaDestino) Then
             Directory.CreateDirectory(carpetaDestino)
         End If
@@ -486,7 +486,7 @@ Public Class MOCreate
 
         ' Generar PDF
         ModelWarehouse._generateBarCode(moid)
-        Dim bcImagePath As String = "C:\MerchantExportRALVENOR\barcodes\bc_" & moid & ".jpg"
+        Dim bcImagePath As String = "\MerchantExportRALVENOR\barcodes\bc_" & moid & ".jpg"
 
         Dim pdfDoc As New PdfEdit.Pdf.PdfDocument()
         Dim page = pdfDoc.AddPage()
@@ -563,7 +563,7 @@ Public Class MOCreate
         ' Mostrar PDF
         If File.Exists(rutaCompleta) Then
             ' Opens the file with whatever program Windows associates with PDF.
-            Process.Start(rutaCompleta)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & rutaCompleta.Replace("\", "/") & """") Else Process.Start(rutaCompleta)
         End If
     End Sub
 

@@ -205,7 +205,7 @@ Public Class MOEdit
             Dim _work_center As String = WorkCenterListCB.Text ' Si el combo box muestra el nombre
 
             ' Crear carpeta si no existe
-            Dim folderPath As String = "C:\MerchantExportRALVENOR\ordenes_manufactura"
+            Dim folderPath As String = "\MerchantExportRALVENOR\ordenes_manufactura"
             If Not IO.Directory.Exists(folderPath) Then
                 IO.Directory.CreateDirectory(folderPath)
             End If
@@ -219,7 +219,7 @@ Public Class MOEdit
             ' Generar código de barras
             ModelWarehouse._generateBarCode(_manufacture_order_id)
             Dim barcodePath As String =
-                "C:\MerchantExportRALVENOR\barcodes\bc_" & _manufacture_order_id & ".jpg"
+                "\MerchantExportRALVENOR\barcodes\bc_" & _manufacture_order_id & ".jpg"
 
             ' Crear documento y página
             Dim Doc As New PdfEdit.Pdf.PdfDocument
@@ -299,7 +299,7 @@ Public Class MOEdit
             Doc.Close()
             If IO.File.Exists(pdfFilePath) Then
                 ' The file opens in whatever application is associated with PDF files.
-                Process.Start(pdfFilePath)
+                If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & pdfFilePath.Replace("\", "/") & """") Else Process.Start(pdfFilePath)
             End If
         End If
 

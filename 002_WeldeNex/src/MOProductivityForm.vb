@@ -12,12 +12,37 @@ Public Class MOProductivityForm
     Property PlannedEnd As String
 
     Private Sub MOProductivityForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Opened from the menu, no caller has set the order: ask for its number (the barcode of the MO sheet).
+        If MOID = 0 Then _LoadOrder(InputBox("Escanee o escriba el número de la Orden de Manufactura", "Productividad Diaria"))
+        Button1.Enabled = MOID > 0
         TxtMOID.Text = MOID.ToString()
         TxtSellerSKU.Text = SellerSKU
         TxtWorkCenter.Text = WorkCenterName
         DtpFechaCaptura.Value = DateTime.Now
 
         TxtProducedQuantity.Select()
+    End Sub
+
+    ''' <summary>Sets the order's properties, as a caller does, from manufacture_order_header.</summary>
+    Private Sub _LoadOrder(moText As String)
+        If Not IsNumeric(moText) Then Exit Sub
+        Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT moh.manufacture_order_id, moh.product_id, p.seller_sku, moh.work_center_id, wc.work_center_name, moh.planned_start, moh.planned_end
+            FROM manufacture_order_header AS moh INNER JOIN product AS p ON p.product_id = moh.product_id
+            LEFT JOIN work_centers AS wc ON wc.work_center_id = moh.work_center_id WHERE moh.manufacture_order_id = @id;")
+        cmd.Parameters.AddWithValue("@id", CInt(moText))
+        Dim ds = ModelMain._GetDataSet(cmd, "ds_mo")
+        If ds.Tables(0).Rows.Count = 0 Then
+            MessageBox.Show("No existe la Orden de Manufactura " & moText & ".", "Productividad Diaria", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
+        Dim r As DataRow = ds.Tables(0).Rows(0)
+        MOID = CInt(r("manufacture_order_id"))
+        ProductID = CInt(r("product_id"))
+        SellerSKU = r("seller_sku").ToString()
+        WorkCenterID = If(IsDBNull(r("work_center_id")), 0, CInt(r("work_center_id")))
+        WorkCenterName = r("work_center_name").ToString()
+        PlannedStart = r("planned_start").ToString()
+        PlannedEnd = r("planned_end").ToString()
     End Sub
 
     ''' <summary>

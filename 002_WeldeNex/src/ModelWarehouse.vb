@@ -116,7 +116,7 @@ Module ModelWarehouse
     End Sub
     'create and save image to disk
     Public Sub _generateBarCode(BarCodeString)
-        Dim path As String = "C:\MerchantExportRALVENOR\barcodes"
+        Dim path As String = "\MerchantExportRALVENOR\barcodes"
         Dim nameForBarCodeImageFile As String = "bc_" & BarCodeString & ".jpg"
 
         'create the directory if it does not exist.
