@@ -256,6 +256,40 @@ Public Class ManufacturingTests
     End Sub
 
     <Fact>
+    Public Sub BatchEditorAddsOrdersAndPlanAndSavesTheHeader()
+        Dim ids = NewProduct()
+        Dim other = NewBatch(NewProduct(), 1, 1)
+        Dim poid = CInt(Db.Scalar("SELECT purchase_order_id FROM manufacture_receipt_purchase_orders WHERE batch_id = @p0", other))
+        Dim batch = CInt(Db.Exec("INSERT INTO manufacture_receipt_batch (batch_code, `name`, created_at, user_id) VALUES ('RB', 'Nuevo lote', NOW(), @p0)", userId))
+        Dim f = CType(OpenMenu(main.MOBatchReceiptListMenuItem), MOBatchReceiptList)
+        f.Button1.PerformClick()
+        Dim row = f.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells("batch_id").Value) = batch).Index
+        Run(f, "DataGridView1_CellDoubleClick", f.DataGridView1, Cell(f.DataGridView1, "batch_id", row))
+        Dim edit = Child(Of MOBatchReceiptEdit)()
+        edit.TxtContFixed.Text = $"({poid})"
+        edit.LstContFixed.SelectedIndex = 0
+        Run(edit, "LstContFixed_KeyDown", edit.LstContFixed, New KeyEventArgs(Keys.Enter))
+        edit.Button2.PerformClick()
+        Assert.Equal(poid, CInt(edit.DataGridView1.Rows(0).Cells("purchase_order_id").Value))
+        edit.TxtSkuFixed.Text = Sku(ids(0))
+        edit.LstSkuFixed.SelectedIndex = 0
+        Run(edit, "LstSkuFixed_KeyDown", edit.LstSkuFixed, New KeyEventArgs(Keys.Enter))
+        edit.TxtExpectedQuantity.Text = "20"
+        edit.Button3.PerformClick()
+        Assert.Equal(ids(0), CInt(edit.DataGridView2.Rows(0).Cells("product_id").Value))
+        Assert.Equal(20L, CLng(Db.Scalar("SELECT SUM(expected_quantity) FROM manufacture_batch_output_plan WHERE batch_id = @p0", batch)))
+        edit.TxtBatchName.Text = "Lote diciembre"
+        edit.TxtNotes.Text = "Contenedor de sillas"
+        edit.Button1.PerformClick()
+        Assert.Equal("Informacion actualizada correctamente.", Ui.Messages.Last())
+        Assert.Equal("Lote diciembre", Db.Scalar("SELECT `name` FROM manufacture_receipt_batch WHERE batch_id = @p0", batch))
+        ' A purchase order already in the batch is refused.
+        edit.Button2.PerformClick()
+        Assert.Equal("Esta orden de compra ya existe en la lista.", Ui.Messages.Last())
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM manufacture_receipt_purchase_orders WHERE batch_id = @p0", batch)))
+    End Sub
+
+    <Fact>
     Public Sub BatchReportComparesPlanAndOrdersAndExportsCsv()
         Dim ids = NewProduct()
         Dim batch = NewBatch(ids, 10, 25)
@@ -270,6 +304,11 @@ Public Class ManufacturingTests
         Assert.Equal(20D, CDec(a.Cells("req_total").Value))
         Assert.Equal(25D, CDec(a.Cells("total_po").Value))
         Assert.Equal(5D, CDec(a.Cells("diferencia").Value))
+        ' A purchase order column takes the confirmed quantity received.
+        Dim poCol = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Name.StartsWith("po_"))
+        a.Cells(poCol.Index).Value = 24
+        Run(report, "DataGridView1_CellEndEdit", grid, New DataGridViewCellEventArgs(poCol.Index, a.Index))
+        Assert.Equal(24, CInt(Db.Scalar("SELECT quantity_rec FROM purchase_order_detail WHERE product_id = @p0 AND purchase_order_id = @p1", ids(1), poCol.Name.Split("_"c)(2))))
         Dim csv = Path.Combine(Path.GetTempPath(), "reporte-" & ids(0) & ".csv")
         SaveAs(csv)
         report.Button1.PerformClick()
