@@ -1,9 +1,10 @@
 ' Stand-in for the Windows font access of PDFsharp 1.x GDI (the "PdfEdit" build): the served PDFsharp 1.50.4000-beta3b
 ' reads font bytes through user32/gdi32 (GetDC, GetFontData), which Mono on Linux lacks. This resolver asks fontconfig
-' (fc-match) for the file of a family/style and hands PDFsharp its bytes. Register() does nothing on Windows.
+' (fc-match) for the file of a family/style, else looks in /usr/share/fonts, and hands PDFsharp its bytes. Register() does nothing on Windows.
 Imports System.Collections.Generic
 Imports System.Diagnostics
 Imports System.IO
+Imports System.Linq
 Imports Microsoft.VisualBasic
 Imports PdfSharp.Fonts
 
@@ -23,7 +24,7 @@ Public Class PdfEditFontResolver
 
     Public Function ResolveTypeface(familyName As String, isBold As Boolean, isItalic As Boolean) As FontResolverInfo Implements IFontResolver.ResolveTypeface
         Dim pattern = familyName & ":style=" & If(isBold, "Bold", "") & If(isItalic, If(isBold, " Italic", "Italic"), If(isBold, "", "Regular"))
-        Dim file = FcMatch(pattern)
+        Dim file = If(FcMatch(pattern), ScanFonts(familyName, isBold, isItalic))
         If file Is Nothing Then Return Nothing
         Dim styleName = Path.GetFileNameWithoutExtension(file).ToLowerInvariant()
         Dim simBold = isBold AndAlso Not styleName.Contains("bold")
@@ -40,6 +41,25 @@ Public Class PdfEditFontResolver
         SyncLock _files
             Return File.ReadAllBytes(_files(faceName))
         End SyncLock
+    End Function
+
+    ' Without fontconfig's fc-match: a TrueType file under /usr/share/fonts named after the family, else DejaVu Sans or
+    ' Liberation Sans, in the wanted style when there is one.
+    Private Shared Function ScanFonts(familyName As String, isBold As Boolean, isItalic As Boolean) As String
+        If Not Directory.Exists("/usr/share/fonts") Then Return Nothing
+        Dim files = Directory.GetFiles("/usr/share/fonts", "*.ttf", SearchOption.AllDirectories)
+        For Each family In {familyName.Replace(" ", ""), "DejaVuSans", "LiberationSans"}
+            Dim candidates = files.Where(Function(f) Path.GetFileNameWithoutExtension(f).StartsWith(family, StringComparison.OrdinalIgnoreCase)).ToList()
+            If candidates.Count = 0 Then Continue For
+            Dim style = Function(f As String)
+                            Dim n = Path.GetFileNameWithoutExtension(f).Substring(family.Length).ToLowerInvariant()
+                            If n.Contains("condensed") OrElse n.Contains("mono") OrElse n.Contains("light") Then Return 9
+                            Dim b = n.Contains("bold"), i = n.Contains("italic") OrElse n.Contains("oblique")
+                            Return If(b = isBold, 0, 2) + If(i = isItalic, 0, 1)
+                        End Function
+            Return candidates.OrderBy(style).ThenBy(Function(f) f.Length).First()
+        Next
+        Return Nothing
     End Function
 
     Private Shared Function FcMatch(pattern As String) As String
