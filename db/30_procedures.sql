@@ -92,9 +92,9 @@ BEGIN
    ORDER BY (IFNULL(d.quantity_rec, 0) >= d.quantity), d.purchase_order_detail_id LIMIT 1;
   IF v_detail_id IS NOT NULL THEN
     UPDATE purchase_order_detail
-       SET quantity_rec = IFNULL(quantity_rec, 0) + p_quantity_rec, reception_date = NOW(),
-           pedimento = IFNULL(p_pedimento, pedimento),
-           purchase_order_status_id = IF(IFNULL(quantity_rec, 0) + p_quantity_rec >= quantity, 2, 3)
+       SET purchase_order_status_id = IF(IFNULL(quantity_rec, 0) + p_quantity_rec >= quantity, 2, 3),
+           quantity_rec = IFNULL(quantity_rec, 0) + p_quantity_rec, reception_date = NOW(),
+           pedimento = IFNULL(p_pedimento, pedimento)
      WHERE purchase_order_detail_id = v_detail_id;
   END IF;
   IF NOT EXISTS (SELECT 1 FROM purchase_order_detail WHERE purchase_order_id = p_purchase_order_id
