@@ -219,8 +219,10 @@ LEFT JOIN return_status AS rs ON rs.id = r.current_status
 LEFT JOIN mu_v_locationinfo AS li ON li.location_id = r.location_id
 LEFT JOIN `user` AS u ON u.user_id = r.user_id;
 
+-- Packages received at the returns desk (ModelWarehouse): status 1 received, 2 a return is registered for it.
 CREATE VIEW mu_v_return_package_reception AS
-SELECT rp.tracking_number, rp.carrier_name, rp.reception_status, rp.reception_status AS status_name, rp.user_id,
+SELECT rp.tracking_number, rp.carrier_name, rp.reception_status,
+       CASE rp.reception_status WHEN 1 THEN 'Recibido' WHEN 2 THEN 'Devolucion registrada' ELSE 'Sin estatus' END AS status_name, rp.user_id,
        u.user_fullname, rp.date_created
 FROM return_package_reception AS rp
 LEFT JOIN `user` AS u ON u.user_id = rp.user_id;

@@ -66,7 +66,7 @@ INSERT INTO warranty_type (warranty_type_id, warranty_name) VALUES (1,'Cambio'),
 INSERT INTO channel (channel_id, channel_name) VALUES
  (1,'Mercado Libre'),(2,'Linio'),(3,'Amazon'),(4,'Walmart'),(5,'Liverpool'),(6,'Claroshop'),(7,'Sears'),(8,'Shopee'),(9,'Directo');
 INSERT INTO carrier (carrier_id, carrier_name) VALUES
- (1,'FedEx'),(2,'DHL'),(3,'Estafeta'),(4,'Mercado Envios'),(5,'99 Minutos'),(6,'Redpack'),(7,'Paquetexpress');
+ (1,'Fedex'),(2,'Mercado Envios'),(3,'99 Minutos'),(4,'ESTAFETA'),(5,'DHL'),(6,'Redpack'),(7,'Paquetexpress'),(8,'UPS'),(9,'Otro');
 INSERT INTO sale_order_folio (carrier_id, estatus, folio) VALUES (6,1,'RP0000001'),(6,1,'RP0000002'),(6,1,'RP0000003');
 INSERT INTO status_code (carrier_id, status_code, status_code_name) VALUES
  (1,'PU','Recolectado'),(1,'IT','En transito'),(1,'DL','Entregado'),(6,'1','En transito'),(6,'2','Entregado');
