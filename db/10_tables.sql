@@ -12,7 +12,8 @@ CREATE TABLE m_configuration (`name` VARCHAR(191) PRIMARY KEY, `value` TEXT, dat
 -- Tables below: columns the SQL and the by-name reads use (schema-inventory section 8), plus the tables the
 -- transfer, pay-note, accounts-payable and return modules write (transfer_detail, paynote_detail, paynote_status_tracking,
 -- accounts_payable), the columns the views draw on (supplier contact data and type, sale_order_header.warehouse_id,
--- sale_order_detail.combination) and those the sale order module writes (num_contenedor, freight/insurance cost, zoho ids).
+-- sale_order_detail.combination), those the sale order module writes (num_contenedor, freight/insurance cost, zoho ids)
+-- and warehouse.state (read by the library's Liverpool and Redpack shipments).
 CREATE TABLE `accounts_payable` (
   `ap_id` INT NOT NULL AUTO_INCREMENT,
   `invoice_nbr` VARCHAR(255),
@@ -1306,6 +1307,7 @@ CREATE TABLE `warehouse` (
   `warehouse_type_id` INT,
   `zipcode` VARCHAR(16),
   `zipcode_2` VARCHAR(16),
+  `state` VARCHAR(255),
   PRIMARY KEY (`warehouse_id`)
 );
 CREATE TABLE `warehouse_type` (

@@ -134,6 +134,8 @@ INSERT INTO m_statecode (state_2, state_name) VALUES
  ('JA','Jalisco'),('MX','Estado de Mexico'),('MI','Michoacan'),('MO','Morelos'),('NA','Nayarit'),('NL','Nuevo Leon'),('OA','Oaxaca'),
  ('PU','Puebla'),('QT','Queretaro'),('QR','Quintana Roo'),('SL','San Luis Potosi'),('SI','Sinaloa'),('SO','Sonora'),('TB','Tabasco'),
  ('TM','Tamaulipas'),('TL','Tlaxcala'),('VE','Veracruz'),('YU','Yucatan'),('ZA','Zacatecas');
+UPDATE warehouse AS w JOIN m_statecode AS s ON s.state_2 = w.state_2 SET w.state = s.state_name;
+
 INSERT INTO zipcode_state (state, zipcode) VALUES
  ('Ciudad de Mexico','06000'),('Ciudad de Mexico','02300'),('Estado de Mexico','54800'),('Estado de Mexico','50071'),('Jalisco','44100'),('Nuevo Leon','64000');
 
