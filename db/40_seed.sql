@@ -122,8 +122,10 @@ INSERT INTO accounts_payable_status (accounts_payable_status_id, accounts_payabl
 
 INSERT INTO return_reason (id, reason_name) VALUES
  (1,'No lo quiere'),(2,'Defectuoso'),(3,'Producto equivocado'),(4,'Paquete no entregado'),(5,'Garantia');
-INSERT INTO return_status (id, return_status_name) VALUES (1,'Registrada'),(2,'Recibida'),(3,'Ingresada a inventario'),(4,'Cerrada');
-INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto');
+INSERT INTO return_status (id, return_status_name) VALUES
+ (1,'Registrada'),(2,'Recibida'),(3,'Devuelta a proveedor'),(4,'Reacondicionamiento'),(5,'Ingresada a inventario');
+INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES
+ (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto'),(5,'Reparable'),(6,'Para destruccion'),(7,'Posventa');
 
 INSERT INTO product_mkp_status (mkp, status_name) VALUES
  ('MLM','active'),('MLM','paused'),('MLM','closed'),('LINIO','active'),('LINIO','inactive');
