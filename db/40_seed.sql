@@ -6,7 +6,8 @@ INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES
 
 -- 28 = main warehouse (picking, shipping origin), 11/33/43 = fiscal stock columns (ALMEX, CTI, ALMEX2),
 -- 53 = Toluca plant (manufacturing), 1 and 3 = own warehouses counted in stock_move.balance, 60 = dropshipping
--- supplier, 90 = customers (the locations stock leaves to; 460 = destruction for sale orders of type 7).
+-- supplier, 90 = outside parties: 18 customers (where sales leave to and returns come from), 19 suppliers (where
+-- purchase receptions come from), 460 destruction (sale orders of type 7) and one location per customer name.
 INSERT INTO warehouse (warehouse_id, active, address_1, address_2, city, company, contact_email, contact_name, contact_phone,
   country, reference, state_2, statecode, warehouse_name, warehouse_type_id, zipcode, zipcode_2) VALUES
  (1,1,'Av. Central 100','Col. Centro','Ciudad de Mexico','WeldeNex','almacen@weldenex.local','Almacen General','5550000001','MX','GENERAL','DF','CDMX','Almacen General',1,'06000','06000'),
@@ -34,6 +35,8 @@ INSERT INTO location (location_id, active, barcode, is_return, is_scrap, locatio
  (433,1,'LOC0433',0,0,'A-01-01',1,'A',28,'1','1','1'),
  (434,1,'LOC0434',0,0,'A-01-01',1,'A',3,'1','1','1'),
  (435,1,'LOC0435',1,0,'DEVOLUCIONES',2,'D',1,'0','0','0'),
+ (18,1,'LOC0018',0,0,'CLIENTES',7,'Z',90,'0','0','0'),
+ (19,1,'LOC0019',0,0,'PROVEEDORES',7,'Z',90,'0','0','0'),
  (460,1,'LOC0460',0,0,'DESTRUCCION',7,'Z',90,'0','0','0'),
  (461,1,'LOC0461',0,0,'MX-Lormelix',7,'Z',90,'0','0','0'),
  (462,1,'LOC0462',0,0,'Linio Mexico',7,'Z',90,'0','0','0'),
