@@ -32,6 +32,8 @@ Public Class ManufacturingTests
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseProgram()
         File.Delete(viewerLog)
+        ' The hourly cost is global (the newest in force applies to every order): leave none behind.
+        Db.Exec("DELETE FROM manufacture_global_costs WHERE user_id = @p0", userId)
     End Sub
 
     ''' <summary>Where the screens write an order's sheet (\MerchantExportRALVENOR\… under MONO_IOMAP=all).</summary>
