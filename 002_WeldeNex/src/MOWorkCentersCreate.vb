@@ -65,7 +65,8 @@ Public Class MOWorkCentersCreate
                               `capacity`, 
                               `is_active`, 
                               `warehouse_id`, 
-                              `date_created`
+                              `date_created`,
+                              `user_id`
                             ) VALUES 
                             (
                               @work_center_name,        -- work_center_name
@@ -74,7 +75,8 @@ Public Class MOWorkCentersCreate
                               @capacity,      -- capacity (3 personas en paralelo, por ejemplo)
                               @is_active,                 -- is_active (1 = activo)
                               @warehouse_id,              -- warehouse_id (referencia al almacén)
-                              NOW()                              -- date_created
+                              NOW(),                             -- date_created
+                              @user_id
                             );"
         cmd.Parameters.AddWithValue("@work_center_name", work_center_name)
         cmd.Parameters.AddWithValue("@code", code)
@@ -82,6 +84,7 @@ Public Class MOWorkCentersCreate
         cmd.Parameters.AddWithValue("@capacity", capacity)
         cmd.Parameters.AddWithValue("@is_active", is_active)
         cmd.Parameters.AddWithValue("@warehouse_id", warehouse_id)
+        cmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
 
         ' On failure the form stays open with the entered data, so the user can retry.
         If _InsertUpdateData(cmd) Then

@@ -125,10 +125,14 @@ Public Class ManufacturingTests
         f.WorkCenterCapacityTxt.Text = "3"
         f.Button1.PerformClick()
         Assert.True(f.IsDisposed)
-        Dim wc = Db.Table("SELECT code, capacity, is_active, warehouse_id FROM work_centers WHERE work_center_name = @p0", "Corte " & userId)
+        Dim wc = Db.Table("SELECT work_center_id, code, capacity, is_active, warehouse_id, user_id FROM work_centers WHERE work_center_name = @p0", "Corte " & userId)
         Assert.Equal(1, wc.Rows.Count)
         Assert.Equal("Planta Toluca/Corte " & userId, wc.Rows(0)("code"))
         Assert.Equal(53, CInt(wc.Rows(0)("warehouse_id")))
+        Assert.Equal(userId, CInt(wc.Rows(0)("user_id")))
+        ' The new centre is offered when an order is made.
+        Dim mo = CType(OpenMenu(main.MOCreateMenuItem), MOCreate)
+        Assert.Contains(CInt(wc.Rows(0)("work_center_id")), CType(mo.WorkCenterIDCB.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("work_center_id"))))
     End Sub
 
     <Fact>
