@@ -644,7 +644,7 @@ namespace MerchantBLLWPF.Modelos
                 // instead of being copied page by page.
                 if (string.Compare(carrier, "Estafeta", StringComparison.CurrentCultureIgnoreCase) == 0)
                 {
-                    Document document = new Document(PageSize.LETTER);
+                    Document document = new Document(PageSize.Letter);
                     PdfCopy pdf = new PdfCopy(document, stream);
                     document.Open();
 
@@ -668,7 +668,7 @@ namespace MerchantBLLWPF.Modelos
 
                             item.Write(memoryStream, MagickFormat.Pdf);
 
-                            pdf.AddDocument(new PdfReader(memoryStream.GetBuffer()));
+                            { PdfReader pagina = new PdfReader(memoryStream.GetBuffer()); for (int n = 1; n <= pagina.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(pagina, n)); }
                         }
                     }
                     document.Close();
@@ -685,7 +685,7 @@ namespace MerchantBLLWPF.Modelos
                         // Other carriers' pages are copied unchanged. Every entry in archivos must
                         // be a base64 PDF, or the exception propagates to the caller.
                         PdfReader reader = new PdfReader(Convert.FromBase64String(bases));
-                        pdf.AddDocument(reader);
+                        for (int n = 1; n <= reader.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(reader, n));
                         reader.Close();
                     }
 
@@ -895,7 +895,7 @@ namespace MerchantBLLWPF.Modelos
                 // The label is rasterized at 300 dpi in monochrome and rebuilt as image-only
                 // pages. Failure returns the string "0" instead of base64.
                 MemoryStream stream = new MemoryStream();
-                Document document = new Document(PageSize.LETTER);
+                Document document = new Document(PageSize.Letter);
                 PdfCopy pdf = new PdfCopy(document, stream);
                 document.Open();
 
@@ -914,7 +914,7 @@ namespace MerchantBLLWPF.Modelos
                     MemoryStream memoryStream = new MemoryStream();
                     item.Write(memoryStream, MagickFormat.Pdf);
 
-                    pdf.AddDocument(new PdfReader(memoryStream.GetBuffer()));
+                    { PdfReader pagina = new PdfReader(memoryStream.GetBuffer()); for (int n = 1; n <= pagina.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(pagina, n)); }
                 }
 
                 document.Close();
@@ -959,11 +959,11 @@ namespace MerchantBLLWPF.Modelos
                     int width = 100;
                     int heigth = 100;
 
-                    item.Resize(width, heigth);
+                    item.Resize((uint)width, (uint)heigth);
                     item.Write(memoryStream, MagickFormat.Pdf);
 
 
-                    pdf.AddDocument(new PdfReader(memoryStream.GetBuffer()));
+                    { PdfReader pagina = new PdfReader(memoryStream.GetBuffer()); for (int n = 1; n <= pagina.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(pagina, n)); }
                 }
 
                 document.Close();
@@ -1036,7 +1036,7 @@ namespace MerchantBLLWPF.Modelos
 
                     // The logo is placed on every page at (50, 50) with no scaling, over the
                     // existing content.
-                    var rappi_image = iTextSharp.text.Image.GetInstance(Properties.Resources.Rappi_Transparente, System.Drawing.Imaging.ImageFormat.Png);
+                    var rappi_image = iTextSharp.text.Image.GetInstance(Properties.Resources.ToBytes(Properties.Resources.Rappi_Transparente, System.Drawing.Imaging.ImageFormat.Png));
 
                     rappi_image.SetAbsolutePosition(50, 50);
                     copy.AddImage(rappi_image, false);

@@ -110,7 +110,7 @@ namespace MerchantBLLWPF.Modelos
 		public string shipNodeType { get; set; }
 	}
 
-	public class OrderLine
+	public class OrderLineWalmart
 	{
 		/// <summary>
 		/// Line numbers are strings and must be compared as text or parsed;
@@ -176,7 +176,7 @@ namespace MerchantBLLWPF.Modelos
 	/// <summary>
 	/// A missing shipments key leaves the list null, not empty, so check before iterating.
 	/// </summary>
-	public class Order
+	public class OrderWalmart
 	{
 		public string purchaseOrderId { get; set; }
 		public string customerOrderId { get; set; }
@@ -186,7 +186,7 @@ namespace MerchantBLLWPF.Modelos
 		public BillingInfoWalmart billingInfo { get; set; }
 		public string totalLines { get; set; }
 		public string totalQuantity { get; set; }
-		public List<OrderLine> orderLines { get; set; }
+		public List<OrderLineWalmart> orderLines { get; set; }
 		public List<Shipment> shipments { get; set; }
 		public OrderTotal orderTotal { get; set; }
 		public string rfc { get; set; }
@@ -201,6 +201,6 @@ namespace MerchantBLLWPF.Modelos
 		/// The key is "order" but holds a list; an empty page yields an empty list and a missing
 		/// key yields null.
 		/// </summary>
-		public List<Order> order { get; set; }
+		public List<OrderWalmart> order { get; set; }
 	}
 }

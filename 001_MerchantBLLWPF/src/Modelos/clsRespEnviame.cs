@@ -7,7 +7,7 @@ namespace MerchantBLLWPF.Modelos
     /// phone and email are typed object so any JSON type, including null, deserializes without
     /// error.
     /// </summary>
-    public class Customer
+    public class CustomerEnviame
     {
         public string full_name { get; set; }
         public object phone { get; set; }
@@ -25,7 +25,7 @@ namespace MerchantBLLWPF.Modelos
         public string imported_id { get; set; }
         public string tracking_number { get; set; }
         public Status status { get; set; }
-        public Customer customer { get; set; }
+        public CustomerEnviame customer { get; set; }
         public ShippingAddress shipping_address { get; set; }
         public string country { get; set; }
         public string carrier { get; set; }

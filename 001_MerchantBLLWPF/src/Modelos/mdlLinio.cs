@@ -65,7 +65,7 @@ namespace MerchantBLLWPF.Modelos
                     HexString.Append(aux.ToString("x2"));
 
                 var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
-                var request = new RestRequest("", Method.GET, DataFormat.Json);
+                var request = new RestRequest("", Method.GET, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsPedidoLinio result = JsonConvert.DeserializeObject<clsPedidoLinio>(response.Content);
 
@@ -115,7 +115,7 @@ namespace MerchantBLLWPF.Modelos
                     HexString.Append(aux.ToString("x2"));
 
                 var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
-                var request = new RestRequest("", Method.POST, DataFormat.Json);
+                var request = new RestRequest("", Method.POST, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioSetStatusToReadyToShip result = JsonConvert.DeserializeObject<clsLinioSetStatusToReadyToShip>(response.Content);
 
@@ -160,7 +160,7 @@ namespace MerchantBLLWPF.Modelos
                     HexString.Append(aux.ToString("x2"));
 
                 var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
-                var request = new RestRequest("", Method.POST, DataFormat.Json);
+                var request = new RestRequest("", Method.POST, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioSetStatusToPackedByMarketplace result = JsonConvert.DeserializeObject<clsLinioSetStatusToPackedByMarketplace>(response.Content);
 
@@ -205,7 +205,7 @@ namespace MerchantBLLWPF.Modelos
                     HexString.Append(aux.ToString("x2"));
 
                 var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
-                var request = new RestRequest("", Method.GET, DataFormat.Json);
+                var request = new RestRequest("", Method.GET, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioGetDocument result = JsonConvert.DeserializeObject<clsLinioGetDocument>(response.Content);
 

@@ -1196,12 +1196,12 @@ namespace MerchantBLLWPF.Modelos
                 Rectangle pageSize = reader.GetPageSize(pageIndex);
                 float xAnchoSalida = pageSize.Width;
                 float xAlturaSalida = pageSize.Height;
-                Image watermarkImage = Image.GetInstance(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png);
+                Image watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png));
                 watermarkImage.SetAbsolutePosition(50, 500);
                 overContent.AddImage(watermarkImage, false);
 
 
-                watermarkImage = Image.GetInstance(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png);
+                watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png));
                 watermarkImage.SetAbsolutePosition(50, 50);
                 overContent.AddImage(watermarkImage, false);
             }
@@ -1270,9 +1270,9 @@ namespace MerchantBLLWPF.Modelos
                 Rectangle pageSize = reader.GetPageSize(pageIndex);
                 float xAnchoSalida = pageSize.Width;
                 float xAlturaSalida = pageSize.Height;
-                Image watermarkImage = Image.GetInstance(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png);
+                Image watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png));
 
-                watermarkImage = Image.GetInstance(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png);
+                watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png));
                 watermarkImage.SetAbsolutePosition(50, 50);
                 overContent.AddImage(watermarkImage, false);
             }
@@ -1339,9 +1339,9 @@ namespace MerchantBLLWPF.Modelos
                 Rectangle pageSize = reader.GetPageSize(pageIndex);
                 float xAnchoSalida = pageSize.Width;
                 float xAlturaSalida = pageSize.Height;
-                Image watermarkImage = Image.GetInstance(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png);
+                Image watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Fedex, System.Drawing.Imaging.ImageFormat.Png));
 
-                watermarkImage = Image.GetInstance(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png);
+                watermarkImage = Image.GetInstance(Properties.Resources.ToBytes(Resources.Liverpool_250, System.Drawing.Imaging.ImageFormat.Png));
                 watermarkImage.SetAbsolutePosition(50, 50);
                 overContent.AddImage(watermarkImage, false);
             }
@@ -1445,7 +1445,7 @@ namespace MerchantBLLWPF.Modelos
 
                 //Variables de Salida
 
-                Rectangle psSalida = iTextSharp.text.PageSize.LETTER;
+                Rectangle psSalida = iTextSharp.text.PageSize.Letter;
                 float xAlturaSalida = psSalida.Height;
                 float xAnchoSalida = psSalida.Width;
 

@@ -2,7 +2,6 @@ using iTextSharp.text;
 using iTextSharp.text.pdf;
 using iTextSharp.text.pdf.parser;
 using ImageMagick;
-using MerchantBLLWPF.wsLinio;
 using Newtonsoft.Json;
 using RestSharp;
 using System;
@@ -1009,7 +1008,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                             {
                                 // Rotates 90 degrees and shifts by the band height so the rotated
                                 // band lands inside the band-sized page.
-                                content.ConcatCTM(0f, 1f, -1f, 0f, band.Height, 0f);
+                                content.ConcatCtm(0f, 1f, -1f, 0f, band.Height, 0f);
 
                                 // Ahora dibujamos alineando la banda en (0,0)
                                 content.AddTemplate(imported, 1f, 0f, 0f, 1f, -band.Left, -band.Bottom);
@@ -1401,10 +1400,10 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 {
                     // At 300 dpi, 21.59 cm is 2550 px. 13.5 cm becomes 1594 px and 16 cm becomes
                     // 1889 px. Crop starts at the top-left corner.
-                    images[i].Crop(CmADPI(21.59), (i < images.Count - 1) ? CmADPI(13.5) : CmADPI(16));
+                    images[i].Crop((uint)CmADPI(21.59), (uint)((i < images.Count - 1) ? CmADPI(13.5) : CmADPI(16)));
                     // RePage clears the virtual canvas offset left by Crop so the PDF page matches
                     // the cropped size.
-                    images[i].RePage();
+                    images[i].ResetPage();
                 }
 
                 string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";

@@ -6,39 +6,8 @@ namespace MerchantBLLWPF.wsRedPack {
     
     
     /// <remarks/>
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.3761.0")]
-    [System.Diagnostics.DebuggerStepThroughAttribute()]
-    [System.ComponentModel.DesignerCategoryAttribute("code")]
-    [System.Web.Services.WebServiceBindingAttribute(Name="RedpackWSSoap11Binding", Namespace="http://ws.redpack.com")]
     public partial class RedpackWS : System.Web.Services.Protocols.SoapHttpClientProtocol {
         
-        private System.Threading.SendOrPostCallback documentacionInterUOperationCompleted;
-        
-        private System.Threading.SendOrPostCallback circuitoAgregaEmbarqueRecepcionOperationCompleted;
-        
-        private System.Threading.SendOrPostCallback verificacionCircuitosOperationCompleted;
-        
-        private System.Threading.SendOrPostCallback obtieneSucursalesOperationCompleted;
-
-        private System.Threading.SendOrPostCallback recuperaPasswordRBOperationCompleted;
-
-        private System.Threading.SendOrPostCallback predocumentacionOperationCompleted;
-
-        private System.Threading.SendOrPostCallback rastreoPorReferenciaOperationCompleted;
-
-        private System.Threading.SendOrPostCallback buscaMatchCICGuiaUSPSOperationCompleted;
-
-        private System.Threading.SendOrPostCallback obtenerPruebaDeEntregaOperationCompleted;
-
-        private System.Threading.SendOrPostCallback BuscaGuiaInterManifiestoIneOperationCompleted;
-
-        private System.Threading.SendOrPostCallback guardaManifiestoINEOperationCompleted;
-
-        private System.Threading.SendOrPostCallback solicitaGtxOperationCompleted;
-
-        private System.Threading.SendOrPostCallback buscaGuiaInterRpkOperationCompleted;
-
-        private System.Threading.SendOrPostCallback centrosDistribucionOperationCompleted;
 
         /// <remarks/>
         [System.Web.Services.Protocols.SoapDocumentMethodAttribute("urn:documentacionInterU", RequestNamespace="http://ws.redpack.com", ResponseNamespace="http://ws.redpack.com", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]

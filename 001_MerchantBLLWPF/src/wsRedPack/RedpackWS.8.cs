@@ -641,5 +641,42 @@ namespace MerchantBLLWPF.wsRedPack {
         public void pesoCircuitoAsync(string PIN, int idUsuario, bool idUsuarioSpecified, Guia[] guias) {
             this.pesoCircuitoAsync(PIN, idUsuario, idUsuarioSpecified, guias, null);
         }
+        
+        /// <remarks/>
+        public void pesoCircuitoAsync(string PIN, int idUsuario, bool idUsuarioSpecified, Guia[] guias, object userState) {
+            if ((this.pesoCircuitoOperationCompleted == null)) {
+                this.pesoCircuitoOperationCompleted = new System.Threading.SendOrPostCallback(this.OnpesoCircuitoOperationCompleted);
+            }
+            this.InvokeAsync("pesoCircuito", new object[] {
+                        PIN,
+                        idUsuario,
+                        idUsuarioSpecified,
+                        guias}, this.pesoCircuitoOperationCompleted, userState);
+        }
+        
+        private void OnpesoCircuitoOperationCompleted(object arg) {
+            if ((this.pesoCircuitoCompleted != null)) {
+                System.Web.Services.Protocols.InvokeCompletedEventArgs invokeArgs = ((System.Web.Services.Protocols.InvokeCompletedEventArgs)(arg));
+                this.pesoCircuitoCompleted(this, new pesoCircuitoCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState));
+            }
+        }
+        
+        /// <remarks/>
+        public new void CancelAsync(object userState) {
+            base.CancelAsync(userState);
+        }
+        
+        private bool IsLocalFileSystemWebService(string url) {
+            if (((url == null) 
+                        || (url == string.Empty))) {
+                return false;
+            }
+            System.Uri wsUri = new System.Uri(url);
+            if (((wsUri.Port >= 1024) 
+                        && (string.Compare(wsUri.Host, "localHost", System.StringComparison.OrdinalIgnoreCase) == 0))) {
+                return true;
+            }
+            return false;
+        }
     }
 }
