@@ -23,7 +23,7 @@ namespace MerchantBLLWPF.Modelos
 
                 // Url del Metodo SaleOrderPDV
 
-                var response = client.PostAsync("https://pdv.example/modules/PDV/api_pdv/pdv/sales/", new StringContent(pedido, Encoding.UTF8, "application/x-www-form-urlencoded")).Result;
+                var response = client.PostAsync(Properties.Settings.Default.AutoFacturaUrl, new StringContent(pedido, Encoding.UTF8, "application/x-www-form-urlencoded")).Result;
 
                 // The body is deserialized without checking the HTTP status; a non-JSON body
                 // throws and is reported through msg.

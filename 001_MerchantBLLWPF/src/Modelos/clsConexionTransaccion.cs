@@ -35,7 +35,7 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                StreamWriter streamWriter = File.CreateText(Path.Combine("C:\\MerchantExportCOL", "errorlog_InsertUpdateData_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                StreamWriter streamWriter = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_InsertUpdateData_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                 streamWriter.WriteLine("Title: " + ex.Source);
                 streamWriter.WriteLine("Message: " + ex.Message);
                 streamWriter.WriteLine("StackTrace: " + ex.StackTrace);
@@ -62,7 +62,7 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                StreamWriter streamWriter = File.CreateText(Path.Combine("C:\\MerchantExportCOL", "errorlog_GetDataTable_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                StreamWriter streamWriter = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_GetDataTable_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                 streamWriter.WriteLine("Title: " + ex.Source);
                 streamWriter.WriteLine("Message: " + ex.Message);
                 streamWriter.WriteLine("StackTrace: " + ex.StackTrace);

@@ -817,7 +817,7 @@ namespace MerchantBLLWPF.Modelos
 
                 // This is a REST/JSON call, separate from the SOAP services above. It sends no
                 // explicit credential and uses RestSharp's default timeout.
-                var client = new RestClient("https://ws.fedex.com/LAC/ServicesAPI/mx/cartaporte/customers");
+                var client = new RestClient(Properties.Settings.Default.FedexCartaPorteUrl);
                 var request = new RestRequest("", Method.POST, DataFormat.Json);
 
                 request.AddHeader("cache-control", "no-cache");
@@ -989,7 +989,7 @@ namespace MerchantBLLWPF.Modelos
                 atributos.CustomerCartaPorteFdx = _carta;
 
 
-                var client = new RestClient("https://ws.fedex.com/LAC/ServicesAPI/mx/cartaporte/customers");
+                var client = new RestClient(Properties.Settings.Default.FedexCartaPorteUrl);
                 var request = new RestRequest("", Method.POST, DataFormat.Json);
 
                 request.AddHeader("cache-control", "no-cache");

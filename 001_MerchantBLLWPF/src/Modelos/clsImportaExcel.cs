@@ -214,7 +214,7 @@ namespace MerchantBLLWPF.Modelos
                         // One log file is created per failing row, named by month, day, minute and
                         // second; two failures within the same second share a name and the later
                         // write replaces the earlier one.
-                        StreamWriter sw = File.CreateText(Path.Combine("C:\\MerchantExportCOL", "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                        StreamWriter sw = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                         sw.WriteLine(DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") + " SO: " + salordid + " " + ex.Message);
                         sw.WriteLine("================================================");
                         sw.Close();

@@ -21,7 +21,7 @@ namespace MerchantBLLWPF.Modelos
             int quantity, string carrier_name, int customer_id, string reference_order_number)
         {
 
-            string filePath_nuevo = @"C:\MerchantExportCOL\guias";
+            string filePath_nuevo = Properties.Settings.Default.ExportRoot + @"\guias";
 
             string FileName = sale_order_id + ".pdf";
 
@@ -323,7 +323,7 @@ namespace MerchantBLLWPF.Modelos
             int quantity, string carrier_name, int customer_id, string reference_order_number)
         {
             int cuenta = 0;
-            string filePath_nuevo = @"C:\MerchantExportCOL\guias";
+            string filePath_nuevo = Properties.Settings.Default.ExportRoot + @"\guias";
             string FileName = "";
             // The input may hold several base64 ZPL labels joined by '|'. A count of 1 means a
             // single label with no separator.
@@ -855,7 +855,7 @@ namespace MerchantBLLWPF.Modelos
             List<String> lista_archivos = new List<String>();
             try
             {
-                string filePath_nuevo = @"C:\MerchantExportCOL\guias";
+                string filePath_nuevo = Properties.Settings.Default.ExportRoot + @"\guias";
 
                 PdfReader reader = new PdfReader(Convert.FromBase64String(origenBase64));
 
@@ -1004,7 +1004,7 @@ namespace MerchantBLLWPF.Modelos
     string quantity, string carrier_name, string customer_id)
             {
             
-            string filePath_nuevo = @"C:\MerchantExportCOL\guias";
+            string filePath_nuevo = Properties.Settings.Default.ExportRoot + @"\guias";
             
             // Convierte pdf
             string FileName = sale_order_id + ".pdf";

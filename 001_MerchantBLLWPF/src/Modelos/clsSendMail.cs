@@ -52,7 +52,7 @@ namespace MerchantBLLWPF.Modelos
             // To.Add throw, which happens outside the try.
             List<string> ListMail = mails_string.Split('|').ToList();
             //envio el archivo
-            string filePath = "C:/MerchantExportCOL/guias/";
+            string filePath = Properties.Settings.Default.ExportRoot + "/guias/";
             string fileName = sale_order_id+".pdf";
 
             //Creamos un nuevo Cliente SMTP y le passamos 

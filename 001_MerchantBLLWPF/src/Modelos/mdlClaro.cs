@@ -35,7 +35,7 @@ namespace MerchantBLLWPF.Modelos
                     builder.Append(c.ToString("x2"));
                 }
 
-                var client = new RestClient("https://selfservice.claroshop.com/apicm/v1/YOUR_CLAROSHOP_PUBLIC_KEY/" + builder?.ToString() + "/" + uDate + "/pedidos?action=detallepedido&nopedido=" + dataRow["cs_id"]?.ToString());
+                var client = new RestClient(Properties.Settings.Default.ClaroShopApiUrl + "/apicm/v1/YOUR_CLAROSHOP_PUBLIC_KEY/" + builder?.ToString() + "/" + uDate + "/pedidos?action=detallepedido&nopedido=" + dataRow["cs_id"]?.ToString());
                 var request = new RestRequest("", Method.GET, DataFormat.Json);
                 request.Timeout = 0;
                 request.ReadWriteTimeout = 0;
@@ -153,7 +153,7 @@ namespace MerchantBLLWPF.Modelos
                     cnl = "&canal=SR";
                 }
 
-                var client = new RestClient("https://selfservice.claroshop.com/apicm/v1/YOUR_CLAROSHOP_PUBLIC_KEY/" + builder?.ToString() + "/" + uDate + "/Anexos/" + (customer_id == 80 ? dataRow["cs_id"] : dataRow["sr_id"])?.ToString() + "?guia=" + d2["tracking_number"]?.ToString() + "&mensajeria=fedex" + cnl);
+                var client = new RestClient(Properties.Settings.Default.ClaroShopApiUrl + "/apicm/v1/YOUR_CLAROSHOP_PUBLIC_KEY/" + builder?.ToString() + "/" + uDate + "/Anexos/" + (customer_id == 80 ? dataRow["cs_id"] : dataRow["sr_id"])?.ToString() + "?guia=" + d2["tracking_number"]?.ToString() + "&mensajeria=fedex" + cnl);
                 var request = new RestRequest("", Method.GET, DataFormat.Json);
                 request.Timeout = 0;
                 request.ReadWriteTimeout = 0;
@@ -173,7 +173,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                String dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                String dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
                 Rectangle tamPagIn = new iTextSharp.text.pdf.PdfReader(new MemoryStream(pdfBytes)).GetPageSize(1);
@@ -230,7 +230,7 @@ namespace MerchantBLLWPF.Modelos
             try
             {
 
-                String dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                String dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
@@ -286,7 +286,7 @@ namespace MerchantBLLWPF.Modelos
             try
             {
 
-                String dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                String dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
@@ -335,7 +335,7 @@ namespace MerchantBLLWPF.Modelos
             try
             {
 
-                String dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                String dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
@@ -383,7 +383,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
                 Rectangle tamPagIn = new iTextSharp.text.pdf.PdfReader(new MemoryStream(pdfBytes)).GetPageSize(1);
@@ -437,7 +437,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 byte[] pdfBytes = Convert.FromBase64String(origenBase64);
                 Rectangle tamPagIn = new iTextSharp.text.pdf.PdfReader(new MemoryStream(pdfBytes)).GetPageSize(1);

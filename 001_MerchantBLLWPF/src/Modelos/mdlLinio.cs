@@ -64,7 +64,7 @@ namespace MerchantBLLWPF.Modelos
                 foreach (byte aux in hashBytes)
                     HexString.Append(aux.ToString("x2"));
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + value_concatenate + "&Signature=" + HexString);
                 var request = new RestRequest("", Method.GET, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsPedidoLinio result = JsonConvert.DeserializeObject<clsPedidoLinio>(response.Content);
@@ -114,7 +114,7 @@ namespace MerchantBLLWPF.Modelos
                 foreach (byte aux in hashBytes)
                     HexString.Append(aux.ToString("x2"));
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + value_concatenate + "&Signature=" + HexString);
                 var request = new RestRequest("", Method.POST, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioSetStatusToReadyToShip result = JsonConvert.DeserializeObject<clsLinioSetStatusToReadyToShip>(response.Content);
@@ -159,7 +159,7 @@ namespace MerchantBLLWPF.Modelos
                 foreach (byte aux in hashBytes)
                     HexString.Append(aux.ToString("x2"));
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + value_concatenate + "&Signature=" + HexString);
                 var request = new RestRequest("", Method.POST, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioSetStatusToPackedByMarketplace result = JsonConvert.DeserializeObject<clsLinioSetStatusToPackedByMarketplace>(response.Content);
@@ -204,7 +204,7 @@ namespace MerchantBLLWPF.Modelos
                 foreach (byte aux in hashBytes)
                     HexString.Append(aux.ToString("x2"));
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + value_concatenate + "&Signature=" + HexString);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + value_concatenate + "&Signature=" + HexString);
                 var request = new RestRequest("", Method.GET, RestSharp.DataFormat.Json);
                 IRestResponse response = client.Execute(request);
                 clsLinioGetDocument result = JsonConvert.DeserializeObject<clsLinioGetDocument>(response.Content);
@@ -303,7 +303,7 @@ namespace MerchantBLLWPF.Modelos
             {
                 // Overwrites any earlier label for the same sale order id. The folder must already
                 // exist, or FileStream throws and "0" is returned.
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -385,7 +385,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -460,7 +460,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -571,7 +571,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -644,7 +644,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -715,7 +715,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -786,7 +786,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -857,7 +857,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);
@@ -929,7 +929,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                string dest = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string dest = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
 
                 Stream stream = new MemoryStream(Convert.FromBase64String(origenBase64));
                 PdfReader pdfOriginal = new PdfReader(stream);

@@ -76,7 +76,7 @@ namespace MerchantBLLWPF.Modelos
 
                 // The query sent is the raw parameter string, and only the signed copy is encoded.
                 // Signature is appended last and is not part of the signed text.
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + parameters + "&Signature=" + signature);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + parameters + "&Signature=" + signature);
                 var request = new RestRequest("", Method.GET);
                 // Execute reports transport failures in the response rather than throwing. A
                 // failed call usually comes back as null from deserializing an empty body, not
@@ -128,7 +128,7 @@ namespace MerchantBLLWPF.Modelos
                     signature.Append(signatureByte.ToString("x2"));
                 }
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + parameters + "&Signature=" + signature);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + parameters + "&Signature=" + signature);
                 // This action goes as POST, with the parameters in the query string and an empty
                 // body.
                 var request = new RestRequest("", Method.POST);
@@ -177,7 +177,7 @@ namespace MerchantBLLWPF.Modelos
                     signature.Append(signatureByte.ToString("x2"));
                 }
 
-                var client = new RestClient("https://sellercenter-api.linio.com.co/?" + parameters + "&Signature=" + signature);
+                var client = new RestClient(Properties.Settings.Default.LinioApiUrl + "/?" + parameters + "&Signature=" + signature);
                 // This action goes as GET.
                 var request = new RestRequest("", Method.GET);
                 IRestResponse response = client.Execute(request);

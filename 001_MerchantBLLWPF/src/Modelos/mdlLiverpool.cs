@@ -45,7 +45,7 @@ namespace MerchantBLLWPF.Modelos
                     if (reference_order_number.Length == 14)
                         reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                    var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                    var client = new RestClient(Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/" + reference_order_number + "/tracking");
 
                     var requ = new RestRequest(Method.PUT);
                     requ.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -103,7 +103,7 @@ namespace MerchantBLLWPF.Modelos
                     if (reference_order_number.Length == 14)
                         reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                    var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                    var client = new RestClient(Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/" + reference_order_number + "/tracking");
 
                     var requ = new RestRequest(Method.PUT);
                     requ.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -163,7 +163,7 @@ namespace MerchantBLLWPF.Modelos
                     if (reference_order_number.Length == 14)
                         reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                    var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                    var client = new RestClient(Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/" + reference_order_number + "/tracking");
 
                     var requ = new RestRequest(Method.PUT);
                     requ.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -213,7 +213,7 @@ namespace MerchantBLLWPF.Modelos
                     if (reference_order_number.Length == 14)
                         reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                    var client = new RestClient("https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                    var client = new RestClient(Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/" + reference_order_number + "/tracking");
 
                     var requ = new RestRequest(Method.PUT);
                     requ.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -272,7 +272,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://coppel.mirakl.net/api/orders/" + reference_order_number + "/tracking");
+                var client = new RestClient(Properties.Settings.Default.CoppelApiUrl + "/api/orders/" + reference_order_number + "/tracking");
 
                 var requ = new RestRequest(Method.PUT);
                 requ.AddHeader("Authorization", "<COPPEL_API_KEY>");
@@ -323,7 +323,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://coppel.mirakl.net/api/orders/" + reference_order_number + "/ship");
+                var client = new RestClient(Properties.Settings.Default.CoppelApiUrl + "/api/orders/" + reference_order_number + "/ship");
 
                 var requ = new RestRequest(Method.PUT);
                 requ.AddHeader("Authorization", "<COPPEL_API_KEY>");
@@ -373,7 +373,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                request = "https://liverpool-prod.mirakl.net/api/orders/" + reference_order_number + "/ship";
+                request = Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/" + reference_order_number + "/ship";
 
                 var client = new RestClient(request);
 
@@ -424,7 +424,7 @@ namespace MerchantBLLWPF.Modelos
             #endregion
 
             //Ruta Base
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -557,7 +557,7 @@ namespace MerchantBLLWPF.Modelos
 
                 var client =
                     new RestClient(
-                        "https://liverpool-prod.mirakl.net/api/orders/documents/download?order_ids=" +
+                        Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/documents/download?order_ids=" +
                         reference_order_number + "&document_codes=Guia");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -584,7 +584,7 @@ namespace MerchantBLLWPF.Modelos
 
                                     Base64 = Convert.ToBase64String(buffer);
 
-                                    File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
+                                    File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
                                     break;
                                 }
                             }
@@ -610,9 +610,9 @@ namespace MerchantBLLWPF.Modelos
 
                             // All PDF entries are merged in zip order into one file, which then
                             // replaces the order's label file.
-                            objClsPDF.CreateMergedPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
+                            objClsPDF.CreateMergedPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
 
-                            Base64 = Convert.ToBase64String(File.ReadAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf"));
+                            Base64 = Convert.ToBase64String(File.ReadAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf"));
 
                         }
 
@@ -645,7 +645,7 @@ namespace MerchantBLLWPF.Modelos
 
                 var client =
                     new RestClient(
-                        "https://liverpool-prod.mirakl.net/api/orders/documents/download?order_ids=" +
+                        Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/documents/download?order_ids=" +
                         reference_order_number + "&document_codes=Guia");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -669,17 +669,17 @@ namespace MerchantBLLWPF.Modelos
                                     Base64 = Convert.ToBase64String(buffer);
                                     lstBase64.Add(Base64);
 
-                                    File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
+                                    File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
                                     // Each entry is written to disk first because ValidaPDF checks
                                     // the file, not the bytes in memory.
-                                    IsPDF = objClsPDF.ValidaPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf");
+                                    IsPDF = objClsPDF.ValidaPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf");
                                     if (IsPDF)
                                     {
                                         // The merge rewrites the same path that was just
                                         // validated, so the file on disk ends up as the merged
                                         // output.
-                                        objClsPDF.CreateMergedPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
-                                        Base64 = Convert.ToBase64String(File.ReadAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf"));
+                                        objClsPDF.CreateMergedPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
+                                        Base64 = Convert.ToBase64String(File.ReadAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf"));
                                     }
                                     else
                                     {
@@ -708,20 +708,20 @@ namespace MerchantBLLWPF.Modelos
                                     Base64 = Convert.ToBase64String(buffer);
 
                                     lstBase64.Add(Base64);
-                                    File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
+                                    File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
                                     // In the multi-entry branch IsPDF ends up reflecting only the
                                     // last .pdf entry checked. An earlier entry's result is
                                     // overwritten.
-                                    IsPDF = objClsPDF.ValidaPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf");
+                                    IsPDF = objClsPDF.ValidaPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf");
 
 
                                 }
                             }
                             if (IsPDF)
                             {
-                                objClsPDF.CreateMergedPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
+                                objClsPDF.CreateMergedPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
 
-                                Base64 = Convert.ToBase64String(File.ReadAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf"));
+                                Base64 = Convert.ToBase64String(File.ReadAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf"));
 
                             }
                             else
@@ -770,7 +770,7 @@ namespace MerchantBLLWPF.Modelos
 
                 var client =
                     new RestClient(
-                        "https://liverpool-prod.mirakl.net/api/orders/documents/download?order_ids=" +
+                        Properties.Settings.Default.LiverpoolApiUrl + "/api/orders/documents/download?order_ids=" +
                         reference_order_number + "&document_codes=Guia");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
@@ -794,12 +794,12 @@ namespace MerchantBLLWPF.Modelos
                                     Base64 = Convert.ToBase64String(buffer);
                                     lstBase64.Add(Base64);
 
-                                    File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
-                                    IsPDF = objClsPDF.ValidaPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf");
+                                    File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
+                                    IsPDF = objClsPDF.ValidaPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf");
                                     if (IsPDF)
                                     {
-                                        objClsPDF.CreateMergedPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
-                                        Base64 = Convert.ToBase64String(File.ReadAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf"));
+                                        objClsPDF.CreateMergedPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
+                                        Base64 = Convert.ToBase64String(File.ReadAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf"));
                                     }
                                     else
                                     {
@@ -826,17 +826,17 @@ namespace MerchantBLLWPF.Modelos
                                     Base64 = Convert.ToBase64String(buffer);
 
                                     lstBase64.Add(Base64);
-                                    File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
-                                    IsPDF = objClsPDF.ValidaPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf");
+                                    File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
+                                    IsPDF = objClsPDF.ValidaPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf");
 
 
                                 }
                             }
                             if (IsPDF)
                             {
-                                objClsPDF.CreateMergedPDF("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
+                                objClsPDF.CreateMergedPDF(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", lstBase64.ToArray(), "Fedex");
 
-                                Base64 = Convert.ToBase64String(File.ReadAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf"));
+                                Base64 = Convert.ToBase64String(File.ReadAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf"));
 
                             }
                             else
@@ -879,7 +879,7 @@ namespace MerchantBLLWPF.Modelos
             var cabVenta = cabecera.Rows[0];
             #endregion
             //Ruta Base
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1009,7 +1009,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://coppel.mirakl.net/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=SHIPPING_LABEL");
+                var client = new RestClient(Properties.Settings.Default.CoppelApiUrl + "/api/orders/documents/download?order_ids=" + reference_order_number + "&document_codes=SHIPPING_LABEL");
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", "<COPPEL_API_KEY>");
                 IRestResponse response = client.Execute(request);
@@ -1028,7 +1028,7 @@ namespace MerchantBLLWPF.Modelos
                                 int readBytes = fsRead.Read(buffer, 0, buffer.Length);
 
                                 Base64 = Convert.ToBase64String(buffer);
-                                File.WriteAllBytes("C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf", buffer);
+                                File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
 
 
                                 break;
@@ -1064,7 +1064,7 @@ namespace MerchantBLLWPF.Modelos
                 if (reference_order_number.Length == 14)
                     reference_order_number = reference_order_number.Substring(0, reference_order_number.Length - 2);
 
-                var client = new RestClient("https://coppel.mirakl.net/api/orders?order_ids=" + reference_order_number);
+                var client = new RestClient(Properties.Settings.Default.CoppelApiUrl + "/api/orders?order_ids=" + reference_order_number);
 
                 var requ = new RestRequest(Method.GET);
                 requ.AddHeader("Authorization", "<COPPEL_API_KEY>");
@@ -1145,7 +1145,7 @@ namespace MerchantBLLWPF.Modelos
         /// </summary>
         public string ManipulatePdfFedex(string origenBase64, string sale_order_id)
         {
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1221,7 +1221,7 @@ namespace MerchantBLLWPF.Modelos
         /// </summary>
         public string ManipulatePdfIenvios(string origenBase64, string sale_order_id)
         {
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1290,7 +1290,7 @@ namespace MerchantBLLWPF.Modelos
         /// </summary>
         public string ManipulatePdfRedpack(string origenBase64, string sale_order_id)
         {
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1360,7 +1360,7 @@ namespace MerchantBLLWPF.Modelos
         /// </summary>
         public string ManipulatePdf99Min(string origenBase64, string sale_order_id)
         {
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1429,7 +1429,7 @@ namespace MerchantBLLWPF.Modelos
 
 
             //Ruta Base
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1768,7 +1768,7 @@ new MySqlParameter("@sale_order_id", sale_order_id)
 
 
             //Ruta Base
-            string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+            string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
             //Reader en memoria de la guia
             PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
@@ -1831,7 +1831,7 @@ new MySqlParameter("@sale_order_id", sale_order_id)
             try
             {
                 //Ruta Base
-                string RutaBase = "C:\\MerchantExportCOL\\guias\\" + sale_order_id + ".pdf";
+                string RutaBase = Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf";
 
                 //Reader en memoria de la guia
                 PdfReader origen = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));

@@ -66,7 +66,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/orders/" + pedido + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/orders/" + pedido + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -86,7 +86,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/orders/" + pedido + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/orders/" + pedido + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -106,7 +106,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + id + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + id + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -341,7 +341,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 // Uses the rotated size of page 1 only. Later pages of a different size are still
@@ -396,7 +396,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -457,7 +457,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -508,7 +508,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -564,7 +564,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -620,7 +620,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -670,7 +670,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -719,7 +719,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -768,7 +768,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -823,7 +823,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -883,7 +883,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             try
             {
                 // --- IO
-                var outPath = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                var outPath = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 // Splits each source page into labelsPerPage equal horizontal bands and writes
                 // each kept band as its own page, sized exactly to the band.
                 var src = Convert.FromBase64String(origenBase64);
@@ -1036,7 +1036,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1113,7 +1113,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1189,7 +1189,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1278,7 +1278,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1325,7 +1325,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1406,7 +1406,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     images[i].ResetPage();
                 }
 
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 using (FileStream output = new FileStream(Path, FileMode.Create))
                 {
                     images.Write(output, MagickFormat.Pdf);
@@ -1434,12 +1434,12 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string folderPath = @"C:\MerchantExportCOL\guias";
+                string folderPath = Properties.Settings.Default.ExportRoot + @"\guias";
                 string fileName = sale_order_id + ".pdf";
 
                 if (!Directory.Exists(folderPath))
                     Directory.CreateDirectory(folderPath);
-                var client = new RestClient("https://api.mercadolibre.com/shipment_labels?shipment_ids=" + shipmentId + "&response_type=pdf&access_token=" + Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipment_labels?shipment_ids=" + shipmentId + "&response_type=pdf&access_token=" + Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -1463,7 +1463,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1512,7 +1512,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1561,7 +1561,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1611,7 +1611,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/messages/action_guide/packs/" + pedido + "/option");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/messages/action_guide/packs/" + pedido + "/option");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 string linkLormelix = "https://store.example/content/9-problemas-con-tu-compra";
@@ -1660,7 +1660,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1740,7 +1740,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number + "?access_token=" + Token))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "?access_token=" + Token))
                     {
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1771,7 +1771,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number+ "?access_token=" + Token))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number+ "?access_token=" + Token))
                     {
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1847,7 +1847,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1992,7 +1992,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     }
 
 
-                    using (var request = new HttpRequestMessage(new HttpMethod("POST"), "https://api.mercadolibre.com/shipments/" + shipping_id_number + "/seller_notifications"))
+                    using (var request = new HttpRequestMessage(new HttpMethod("POST"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/seller_notifications"))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
@@ -2064,7 +2064,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             string result;
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + shipping_id_number + "/split");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/split");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 
@@ -2119,7 +2119,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             try
             {
                 string result;
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + shipping_id_number + "/split");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/split");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 request.AddHeader("x-split-order" , "true");
@@ -2180,7 +2180,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2236,7 +2236,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2286,7 +2286,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2333,7 +2333,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2383,7 +2383,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2436,7 +2436,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);

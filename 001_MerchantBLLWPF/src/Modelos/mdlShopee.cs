@@ -101,7 +101,7 @@ namespace MerchantBLLWPF.Modelos
             string url = string.Empty;
             string postData = string.Empty;
             string jsonResult = string.Empty;
-            var path2 = "C:\\MerchantExport\\guias";
+            var path2 = Properties.Settings.Default.ExportRoot + "\\guias";
 
 
             var file = sale_order_id + ".pdf";
