@@ -1,16 +1,16 @@
 #!/usr/bin/env bash
 # Builds and runs the library's tests (C#, xunit) under Mono. The caller has started the database (db/start.sh) on
-# DB_PORT (3307 by default). The stand-in servers of stubs/servers are started here on 127.0.0.1:8099 unless one answers.
+# DB_PORT (3307 by default). The stand-in servers of stubs/servers are started here on 127.0.0.1:$STUB_PORT (8099) unless one answers.
 set -eu -o pipefail
 here="$(cd "$(dirname "$0")" && pwd)"; root="$(cd "$here/../.." && pwd)"
-port="${DB_PORT:-3307}"
+port="${DB_PORT:-3307}"; stub="${STUB_PORT:-8099}"
 dotnet build "$here/MerchantBLLWPF.Tests.csproj" -c Debug -nologo -v q -clp:ErrorsOnly
 out="$here/bin/Debug/net48"
-sed -i "s/Port=[0-9]*;/Port=$port;/" "$out/MerchantBLLWPF.Tests.dll.config"
-up() { python3 -c 'import socket; socket.create_connection(("127.0.0.1", 8099), 1).close()' 2>/dev/null; }
+sed -i "s/Port=[0-9]*;/Port=$port;/; s/127\.0\.0\.1:[0-9]*\//127.0.0.1:$stub\//g" "$out/MerchantBLLWPF.Tests.dll.config"
+up() { python3 -c 'import socket; socket.create_connection(("127.0.0.1", int(__import__("os").environ.get("STUB_PORT", "8099"))), 1).close()' 2>/dev/null; }
 started=""
 if [ -f "$root/stubs/servers/server.py" ] && ! up; then
-  python3 "$root/stubs/servers/server.py" --port 8099 >"${TMPDIR:-/tmp}/merchantbllwpf-stubs.log" 2>&1 &
+  STUB_PORT="$stub" python3 "$root/stubs/servers/server.py" >"${TMPDIR:-/tmp}/merchantbllwpf-stubs.log" 2>&1 &
   started=$!
   for i in $(seq 1 50); do up && break; sleep 0.2; done
 fi

@@ -1,0 +1,126 @@
+using System;
+using System.IO;
+using System.Linq;
+using iTextSharp.text;
+using MerchantBLLWPF.Modelos;
+using Xunit;
+
+namespace MerchantBLLWPF.Tests
+{
+    /// <summary>mdlMercadoLibre against the Mercado Libre stand-in (stubs/servers/handlers/lib_mercadolibre.py).</summary>
+    public class MercadoLibreTests
+    {
+        private const string Token = "APP_USR-5555-TEST";
+
+        private static mdlMercadoLibre Conectado()
+        {
+            TestDb.Config("MCO_ACCESS_TOKEN_COML", Token);
+            var ml = new mdlMercadoLibre();
+            Assert.Equal(Token, ml.Login());
+            return ml;
+        }
+
+        [Fact]
+        public void ReadsAnOrderItsShipmentAndRelaysItsLabel()
+        {
+            var ml = Conectado();
+            clsPedidoMercadoLibre pedido = ml.GetOrder("2000001234567890");
+            Assert.Equal(2000001234567890, pedido.id);
+            Assert.Equal("paid", pedido.status);
+            var envio = ml.GetShipmentInfo(Convert.ToInt64(pedido.shipping.id));
+            Assert.Equal("MEL41000000001FMX", envio.TrackingNumber);
+            Assert.Equal("ready_to_ship", envio.Status);
+
+            string b64 = ml.GetLabelPDF(envio.Id, "8101");
+            Assert.Equal(Convert.FromBase64String(b64), File.ReadAllBytes(Path.Combine(TestDb.Guias(), "8101.pdf")));
+            Assert.Contains("Guia: MEL41000000001FMX", PdfTests.Texto(Convert.FromBase64String(b64)));
+
+            // The 10x20 cm layout keeps the label page and drops Mercado Libre's closing summary page.
+            var nueva = Convert.FromBase64String(ml.ManipulateMercadoEnviosPdf(b64, "8101"));
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(nueva))
+            {
+                var pagina = Assert.Single(d.GetPages());
+                Assert.Equal(283.46, pagina.Width, 0);
+                Assert.Equal(566.93, pagina.Height, 0);
+                Assert.Contains("Ana Lopez", pagina.Text);
+            }
+        }
+
+        [Fact]
+        public void ARefusedTokenGivesAnEmptyOrderAndLabelErrorsAreKept()
+        {
+            var ml = new mdlMercadoLibre { Token = "APP_USR-WRONG" };
+            var pedido = ml.GetOrder("2000001234567890");
+            // The 401 body still parses: no id, and its "status" field carries the HTTP code.
+            Assert.Null(pedido.id);
+            Assert.Equal("401", pedido.status);
+            // A cancelled shipment has no label: the error body is saved and given back as it came.
+            var bueno = Conectado();
+            string b64 = bueno.GetLabelPDF(41000000002, "8102");
+            Assert.Contains("cancelled", System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(b64)));
+            Assert.Equal("0", bueno.ManipulateMercadoEnviosPdf(b64, "8102"));
+        }
+
+        [Fact]
+        public void PushesTrackingAndSendsTheBuyerMessage()
+        {
+            var ml = Conectado();
+            TestDb.Exec("DELETE FROM m_meliorder WHERE meli_oid = '2000001234567893'; DELETE FROM pcg_request WHERE sale_order_id = '8103'");
+            TestDb.Exec("INSERT INTO m_meliorder (meli_oid, buyer_id) VALUES ('2000001234567893', 77004)");
+            string r = ml.MeliUpdOrderTracking(8103, "2000001234567893", "41000000004", "123456789", "FDX");
+            Assert.Contains("\"tracking_number\": \"FDX123456789\"", r);
+            Assert.Equal("shipped", ml.GetShipmentInfo(41000000004).Status);
+            Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8103' AND source = 'ML'")));
+
+            // The buyer id must be the shipment's receiver.
+            TestDb.Exec("UPDATE m_meliorder SET buyer_id = 1 WHERE meli_oid = '2000001234567893'");
+            Assert.Contains("receiver_id does not match", ml.MeliUpdOrderTracking(8103, "2000001234567893", "41000000004", "1", "FDX"));
+
+            var msg = ml.EnviaMensaje("2000001234567893", "8103");
+            Assert.False(string.IsNullOrEmpty(msg.id));
+            Assert.Equal("available", msg.status);
+            Assert.Contains("TME1_2000001234567893", (string)TestDb.Scalar("SELECT request_str FROM pcg_request WHERE sale_order_id = '8103' AND source = 'Mensaje ML'"));
+        }
+
+        [Fact]
+        public void SplitsAShipmentInTwoPacks()
+        {
+            var ml = Conectado();
+            Assert.False(ml.MeliSplitOrderNew(8104, "2000001234567892", "41000000003", "OTHER", "5"));
+            Assert.True(ml.MeliSplitOrderNew(8104, "2000001234567892", "41000000003", "OTHER", "4"));
+            Assert.Equal("cancelled", ml.GetShipmentInfo(41000000003).Status);
+        }
+
+        [Fact]
+        public void SplitsTccSheetsIntoOneLabelPerPage()
+        {
+            // A letter sheet cut in three bands: labels in the top and bottom ones, a short note in the middle one,
+            // which has neither 60 characters nor a keyword and is dropped.
+            byte[] hoja;
+            using (var ms = new MemoryStream())
+            {
+                var doc = new Document(PageSize.Letter);
+                var w = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, ms);
+                doc.Open();
+                var cb = w.DirectContent;
+                cb.BeginText();
+                cb.SetFontAndSize(iTextSharp.text.pdf.BaseFont.CreateFont(iTextSharp.text.pdf.BaseFont.HELVETICA, iTextSharp.text.pdf.BaseFont.CP1252, false), 10);
+                cb.ShowTextAligned(Element.ALIGN_LEFT, "REMESA 111 DATOS DESTINO Cliente Uno", 40, 700, 0);
+                cb.ShowTextAligned(Element.ALIGN_LEFT, "nota", 40, 400, 0);
+                cb.ShowTextAligned(Element.ALIGN_LEFT, "REMESA 333 RUTA 9 DESTINO Cliente Tres", 40, 100, 0);
+                cb.EndText();
+                doc.Close();
+                hoja = ms.ToArray();
+            }
+            var ml = new mdlMercadoLibre();
+            string b64 = ml.ManipulateTCCPdfSplitLabels(Convert.ToBase64String(hoja), "8105");
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(b64)))
+            {
+                Assert.Equal(2, d.NumberOfPages);
+                Assert.Equal(264 - 10, d.GetPage(1).Height, 0);
+                Assert.Contains("Cliente Uno", d.GetPage(1).Text);
+                Assert.Contains("Cliente Tres", d.GetPage(2).Text);
+            }
+        }
+    }
+}
