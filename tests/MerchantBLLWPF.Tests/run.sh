@@ -15,12 +15,17 @@ if [ -f "$root/stubs/servers/server.py" ] && ! up; then
   for i in $(seq 1 50); do up && break; sleep 0.2; done
 fi
 trap '[ -n "$started" ] && kill "$started" 2>/dev/null || true' EXIT
-runner="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)"
+# The runner sits beside the tests and reads their config as its own (-noappdomain): Mono's SOAP client reloads the
+# process configuration, so the settings must be there.
+tools="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472)"
+cp "$tools"/xunit.console.exe "$tools"/xunit.runner.*.dll "$out/"
+cp "$out/MerchantBLLWPF.Tests.dll.config" "$out/xunit.console.exe.config"
+runner="$out/xunit.console.exe"
 rm -rf /tmp/merchantbllwpf-tests && mkdir -p /tmp/merchantbllwpf-tests/guias
 cd "$out"
 log="${TMPDIR:-/tmp}/merchantbllwpf-tests.log"
 rc=0
-MONO_IOMAP=all mono "$runner" "$out/MerchantBLLWPF.Tests.dll" -noshadow -parallel none "$@" 2>&1 | tee "$log" || rc=$?
+MONO_IOMAP=all mono "$runner" "$out/MerchantBLLWPF.Tests.dll" -noshadow -noappdomain -parallel none "$@" 2>&1 | tee "$log" || rc=$?
 # The plain closing line: N passed, N failed.
 summary="$(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$log" | tail -1)"
 if [ -z "$summary" ]; then echo "0 passed, 1 failed"; exit 1; fi
