@@ -38,6 +38,13 @@ namespace MerchantBLLWPF.Tests
             }
         }
 
+        /// <summary>An address on the stand-in server (the host and port the settings point at).</summary>
+        public static string Stub(string path)
+        {
+            var u = new Uri(ConfigurationManager.AppSettings["MercadoLibreApiUrl"]);
+            return u.GetLeftPart(UriPartial.Authority) + "/" + path;
+        }
+
         public static void Config(string name, string value)
         {
             Exec("REPLACE INTO m_configuration (`name`, `value`, date_upd) VALUES (@p0, @p1, NOW())", name, value);
