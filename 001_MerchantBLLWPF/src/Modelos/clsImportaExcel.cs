@@ -225,8 +225,14 @@ namespace MerchantBLLWPF.Modelos
             {
                 // Failures outside the per-row handler, such as opening the file or the product
                 // query, are shown to the user instead of propagating.
-                MessageBox.Show(ex.Message, "Error", MessageBoxButton.OK, MessageBoxImage.Error);
+                MuestraError(ex.Message);
             }
+        }
+
+        // The WPF message box sits in its own method so that EnviaAF runs where WPF is absent (Mono); only an error needs it.
+        private static void MuestraError(string mensaje)
+        {
+            MessageBox.Show(mensaje, "Error", MessageBoxButton.OK, MessageBoxImage.Error);
         }
 
         public DataTable ExcelADatatable(string archivo, byte hoja)
