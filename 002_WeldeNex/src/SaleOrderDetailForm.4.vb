@@ -391,7 +391,7 @@ Partial Class SaleOrderDetailForm
         Me.Dispose()
     End Sub
 
-    Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Me.Dispose()
     End Sub
 
@@ -431,7 +431,7 @@ Partial Class SaleOrderDetailForm
 
                 _InsertUpdateData(oSqlBitacora)
 
-                WarehouseDeliveryOrderList._SearchWarehouseDeliveryOrderList()
+                BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
                 MsgBox("El cambio se realizo correctamente", MsgBoxStyle.Information, "Aviso")
 
                 ' ProductIdTXT still holds the SKU from before the update because the form is not
@@ -603,7 +603,7 @@ Partial Class SaleOrderDetailForm
             Try
                 codigoPostal = TxtShippingPostalcode.Text
                 NewAddress.Encoding = System.Text.Encoding.UTF8
-                Dim result = NewAddress.DownloadString("https://api-codigos-postales.herokuapp.com/v2/codigo_postal/" & codigoPostal)
+                Dim result = NewAddress.DownloadString(System.Configuration.ConfigurationManager.AppSettings("PostalCodeApiUrl") & codigoPostal)
                 Dim jObject = Newtonsoft.Json.Linq.JObject.Parse(result)
                 ' City and state are written before the database lookup runs. If the lookup then
                 ' throws, the form shows the new city and state next to the old state code.
