@@ -46,6 +46,10 @@ namespace MerchantBLLWPF.Tests
         {
             var lp = new mdlLiverpool();
             Assert.True(lp.ConfirmShippingTrackingNumberLP("LP1000001", "LPG123", "DHL", "8303"));
+            // Two packages: their labels are merged into one file of two pages.
+            var pdf = Convert.FromBase64String(lp.GetLabel("LP1000001", "8303", "Fedex"));
+            Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(TestDb.Guias(), "8303.pdf")));
+            Assert.Contains("Paquete 2 de 2", PdfTests.Texto(pdf));
             Assert.True(lp.ConfirmShippingLP("LP1000001", "8303"));
         }
     }

@@ -6,9 +6,11 @@ Data: data/lib_mirakl.json: per marketplace the API key it accepts (the Authoriz
   PUT /<mkp>/api/orders/{id}/tracking           OR23: JSON {"carrier","carrier_name","carrier_url","tracking_number"};
                                                  the order must be SHIPPING; kept on the order; 204
   PUT /<mkp>/api/orders/{id}/ship               OR24: SHIPPING -> SHIPPED (a tracking number is needed first); 204
-  GET /<mkp>/api/orders/documents/download?order_ids=&document_codes=SHIPPING_LABEL
-                                                 OR73: a zip holding one label PDF per order (drawn from the order's
-                                                 carrier, tracking number and address); 404 when no order has a tracking number
+  GET /<mkp>/api/orders/documents/download?order_ids=&document_codes=<label code>
+                                                 OR73: a zip holding one label PDF per package of each order (drawn from
+                                                 the order's carrier, tracking number and address); the label code is the
+                                                 marketplace's (Guia for Liverpool, SHIPPING_LABEL for Coppel); 404 when
+                                                 no order has a tracking number
 Errors follow Mirakl's shape {"status","message"}: 401 for an unknown key, 404 for an unknown order, 400 for a state
 the order is not in. Changes are kept while the server runs.
 """
@@ -54,8 +56,8 @@ def handle(method, path, query, headers, body):
             return _common.answer(200, {"orders": found, "total_count": len(found)})
         if parts[2:] == ["documents", "download"] and method == "GET":
             ids = [i for i in query.get("order_ids", "").split(",") if i]
-            if "SHIPPING_LABEL" not in query.get("document_codes", "SHIPPING_LABEL").split(","):
-                return _err(404, "No document found")
+            if mkp["label_code"] not in query.get("document_codes", mkp["label_code"]).split(","):
+                return _err(404, "No document of type %s" % query.get("document_codes"))
             buf = io.BytesIO()
             count = 0
             with zipfile.ZipFile(buf, "w") as z:
@@ -64,12 +66,14 @@ def handle(method, path, query, headers, body):
                     if o is None or not o.get("shipping_tracking"):
                         continue
                     addr = o["customer"]["shipping_address"]
-                    z.writestr("%s/%s-SHIPPING_LABEL.pdf" % (i, i), pdf_label([[
-                        "%s  %s" % (o.get("shipping_company") or "", o.get("shipping_type_code") or ""),
-                        "Guia: %s" % o["shipping_tracking"], "Pedido: %s" % i,
-                        "%s %s" % (addr["firstname"], addr["lastname"]), addr["street_1"],
-                        "CP %s %s" % (addr["zip_code"], addr["city"])]]))
-                    count += 1
+                    packages = int(o.get("packages", 1))
+                    for n in range(1, packages + 1):
+                        z.writestr("%s/%s-%s-%d.pdf" % (i, i, mkp["label_code"], n), pdf_label([[
+                            "%s  %s" % (o.get("shipping_company") or "", o.get("shipping_type_code") or ""),
+                            "Guia: %s" % o["shipping_tracking"], "Pedido: %s  Paquete %d de %d" % (i, n, packages),
+                            "%s %s" % (addr["firstname"], addr["lastname"]), addr["street_1"],
+                            "CP %s %s" % (addr["zip_code"], addr["city"])]]))
+                        count += 1
             if count == 0:
                 return _err(404, "No document found for orders %s" % ",".join(ids))
             return 200, {"Content-Type": "application/octet-stream"}, buf.getvalue()
