@@ -47,6 +47,25 @@ namespace MerchantBLLWPF.Tests
         }
 
         [Fact]
+        public void CopiesTheShipmentStateToTheSaleOrder()
+        {
+            TestDb.Exec("DELETE FROM sale_order_header WHERE reference_order_number = '2000001234567890'; DELETE FROM `user` WHERE user_id = 8106");
+            TestDb.Exec("INSERT INTO `user` (user_id, user_name) VALUES (8106, 'ventas')");
+            TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, reference_order_number, customer_id, user_id, sale_order_type_id, payment_id, sale_order_status_id, carrier_id) " +
+                        "VALUES (8106, '2000001234567890', (SELECT MIN(customer_id) FROM customer), 8106, (SELECT MIN(sale_order_type_id) FROM sale_order_type), " +
+                        "(SELECT MIN(payment_id) FROM sale_order_payment_list), (SELECT MIN(sale_order_status_id) FROM sale_order_status), (SELECT MIN(carrier_id) FROM carrier))");
+            var ml = Conectado();
+            var pedido = ml.GetOrder("2000001234567890");
+            Assert.Equal(1, ml.ActualizaEstatus(pedido, ml.GetShipmentInfo(41000000001)));
+            Assert.Equal("MEL41000000001FMX", TestDb.Scalar("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = 8106"));
+            Assert.Equal("MEL Distribution", TestDb.Scalar("SELECT shipment_provider FROM sale_order_header WHERE sale_order_id = 8106"));
+            Assert.Equal("ready_to_ship", TestDb.Scalar("SELECT shipping_status FROM sale_order_header WHERE sale_order_id = 8106"));
+            Assert.Equal("41000000001", TestDb.Scalar("SELECT shipping_id_number FROM sale_order_header WHERE sale_order_id = 8106"));
+            // An order that is not in the database changes nothing.
+            Assert.Equal(0, ml.ActualizaEstatus(ml.GetOrder("2000001234567891"), ml.GetShipmentInfo(41000000002)));
+        }
+
+        [Fact]
         public void ARefusedTokenGivesAnEmptyOrderAndLabelErrorsAreKept()
         {
             var ml = new mdlMercadoLibre { Token = "APP_USR-WRONG" };
