@@ -1727,7 +1727,7 @@ new MySqlParameter("@sale_order_id", sale_order_id)
                     conexion.EjecutaConsulta("INSERT INTO pcg_request (request_str, response_str, purchase_order_id, sale_order_id, date_created, source) VALUES (@request_str, @response_str, @purchase_order_id, @sale_order_id, @date_created, @source)",
                                                 new MySqlParameter[] {
                                                 new MySqlParameter("@request_str", body),
-                                                new MySqlParameter("@response_str", response),
+                                                new MySqlParameter("@response_str", responseContent),
                                                 new MySqlParameter("@purchase_order_id", remision),
                                                 new MySqlParameter("@sale_order_id", sale_order_id),
                                                 new MySqlParameter("@date_created", DateTime.Now),
