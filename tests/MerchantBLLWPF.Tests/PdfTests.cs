@@ -73,5 +73,35 @@ namespace MerchantBLLWPF.Tests
             Assert.True(pdf.ValidaPDF(unido));
             Assert.Equal(new[] { "Pagina uno", "Pagina dos", "Pagina tres" }, Texto(File.ReadAllBytes(unido)).Split('\n'));
         }
+    
+        [Fact]
+        public void ReadsTheTrackingBarcodesOfEachLabelPage()
+        {
+            byte[] label;
+            using (var ms = new MemoryStream())
+            {
+                var doc = new Document(new Rectangle(288, 432));
+                var w = PdfWriter.GetInstance(doc, ms);
+                doc.Open();
+                foreach (var codigo in new[] { "JJD0001110001", "JJD0002220002" })
+                {
+                    doc.NewPage();
+                    var img = new Barcode128 { Code = codigo, CodeType = Barcode.CODE128 }.CreateImageWithBarcode(w.DirectContent, null, null);
+                    img.ScalePercent(200);
+                    img.SetAbsolutePosition(20, 250);
+                    w.DirectContent.AddImage(img);
+                }
+                doc.Close();
+                label = ms.ToArray();
+            }
+            TestDb.Exec("DELETE FROM sale_order_header WHERE sale_order_id = 7010; DELETE FROM shipping_label_info WHERE sale_order_id = 7010; DELETE FROM sale_order_tracking_number WHERE sale_order_id = 7010");
+            TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, customer_id, carrier_id, shipment_provider, reference_order_number, count_items) VALUES (7010, 100, 5, 'DPD', 'REF-7010', 1)");
+            TestDb.Guias();
+            new clsPDF().LeeCodigoBarrasDePDF(Convert.ToBase64String(label), "7010", 1);
+            Assert.Equal(new[] { "JJD0001110001", "JJD0002220002" }, new[] {
+                TestDb.Scalar("SELECT MIN(tracking_number) FROM sale_order_tracking_number WHERE sale_order_id = 7010"),
+                TestDb.Scalar("SELECT MAX(tracking_number) FROM sale_order_tracking_number WHERE sale_order_id = 7010") });
+            Assert.Equal(2L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM shipping_label_info WHERE sale_order_id = 7010")));
+        }
     }
 }
