@@ -1301,7 +1301,6 @@ CREATE TABLE `warehouse` (
   `contact_phone` VARCHAR(255),
   `country` VARCHAR(255),
   `reference` VARCHAR(255),
-  `state` VARCHAR(255),
   `state_2` VARCHAR(16),
   `statecode` VARCHAR(16),
   `warehouse_name` VARCHAR(255),
