@@ -82,7 +82,9 @@ Module ModelFedex
         client.Endpoint.Behaviors.Add(New FedexBodyNamespace())
         Dim reply As RateReply
         Try
-            reply = client.getRates(request)
+            ' Mono's WCF finishes the call through the caller's synchronization context, which a
+            ' screen's thread holds while it waits here; off that thread the call cannot lock up.
+            reply = System.Threading.Tasks.Task.Run(Function() client.getRates(request)).GetAwaiter().GetResult()
             client.Close()
         Catch
             client.Abort()

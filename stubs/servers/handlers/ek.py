@@ -7,8 +7,9 @@ _EK_starthandling, _EK_sendPackage) from SaleOrderDetailForm's marketplace sync 
 
 Users and orders come from data/ek.json; sessions and order changes are kept while the server runs.
 A wrong user or password gets 401, a call without a valid session 401, an unknown order 404, an
-order in the wrong status 409, a package without tracking number or of another type 400; each error
-body is {"error": <reason>}.
+order in the wrong status (canceled, or not yet handling, or sent before with another tracking number)
+409, a package without tracking number or of another type 400; each error body is {"error": <reason>}.
+Repeating a step with the same data answers as the first time.
 """
 import copy
 import secrets
@@ -45,13 +46,15 @@ def handle(method, path, query, headers, body):
         if order is None:
             return _common.answer(404, {"error": "El pedido %s no existe" % ref})
         if action == "start-handling":
-            if order["status"] != "approved":
+            if order["status"] not in ("approved", "handling"):
                 return _common.answer(409, {"error": "El pedido %s esta %s y no puede pasar a preparacion" % (ref, order["status"])})
             order["status"] = "handling"
             return _common.answer(200, {"orderId": ref, "status": order["status"]})
         if not isinstance(req, dict) or req.get("type") != "Output" or not str(req.get("trackingNumber") or "").strip():
             return _common.answer(400, {"error": "Se requiere type Output y trackingNumber"})
-        if order["status"] != "handling":
+        if order["status"] == "invoiced" and order.get("trackingNumber") != req["trackingNumber"]:
+            return _common.answer(409, {"error": "El pedido %s ya se envio con la guia %s" % (ref, order.get("trackingNumber"))})
+        if order["status"] not in ("handling", "invoiced"):
             return _common.answer(409, {"error": "El pedido %s esta %s y no puede enviarse" % (ref, order["status"])})
         order.update(status="invoiced", trackingNumber=req["trackingNumber"])
         return _common.answer(200, {"orderId": ref, "status": order["status"], "trackingNumber": req["trackingNumber"]})

@@ -11,7 +11,8 @@ and _Meli_getAccessData (token saved to m_configuration).
 Listings, shipments and the accepted app and tokens come from data/meli.json; changes are kept
 while the server runs. Errors follow the API's shape {"message","error","status","cause"}: 401 for an
 unknown token, 404 for an unknown item or shipment, 400 for a change the listing or shipment cannot
-take (bad status or quantity, activating with no stock, wrong buyer, already shipped).
+take (bad status or quantity, activating with no stock, wrong buyer, shipped before with another
+tracking number). Repeating a change with the same data answers as the first time.
 """
 import copy
 import secrets
@@ -129,7 +130,9 @@ def _shipment(state, shipment_id, body):
         return _error(400, "validation_error", "status %s is not valid for a custom shipment" % req.get("status"))
     if not req.get("tracking_number"):
         return _error(400, "validation_error", "tracking_number is required")
-    if ship["status"] != "ready_to_ship":
+    if ship["status"] == "shipped" and ship.get("tracking_number") != req["tracking_number"]:
+        return _error(400, "invalid_status", "Shipment %s was already shipped with tracking number %s" % (shipment_id, ship.get("tracking_number")))
+    if ship["status"] not in ("ready_to_ship", "shipped"):
         return _error(400, "invalid_status", "Shipment %s is %s and cannot be marked shipped" % (shipment_id, ship["status"]))
     ship.update(status="shipped", tracking_number=req["tracking_number"], speed=req.get("speed"))
     out = {"id": int(shipment_id)}

@@ -1,0 +1,154 @@
+Imports System.Reflection
+Imports Newtonsoft.Json.Linq
+Imports WeldeNex
+
+''' <summary>
+''' The jobs that call outside servers, run from their screens against the stand-ins in
+''' stubs/servers (started by test.sh), and what each job does when the server answers an error.
+''' What the program sent is read back from the stand-ins' request journal.
+''' </summary>
+Public Class OutsideServersTests
+    Implements IDisposable
+
+    Private Shared ReadOnly JournalFile As String = IO.Path.Combine(If(Environment.GetEnvironmentVariable("STUB_LOG_DIR"), "/tmp/weldenex-stubs"), "requests.jsonl")
+    Private ReadOnly journalStart As Long
+
+    Public Sub New()
+        journalStart = If(IO.File.Exists(JournalFile), New IO.FileInfo(JournalFile).Length, 0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseProgram()
+    End Sub
+
+    ''' <summary>Requests the stand-ins received during this test, for one server, in order.</summary>
+    Private Function Sent(server As String) As List(Of JObject)
+        Dim found As New List(Of JObject)
+        If Not IO.File.Exists(JournalFile) Then Return found
+        Using stream As New IO.FileStream(JournalFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+            stream.Seek(journalStart, IO.SeekOrigin.Begin)
+            Using reader As New IO.StreamReader(stream, Text.Encoding.UTF8)
+                Do
+                    Dim line = reader.ReadLine()
+                    If line Is Nothing Then Exit Do
+                    If line.Trim() = "" Then Continue Do
+                    Dim entry = JObject.Parse(line)
+                    If CStr(entry("server")) = server Then found.Add(entry)
+                Loop
+            End Using
+        End Using
+        Return found
+    End Function
+
+    Private Shared Sub SetConfig(name As String, value As String)
+        Db.Exec("DELETE FROM m_configuration WHERE `name` = @p0", name)
+        Db.Exec("INSERT INTO m_configuration (`name`, `value`, date_upd) VALUES (@p0, @p1, NOW())", name, value)
+    End Sub
+
+    ''' <summary>Types a key into a control as the keyboard does (raises its KeyPress).</summary>
+    Private Shared Sub PressKey(control As Control, key As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {New KeyPressEventArgs(key)})
+    End Sub
+
+    Private Shared Function Login() As MDIParent1
+        Db.AddUser("outside@test.local", "outside")
+        Dim main = StartProgram("outside@test.local", "outside")
+        Assert.True(main.MenuStrip.Visible)
+        Return main
+    End Function
+
+    Private Shared Function GridRows(grid As DataGridView) As List(Of String())
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
+            Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(If(c.Value, ""))).ToArray()).ToList()
+    End Function
+
+    ' ---- ShippmentQuote: postal code look-up, FedEx rate (SOAP through the proxy) and SrEnvios quote ----
+
+    Private Function OpenQuote(postalCode As String) As ShippmentQuote
+        Dim main = Login()
+        Dim quote = DirectCast(OpenMenu(main.ShippmentQuoteMenuItem), ShippmentQuote)
+        quote.TxtShippingPostalcode.Text = postalCode
+        PressKey(quote.TxtShippingPostalcode, ChrW(13))
+        Pump()
+        Return quote
+    End Function
+
+    Private Shared Sub QuoteParcel(quote As ShippmentQuote, kg As String, length As String, width As String, height As String)
+        quote.WeightTXT.Text = kg
+        quote.LenghtTXT.Text = length
+        quote.WidthTXT.Text = width
+        quote.HeightTXT.Text = height
+        quote.BtnShippmentQuote.PerformClick()
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub ShippmentQuoteFillsThePlaceAndListsFedexAndSrEnviosRates()
+        Dim quote = OpenQuote("64000")
+        Assert.Equal("Monterrey", quote.TxtShippingCity.Text)
+        Assert.Equal("Nuevo León", quote.TxtShippingState.Text)
+        Assert.Equal("NL", quote.StateCodeLBL.Text)
+
+        QuoteParcel(quote, "2.5", "30", "20", "15")
+        Assert.Empty(Ui.Messages)
+        Dim rows = GridRows(quote.ShippmentQuoteDataGridView)
+        ' FedEx: 3 kg billable (30x20x15 cm / 5000 = 1.8 < 2.5, rounded up), zone 3 (centro -> norte):
+        ' (199 + 2 * 15.50) + 8.5 % fuel + 16 % IVA = 289.48.
+        Assert.Equal({"Lormelix", "Fedex", "FEDEX_EXPRESS_SAVER", "5", "289.48"}, rows(0))
+        ' SrEnvios: the four services that reach the north, cheapest first.
+        Assert.Equal({"REDPACK", "ESTAFETA", "FEDEX", "ESTAFETA"}, rows.Skip(1).Select(Function(r) r(1)).ToArray())
+        Assert.Equal({"SrEnvios", "REDPACK", "Ecoexpress", "4", "160.00"}, rows(1))
+
+        Dim fedex = Sent("fedex").Single()
+        Assert.Contains("<PostalCode>64000</PostalCode>", CStr(fedex("body")))
+        Assert.Contains("<ServiceType>FEDEX_EXPRESS_SAVER</ServiceType>", CStr(fedex("body")))
+        Assert.Equal("""http://fedex.com/ws/rate/v24/getRates""", CStr(fedex("headers")("soapaction")))
+        Dim srenvios = JObject.Parse(CStr(Sent("srenvios").Single()("body")))
+        Assert.Equal("64000", CStr(srenvios("zip_to")))
+        Assert.Equal("2.5", CStr(srenvios("parcel")("weight")))
+    End Sub
+
+    <Fact>
+    Public Sub ShippmentQuoteFallsBackToTwoDayFreightWhenFedexRefusesTheService()
+        Dim quote = OpenQuote("68000")
+        Assert.Equal("Oaxaca de Juárez", quote.TxtShippingCity.Text)
+        Assert.Equal("OA", quote.StateCodeLBL.Text)
+
+        QuoteParcel(quote, "2.5", "30", "20", "15")
+        Assert.Equal({"No se pudo cotizar Lormelix-Fedex: There are no valid services available."}, Ui.Messages)
+        Dim rows = GridRows(quote.ShippmentQuoteDataGridView)
+        ' Zone 2 (centro -> sur) for 3 kg: 352 + 2 * 8.90 = 369.80, + 31.43 fuel, + 64.20 IVA = 465.43.
+        Assert.Equal({"Lormelix", "Fedex", "FEDEX_2_DAY_FREIGHT", "5", "465.43"}, rows(0))
+        Assert.Equal(2, Sent("fedex").Count)
+        ' Only Estafeta Terrestre and Redpack reach the south.
+        Assert.Equal(3, rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ShippmentQuoteShowsTheErrorsOfBothServicesForAnOverweightParcel()
+        Dim quote = OpenQuote("64000")
+        QuoteParcel(quote, "90", "30", "20", "15")
+        Assert.Equal(2, Ui.Messages.Count)
+        Assert.Equal("No se pudo cotizar Lormelix-Fedex: Package 1 - Weight exceeds the maximum of 68 kg for this service.", Ui.Messages(0))
+        ' SrEnvios refuses with 422; the job gets the error text instead of a JSON list.
+        Assert.StartsWith("Ocurrio un error al consultar API SrEnvios: ", Ui.Messages(1))
+        ' The two-day freight service carries up to 1000 kg: 398 + 89 * 10.40 = 1323.60, + 112.51 fuel,
+        ' + 229.78 IVA = 1665.89.
+        Assert.Equal({"Lormelix", "Fedex", "FEDEX_2_DAY_FREIGHT", "5", "1665.89"}, GridRows(quote.ShippmentQuoteDataGridView).Single())
+        Assert.Equal(422, CInt(Sent("srenvios").Single()("status")))
+    End Sub
+
+    <Fact>
+    Public Sub ShippmentQuotePostalCodeUnknownLeavesThePlaceAndInvalidShowsAnError()
+        Dim quote = OpenQuote("99999")
+        Assert.Equal("", quote.TxtShippingCity.Text)
+        Assert.Empty(Ui.Messages)
+        quote.TxtShippingPostalcode.Text = "12a45"
+        PressKey(quote.TxtShippingPostalcode, ChrW(13))
+        Pump()
+        Assert.Single(Ui.Messages)
+        Assert.StartsWith("Ocurrio un error: ", Ui.Messages(0))
+        Assert.Contains("400", Ui.Messages(0))
+        Assert.Equal({"/v2/codigo_postal/99999", "/v2/codigo_postal/12a45"}, Sent("cp").Select(Function(r) CStr(r("path"))).ToArray())
+    End Sub
+End Class
