@@ -66,7 +66,7 @@ INSERT INTO warranty_type (warranty_type_id, warranty_name) VALUES (1,'Cambio'),
 INSERT INTO channel (channel_id, channel_name) VALUES
  (1,'Mercado Libre'),(2,'Linio'),(3,'Amazon'),(4,'Walmart'),(5,'Liverpool'),(6,'Claroshop'),(7,'Sears'),(8,'Shopee'),(9,'Directo');
 INSERT INTO carrier (carrier_id, carrier_name) VALUES
- (1,'FedEx'),(2,'DHL'),(3,'Estafeta'),(4,'Mercado Envios'),(5,'99 Minutos'),(6,'Redpack'),(7,'Paquetexpress');
+ (1,'FedEx'),(2,'99 Minutos'),(3,'Estafeta'),(4,'Mercado Envios'),(5,'DHL'),(6,'Redpack'),(7,'Paquetexpress'),(8,'UPS');
 INSERT INTO sale_order_folio (carrier_id, estatus, folio) VALUES (6,1,'RP0000001'),(6,1,'RP0000002'),(6,1,'RP0000003');
 INSERT INTO status_code (carrier_id, status_code, status_code_name) VALUES
  (1,'PU','Recolectado'),(1,'IT','En transito'),(1,'DL','Entregado'),(6,'1','En transito'),(6,'2','Entregado');
@@ -116,14 +116,14 @@ INSERT INTO payment_concept (payment_concept_id, concept_name) VALUES
  (1,'Producto'),(2,'Flete maritimo'),(3,'Flete terrestre'),(4,'Aduana'),(5,'Impuestos'),(6,'Otros');
 INSERT INTO bank_name (id, bank_id, bank_name) VALUES
  (1,1,'BBVA'),(2,2,'Santander'),(3,3,'Banorte'),(4,4,'HSBC'),(5,5,'Citibanamex'),(6,6,'Scotiabank');
-INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
+INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Cancelada'),(3,'Facturada'),(4,'Pagada');
 INSERT INTO accounts_payable_status (accounts_payable_status_id, accounts_payable_status_name) VALUES
  (1,'Pendiente'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
 
 INSERT INTO return_reason (id, reason_name) VALUES
  (1,'No lo quiere'),(2,'Defectuoso'),(3,'Producto equivocado'),(4,'Paquete no entregado'),(5,'Garantia');
-INSERT INTO return_status (id, return_status_name) VALUES (1,'Registrada'),(2,'Recibida'),(3,'Ingresada a inventario'),(4,'Cerrada');
-INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto');
+INSERT INTO return_status (id, return_status_name) VALUES (1,'Registrada'),(2,'Recibida'),(3,'Devuelta a proveedor'),(4,'Refurbish'),(5,'Ingresada a inventario');
+INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto'),(7,'Sin revisar');
 
 INSERT INTO product_mkp_status (mkp, status_name) VALUES
  ('MLM','active'),('MLM','paused'),('MLM','closed'),('LINIO','active'),('LINIO','inactive');

@@ -6,6 +6,20 @@ Public Class MDIParent1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves every window disabled when a dialog ends with Me.Dispose() instead of Close(), as most
+    ''' of the program's dialogs do: once no dialog is open any more, the windows are enabled again.
+    ''' </summary>
+    Shared Sub New()
+        AddHandler Application.Idle, Sub()
+                                         Dim open = Application.OpenForms.Cast(Of Form).ToList()
+                                         If open.Any(Function(f) f.Modal) Then Exit Sub
+                                         For Each f In open.Where(Function(x) Not x.Enabled)
+                                             f.Enabled = True
+                                         Next
+                                     End Sub
+    End Sub
+
     ''' <summary>Opens a screen of the menu as a child of this window, or brings it to the front.</summary>
     Public Sub _OpenChild(ByVal child As Form)
         child.MdiParent = Me

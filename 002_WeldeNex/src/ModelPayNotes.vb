@@ -11,11 +11,11 @@ Module ModelPayNotes
     Public Function _addPayNote(ByVal supplier_id, ByVal amount, ByVal invoice_code) As Integer
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
         Try
-            cmd.CommandText = "INSERT INTO paynote_header (supplier_id, extended_cost_tax_exc, invoice_nbr, current_status_id, user_id, date_created)
-                               VALUES (@supplier_id, @extended_cost_tax_exc, @invoice_nbr, 1, @user_id, NOW()); SELECT LAST_INSERT_ID();"
+            cmd.CommandText = "INSERT INTO paynote_header (supplier_id, extended_cost_tax_exc, invoice_code, current_status_id, user_id, date_created)
+                               VALUES (@supplier_id, @extended_cost_tax_exc, @invoice_code, 1, @user_id, NOW()); SELECT LAST_INSERT_ID();"
             cmd.Parameters.AddWithValue("@supplier_id", supplier_id)
             cmd.Parameters.AddWithValue("@extended_cost_tax_exc", amount)
-            cmd.Parameters.AddWithValue("@invoice_nbr", invoice_code)
+            cmd.Parameters.AddWithValue("@invoice_code", invoice_code)
             cmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
             Return ModelMain._execScalar(cmd)
         Catch ex As Exception

@@ -107,6 +107,7 @@ Public Module Ui
         Dim until = DateTime.Now.AddMilliseconds(ms)
         Do
             Application.DoEvents()
+            Application.RaiseIdle(EventArgs.Empty)
             Threading.Thread.Sleep(5)
         Loop While DateTime.Now < until
     End Sub
