@@ -107,7 +107,7 @@ SELECT v.*,
          AND x.purchase_order_status_id = 2 ORDER BY x.date_add DESC LIMIT 1) AS unit_cost_tax_exc_last_rec,
        (SELECT a.avg_cost FROM product_avg_cost AS a WHERE a.product_id = v.product_id ORDER BY a.date_created DESC LIMIT 1) AS product_avg_cost,
        (SELECT so.comission FROM sale_order_statement AS so WHERE so.reference_order_number = v.reference_order_number LIMIT 1) AS comission,
-       (SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1) AS mediation_status,
+       IFNULL((SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1), '') AS mediation_status,
        (SELECT sc.comments FROM sale_order_comments AS sc WHERE sc.sale_order_id = v.sale_order_id ORDER BY sc.date_created DESC LIMIT 1) AS canceled_comments
 FROM v_getSaleOrderDetailList2 AS v;
 

@@ -29,6 +29,16 @@ Public Class ReturnsTests
                         VALUES (@p0, @p1, CONCAT('ORD-', @p2), 1, @p2, 1, @p3, 1, @p4, 2, 0, NOW())", product, sku, tracking, status, state)
     End Function
 
+    ''' <summary>A sale of one unit of the product, shipped with the tracking number; returns its sale_order_id.</summary>
+    Private Function NewSale(product As Integer, order As String, tracking As String) As Integer
+        Db.Exec("DELETE h, d FROM sale_order_header h LEFT JOIN sale_order_detail d ON d.sale_order_id = h.sale_order_id WHERE h.reference_order_number = @p0", order)
+        Db.Exec("DELETE FROM `return` WHERE reference_order_number = @p0", order)
+        Db.Exec("DELETE FROM return_package_reception WHERE tracking_number = @p0", tracking)
+        Dim id = Db.Exec("INSERT INTO sale_order_header (reference_order_number, tracking_number, customer_id, carrier_id, sale_order_status_id, date_add) VALUES (@p0, @p1, 27, 1, 3, NOW())", order, tracking)
+        Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id) VALUES (@p0, @p1, 1, 3)", id, product)
+        Return id
+    End Function
+
     Private Function Search(main As MDIParent1, text As String) As ReturnList
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.SearchTxt.Text = text
@@ -109,6 +119,128 @@ Public Class ReturnsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE id_return = @p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub ATrackingNumberIsRegisteredOnlyOnce()
+        Dim product = NewProduct("DEV-DUP")
+        AddReturn(product, "DEV-DUP", "TRK-7301")
+        Assert.True(ModelReturns._CountTrackingNumber("TRK-7301"))
+        Assert.False(ModelReturns._CountTrackingNumber("TRK-7399"))
+        Dim main = Start()
+        DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList).Button1.PerformClick()
+        Pump()
+        Dim f = DirectCast(main.ActiveMdiChild, ReturnsForm)
+        f.ReferenceOrderNumberTXT.Text = "ORD-7301"
+        f.TrackingNumberTXT.Text = "TRK-7301"
+        f.CBCarrier_id.SelectedValue = 1
+        f.Button1.PerformClick()
+        Assert.Equal({"Este numero de guia ya fue registrado"}, Ui.Messages)
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE tracking_number = 'TRK-7301'"))
+    End Sub
+
+    <Fact>
+    Public Sub EditingMovesTheStatusAndStatus5EntersStock()
+        Dim product = NewProduct("DEV-EDIT")
+        Dim id = AddReturn(product, "DEV-EDIT", "TRK-7401")
+        Dim main = Start()
+        Dim open = Function() As ReturnsForm
+                       Dim list = Search(main, "DEV-EDIT")
+                       list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+                       Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+                       Return Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+                   End Function
+        Dim f = open()
+        Assert.Equal("TRK-7401", f.TrackingNumberTXT.Text)
+        f.ReturnStatusIdCB.SelectedValue = 2
+        f.Button1.PerformClick()
+        Assert.Equal(2, Db.Scalar("SELECT current_status FROM `return` WHERE id_return = @p0", id))
+        f = open()
+        f.ReturnStatusIdCB.SelectedValue = 5
+        Ui.Dialogs.Enqueue(Sub(d)
+                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431
+                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
+                           End Sub)
+        f.Button1.PerformClick()
+        Assert.Equal({5, 431}, Db.Table("SELECT current_status, location_id FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
+        Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
+        Pump()
+        Assert.False(open().DataGridView1.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Status5NeedsTheStockRight()
+        Dim product = NewProduct("DEV-RIGHT")
+        Dim id = AddReturn(product, "DEV-RIGHT", "TRK-7501")
+        Dim main = Start("menu_warehouse=1, warehouse_returns=1")
+        Dim list = Search(main, "DEV-RIGHT")
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+        f.ReturnStatusIdCB.SelectedValue = 5
+        f.Button1.PerformClick()
+        Assert.Equal("No tiene privilegios para modificar el inventario (warehouse_changestock=0)", Ui.Messages.Last())
+        Assert.Equal(1, Db.Scalar("SELECT current_status FROM `return` WHERE id_return = @p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub TrackingSearchCreatesTheReturnOfTheSale()
+        Dim product = NewProduct("DEV-TRK")
+        NewSale(product, "ORD-7601", "TRK-7601")
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.ReturnSearchbyTrackingNumberMenuItem), ReturnSearchbyTrackingNumber)
+        f.TrackingNumberTxt.Text = "TRK-7601"
+        f.Button1.PerformClick()
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Handler(f, "DataGridView1_CellDoubleClick", f.DataGridView1, New DataGridViewCellEventArgs(7, 0))
+        Dim r = Db.Table("SELECT * FROM `return` WHERE reference_order_number = 'ORD-7601'").Rows(0)
+        Assert.Equal({product, 1, 4, 1, 5, 7, 1}, {r("product_id"), r("channel_id"), r("carrier_id"), r("current_status"), r("reason_id"), r("merchandise_state_id"), r("quantity")})
+        Assert.Equal(CStr(r("id_return")), Global.WeldeNex.My.MyProject.Forms.ReturnsForm.ReturnIdTXT.Text)
+        f.Button1.PerformClick()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+        Handler(f, "DataGridView1_CellDoubleClick", f.DataGridView1, New DataGridViewCellEventArgs(7, 0))
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = 'ORD-7601'"))
+    End Sub
+
+    <Fact>
+    Public Sub PackageReceptionCreatesTheReturnOnce()
+        Dim product = NewProduct("DEV-PKG")
+        NewSale(product, "ORD-7701", "7701000001")
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.WarehousePackageReceptionMenuItem), WarehousePackageReception)
+        For i = 1 To 2
+            f.TrackingNumberTXT.Text = "7701000001"
+            Handler(f, "TrackingNumberTXT_KeyPress", f.TrackingNumberTXT, New KeyPressEventArgs(ChrW(Keys.Return)))
+        Next
+        Dim r = Db.Table("SELECT * FROM `return` WHERE reference_order_number = 'ORD-7701'")
+        Assert.Equal(1, r.Rows.Count)
+        Assert.Equal({product, 5, 2, 5, 7}, {r.Rows(0)("product_id"), r.Rows(0)("carrier_id"), r.Rows(0)("current_status"), r.Rows(0)("reason_id"), r.Rows(0)("merchandise_state_id")})
+        Assert.Equal(2L, Db.Scalar("SELECT COUNT(*) FROM return_package_reception WHERE tracking_number = '7701000001' AND carrier_name = 'DHL' AND reception_status = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderDetailCreatesAReturn()
+        Dim product = NewProduct("DEV-SOD")
+        Dim sale = NewSale(product, "ORD-7801", "TRK-7801")
+        Dim id = AddReturn(product, "DEV-SOD", "TRK-7801")
+        Db.Exec("UPDATE `return` SET sale_order_id = @p0 WHERE id_return = @p1", sale, id)
+        Dim main = Start()
+        Dim list = Search(main, "DEV-SOD")
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(11)
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Ui.Answers.Enqueue(DialogResult.Yes)
+                               Dim tab As Control = DirectCast(d, SaleOrderDetailForm).BtnCrearDev
+                               Do Until TypeOf tab Is TabPage : tab = tab.Parent : Loop
+                               DirectCast(tab.Parent, TabControl).SelectedTab = tab
+                               DirectCast(d, SaleOrderDetailForm).BtnCrearDev.PerformClick()
+                               d.Close()
+                           End Sub)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(11, 0))
+        Dim r = Db.Table("SELECT * FROM `return` WHERE reference_order_number = 'ORD-7801' AND id_return <> @p0", id).Rows(0)
+        Assert.Contains("Se creo correctamente la devolucion: " & r("id_return"), Ui.Messages)
+        Assert.Equal({product, "TRK-7801", 1, 1, 7}, {r("product_id"), r("tracking_number"), r("current_status"), r("reason_id"), r("merchandise_state_id")})
     End Sub
 
 End Class
