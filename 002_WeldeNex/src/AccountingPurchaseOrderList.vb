@@ -13,6 +13,15 @@ Public Class AccountingPurchaseOrderList
             .ValueMember = "supplier_id"
             .SelectedIndex = 0
         End With
+        ' Purchase-line status filter; 0 is the placeholder meaning all statuses.
+        _cmd_supp.CommandText = "SELECT 0 AS 'purchase_order_status_id', '--Todos--' AS 'status_name' UNION SELECT purchase_order_status_id, status_name FROM purchase_order_status ORDER BY 1"
+        Dim ds_status_list = ModelMain._GetDataSet(_cmd_supp, "ds_status_list")
+        With StatusIdCB
+            .DataSource = ds_status_list.Tables(0)
+            .DisplayMember = "status_name"
+            .ValueMember = "purchase_order_status_id"
+            .SelectedIndex = 0
+        End With
         ' The default range runs from today to tomorrow, so the two date strings differ and
         ' _Search takes the BETWEEN branch rather than the LIKE branch.
         DateTimePicker1.Value = Date.Now.AddDays(0)
