@@ -89,4 +89,119 @@ Public Class PaymentsTests
         Assert.Equal("delivered", Db.Scalar("SELECT shipping_status FROM sale_order_header WHERE reference_order_number = 'PN-0101'"))
     End Sub
 
+    ''' <summary>An open pay note of the supplier, with one line of the PO when given.</summary>
+    Private Function NewPayNote(supplier As Integer, Optional po As Integer = 0) As Integer
+        Dim note = Db.Exec("INSERT INTO paynote_header (supplier_id, extended_cost_tax_exc, current_status_id, date_created) VALUES (@p0, 0, 1, NOW())", supplier)
+        If po <> 0 Then Db.Exec("INSERT INTO paynote_detail (paynote_id, product_id, quantity, cost_tax_exc, discount, extended_cost_tax_exc, purchase_order_id, purchase_order_detail_id, supplier_id)
+                                 SELECT @p0, product_id, quantity, unit_cost_tax_exc, 0, quantity * unit_cost_tax_exc, purchase_order_id, purchase_order_detail_id, @p1 FROM purchase_order_detail WHERE purchase_order_id = @p2", note, supplier, po)
+        Return note
+    End Function
+
+    Private Function OpenPayNote(main As MDIParent1, supplier As Integer) As AccountingPayNotesForm
+        Dim list = DirectCast(OpenMenu(main.AccountingPayNotesListMenuItem), AccountingPayNotesList)
+        list.CBSupplier_id.SelectedValue = supplier
+        list.Button3.PerformClick()
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Pump()
+        Return DirectCast(main.ActiveMdiChild, AccountingPayNotesForm)
+    End Function
+
+    <Fact>
+    Public Sub PayNoteLinesAreAddedCostedAndDeleted()
+        Dim supplier = NewSupplier("Prov Lineas")
+        Dim po = NewPurchase(supplier, "PN-0201", 80D)
+        Dim note = NewPayNote(supplier)
+        Dim f = OpenPayNote(Start(), supplier)
+        Assert.Contains("Sin resultados en la busqueda", Ui.Messages)
+        Assert.Equal(CStr(note), f.PayNoteIdTxt.Text)
+        f.NewOCTxt.Text = po
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        f.Button2.PerformClick()
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+        Assert.Equal("160.00", f.ExtendedCostTaxExcTXT.Text)
+        Assert.Equal(note, Db.Scalar("SELECT paynote_id FROM purchase_order_detail WHERE purchase_order_id = @p0", po))
+
+        ' 2 units at 70 less 10 % = 126, on the line, the note's total and the product's cost.
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("cost_tax_exc")
+        f.DataGridView1.CurrentRow.Cells("cost_tax_exc").Value = 70D
+        f.DataGridView1.CurrentRow.Cells("discount").Value = 10D
+        Handler(f, "DataGridView1_CellEndEdit", f.DataGridView1, New DataGridViewCellEventArgs(12, 0))
+        Assert.Equal("126.00", f.ExtendedCostTaxExcTXT.Text)
+        Assert.Equal({126D, 126D}, {CDec(Db.Scalar("SELECT extended_cost_tax_exc FROM paynote_detail WHERE paynote_id = @p0", note)),
+                                    CDec(Db.Scalar("SELECT extended_cost_tax_exc FROM paynote_header WHERE paynote_id = @p0", note))})
+        Assert.Equal(70D, CDec(Db.Scalar("SELECT p.cost_tax_exc FROM product p JOIN purchase_order_detail d ON d.product_id = p.product_id WHERE d.purchase_order_id = @p0", po)))
+
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Handler(f, "DataGridView1_UserDeletingRow", f.DataGridView1, New DataGridViewRowCancelEventArgs(f.DataGridView1.Rows(0)))
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM paynote_detail WHERE paynote_id = @p0", note))
+        Assert.Equal(DBNull.Value, Db.Scalar("SELECT paynote_id FROM purchase_order_detail WHERE purchase_order_id = @p0", po))
+    End Sub
+
+    Private Function Invoice(f As AccountingPayNotesForm, nbr As String) As String
+        Dim pdf = IO.Path.GetTempFileName(), xml = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(pdf, "%PDF-1.4") : IO.File.WriteAllText(xml, "<cfdi/>")
+        f.PayNoteStatusCB.SelectedValue = 3
+        f.InvoiceNbrTxt.Text = nbr
+        f.InvoiceDateTxt.Value = New Date(2026, 3, 2)
+        f.InvoicePDFPathTxt.Text = pdf
+        f.InvoiceXMLPathTxt.Text = xml
+        Ui.Messages.Clear()
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        f.Button1.PerformClick()
+        Return Ui.Messages.Last()
+    End Function
+
+    <Fact>
+    Public Sub InvoicedPayNoteBecomesAnAccountPayableAndIsLocked()
+        Dim supplier = NewSupplier("Prov Factura")
+        Dim nbr = "FAC-" & supplier
+        Dim note = NewPayNote(supplier, NewPurchase(supplier, "PN-0301", 25D))
+        Dim main = Start()
+        Dim f = OpenPayNote(main, supplier)
+        Assert.Equal("Los cambios se guardaron", Invoice(f, nbr))
+        Assert.Equal({3, nbr}, Db.Table("SELECT current_status_id, invoice_nbr FROM paynote_header WHERE paynote_id = @p0", note).Rows(0).ItemArray)
+        Dim ap = Db.Table("SELECT * FROM mu_v_accounts_payable WHERE paynote_id = @p0", note).Rows(0)
+        Assert.Equal({nbr, 50D, supplier, "PN", "Pendiente", New Date(2026, 3, 2)}, {ap("invoice_nbr"), CDec(ap("extended_cost_tax_exc")), ap("supplier_id"), ap("source"), ap("accounts_payable_status_name"), ap("invoice_date")})
+        Assert.Equal("%PDF-1.4", Text.Encoding.ASCII.GetString(Convert.FromBase64String(Db.Scalar("SELECT invoice_pdf FROM accounts_payable WHERE paynote_id = @p0", note))))
+
+        ' Once invoiced the note is read-only and its lines cannot be deleted.
+        CloseProgram()
+        f = OpenPayNote(Start(), supplier)
+        Assert.False(f.Button1.Enabled Or f.Button2.Enabled Or f.PayNoteStatusCB.Enabled)
+        Ui.Messages.Clear()
+        Dim args = New DataGridViewRowCancelEventArgs(f.DataGridView1.Rows(0))
+        Handler(f, "DataGridView1_UserDeletingRow", f.DataGridView1, args)
+        Assert.True(args.Cancel)
+        Assert.Equal({"Esta nota de pago ya esta facturada, no se pueden modificar lineas"}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceNumberIsUsedOnceAndCancellingNeedsNoInvoice()
+        Dim supplier = NewSupplier("Prov Duplicada")
+        Dim nbr = "FAC-" & supplier
+        Dim first = NewPayNote(supplier, NewPurchase(supplier, "PN-0401", 10D))
+        Db.Exec("UPDATE paynote_header SET invoice_nbr = @p0, current_status_id = 3 WHERE paynote_id = @p1", nbr, first)
+        Dim second = NewPayNote(supplier, NewPurchase(supplier, "PN-0402", 10D))
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.AccountingPayNotesListMenuItem), AccountingPayNotesList)
+        list.CBSupplier_id.SelectedValue = supplier
+        list.Button3.PerformClick()
+        Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Dim row = list.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("paynote_id").Value = second)
+        list.DataGridView1.CurrentCell = row.Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Pump()
+        Dim f = DirectCast(main.ActiveMdiChild, AccountingPayNotesForm)
+        Assert.Equal("Esta factura ya fue ingresada a otra Nota de Pago", Invoice(f, nbr))
+        Assert.Equal(1, Db.Scalar("SELECT current_status_id FROM paynote_header WHERE paynote_id = @p0", second))
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM accounts_payable WHERE paynote_id = @p0", second))
+
+        f.PayNoteStatusCB.SelectedValue = 2
+        f.CommentsTXT.Text = "Sin factura"
+        Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
+        f.Button1.PerformClick()
+        Assert.Equal({2, "Sin factura"}, Db.Table("SELECT current_status_id, comments FROM paynote_header WHERE paynote_id = @p0", second).Rows(0).ItemArray)
+    End Sub
+
 End Class
