@@ -204,4 +204,33 @@ Public Class PaymentsTests
         Assert.Equal({2, "Sin factura"}, Db.Table("SELECT current_status_id, comments FROM paynote_header WHERE paynote_id = @p0", second).Rows(0).ItemArray)
     End Sub
 
+    <Fact>
+    Public Sub AccountsPayableListAndTheInvoicePayments()
+        Dim supplier = NewSupplier("Prov CxP")
+        Dim note = NewPayNote(supplier, NewPurchase(supplier, "PN-0501", 30D))
+        Dim ap = Db.Exec("INSERT INTO accounts_payable (invoice_nbr, invoice_date, extended_cost_tax_exc, source, source_id, supplier_id, paynote_id, current_status_id, date_created)
+                          VALUES (@p0, '2026-03-02', 60, 'PN', @p1, @p2, @p1, 1, NOW())", "FAC-" & supplier, note, supplier)
+        Db.Exec("INSERT INTO accounts_payable (invoice_nbr, extended_cost_tax_exc, supplier_id, current_status_id, date_created) VALUES ('X', 15.5, @p0, 3, NOW())", supplier)
+        Dim payment = Db.Exec("INSERT INTO payment_note (supplier_id, amount_usd, bank_type_id, payment_type_id, comments, date_payment, date_created) VALUES (@p0, 60, 1, 1, 'Transferencia', NOW(), NOW())", supplier)
+        Db.Exec("INSERT INTO payment_note_purchase (payment_note_id, source, source_id, amount_payed_usd, payment_type_id) VALUES (@p0, 'AP', @p1, 60, 1)", payment, ap)
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.AccountingAPMenuItem), AccountingAP)
+        list.CBSupplier_id.SelectedValue = supplier
+        list.Button3.PerformClick()
+        Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Assert.Equal("75.50", list.TXTTotalAmount.Text)
+        list.StatusIdCB.SelectedValue = 1
+        list.Button3.PerformClick()
+        Assert.Equal(1, list.DataGridView1.Rows.Count)
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(2)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(2, 0))
+        Pump()
+        Dim f = Global.WeldeNex.My.MyProject.Forms.AccountingPoPayments
+        Assert.Equal({"FAC-" & supplier, CStr(note), CStr(ap)}, {f.InvoiceNbrTXT.Text, f.PayNoteiDLBL.Text, f.Ap_IdTxt.Text})
+        Assert.Equal({CStr(payment), "FAC-" & supplier, "BBVA", "Pago unico", "Transferencia"},
+                     {"payment_id", "invoice_nbr", "reference", "payment_form_name", "comments"}.Select(Function(c) CStr(f.DataGridView1.Rows(0).Cells(c).Value)))
+        Assert.Equal(1, f.DataGridView2.Rows.Count)
+        Assert.Equal(60D, CDec(f.DataGridView2.Rows(0).Cells("extended_cost_tax_exc").Value))
+    End Sub
+
 End Class
