@@ -345,7 +345,8 @@ LEFT JOIN payment_type AS pt ON pt.payment_type_id = pnp.payment_type_id
 LEFT JOIN `user` AS u ON u.user_id = pn.user_id
 WHERE pnp.source = 'CONT';
 
--- Purchase order totals (from the quotations of its lines) and what has been paid on them by payment type.
+-- Purchase order totals (from the quotations of its lines), what has been paid on them by payment type, and the rest
+-- left to pay (pago_restante: total less what payment notes applied to the PO).
 CREATE VIEW ralvenor_v_purchase_order_list AS
 SELECT h.purchase_order_id, s.supplier_name,
        (SELECT c.container_name FROM container_oc_product AS co JOIN container AS c ON c.container_id = co.container_id
@@ -357,7 +358,10 @@ SELECT h.purchase_order_id, s.supplier_name,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_usd,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc * IFNULL(d.exchange_type,0)),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_mxn,
        (SELECT IFNULL(SUM(d.quantity * d.special_price),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_usd,
-       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn
+       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS subtotal_usd,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id)
+         - (SELECT IFNULL(SUM(x.amount_payed_usd),0) FROM payment_note_purchase AS x WHERE x.source_id = h.purchase_order_id AND x.source = 'PO') AS pago_restante
 FROM purchase_order_header AS h
 LEFT JOIN supplier AS s ON s.supplier_id = h.supplier_id;
 

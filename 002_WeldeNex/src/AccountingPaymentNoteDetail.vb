@@ -57,8 +57,8 @@ Public Class AccountingPaymentNoteDetail
             ' For example, 1234.5 is shown as "1,234.50".
             PaymentNoteAmuntTxt.Text = _amount.ToString("0,0.00")
             ExchangeTypeTxt.Text = ds.Tables(0).Rows(0)("exchange_type")
-            BankCB.SelectedValue = ds.Tables(0).Rows(0)("bank_type_id")
-            DatePaymentTxt.Text = String.Format("{0:dd-MM-yyyy hh:mm:ss}", ds.Tables(0).Rows(0)("date_payment").ToString)
+            BankCB.SelectedValue = ds.Tables(0).Rows(0)("bank_type_id").ToString
+            DatePaymentTxt.Value = ds.Tables(0).Rows(0)("date_payment")
             CommentsTxt.Text = ds.Tables(0).Rows(0)("comments")
         End If
     End Sub
@@ -80,6 +80,8 @@ Public Class AccountingPaymentNoteDetail
         b.advance_mxn,
         b.final_payment_usd,
         b.final_payment_mxn,
+        b.subtotal_usd,
+        b.pago_restante,
         b.total_special_usd,
         b.total_special_mxn,
         b.container_name,

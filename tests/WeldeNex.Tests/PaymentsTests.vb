@@ -233,4 +233,61 @@ Public Class PaymentsTests
         Assert.Equal(60D, CDec(f.DataGridView2.Rows(0).Cells("extended_cost_tax_exc").Value))
     End Sub
 
+    <Fact>
+    Public Sub PaymentNoteIsCreatedAppliedAndEdited()
+        Dim supplier = NewSupplier("Prov Pago")
+        Dim po1 = NewPurchase(supplier, "PN-0601", 500D)
+        Dim po2 = NewPurchase(supplier, "PN-0602", 100D)
+        Dim pdf = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(pdf, "%PDF-1.4")
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.AccountingPaymentNoteListMenuItem), AccountingPaymentNoteList)
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, AccountingPaymentNoteForm)
+                               f.SupplierCBx.SelectedValue = supplier
+                               f.paymentTypeCBX.SelectedValue = "1"
+                               f.bankTypeCbx.SelectedValue = "2"
+                               f.amountUsdTxt.Text = "1500"
+                               f.exchangeTypeTxt.Text = "17.5"
+                               Handler(f, "amountUsdTxt_Leave", f.amountUsdTxt, EventArgs.Empty)
+                               Assert.Equal("26,250.00", f.amountMxnTtx.Text)
+                               f.attachmentTxt.Text = pdf
+                               f.commentaryTxt.Text = "Pago OC"
+                               f.savePaymentNoteBtn.PerformClick()
+                           End Sub)
+        list.Button1.PerformClick()
+        Pump()
+        Dim note = CInt(Db.Scalar("SELECT MAX(payment_note_id) FROM payment_note WHERE supplier_id = @p0", supplier))
+        Assert.Equal({"Se creo la nota de pago: " & note}, Ui.Messages)
+        Assert.Equal({1500D, 17.5D, 1, 2, "Pago OC"}, Db.Table("SELECT amount_usd, exchange_type, payment_type_id, bank_type_id, comments FROM payment_note WHERE payment_note_id = @p0", note).Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v), v)))
+        ModelPayNotes._addPayNotetoPurchaseOrder(note, po1, 1000D, 1)
+        ModelPayNotes._addPayNotetoPurchaseOrder(note, po2, 200D, 1)
+
+        list.SearchTxt.Text = "0,0," & note
+        list.Button3.PerformClick()
+        Assert.Equal(note, list.DataGridView1.Rows(0).Cells("payment_note_id").Value)
+        Assert.Equal(300D, CDec(list.DataGridView1.Rows(0).Cells("balance").Value))
+        Dim seen As New List(Of String)
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, AccountingPaymentNoteDetail)
+                               Try
+                                   seen.AddRange({f.PaymentNoteAmuntTxt.Text, f.TotalAmountPayedTxt.Text, f.BalanceTxt.Text, CStr(f.DataGridView4.Rows.Count)})
+                                   f.DataGridView4.Rows(1).Cells("amount_payed_usd").Value = "150"
+                                   f.BtnSave2.PerformClick()
+                                   seen.Add(f.BalanceTxt.Text)
+                                   f.PaymentNoteAmuntTxt.Text = "1600"
+                                   Ui.Answers.Enqueue(DialogResult.Yes)
+                                   f.BtnSave1.PerformClick()
+                                   seen.Add(f.BalanceTxt.Text)
+                               Finally
+                                   f.Close()
+                               End Try
+                           End Sub)
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Assert.Equal({"1,500.00", "1,200.00", "300.00", "2", "350.00", "450.00"}, seen)
+        Assert.Equal(150D, CDec(Db.Scalar("SELECT amount_payed_usd FROM payment_note_purchase WHERE payment_note_id = @p0 AND source_id = @p1", note, po2)))
+        Assert.Equal(1600D, CDec(Db.Scalar("SELECT amount_usd FROM payment_note WHERE payment_note_id = @p0", note)))
+    End Sub
+
 End Class
