@@ -290,4 +290,20 @@ Public Class PaymentsTests
         Assert.Equal(1600D, CDec(Db.Scalar("SELECT amount_usd FROM payment_note WHERE payment_note_id = @p0", note)))
     End Sub
 
+    <Fact>
+    Public Sub QuotationsToPayAreListedWithTheirTotals()
+        Dim supplier = NewSupplier("Prov Cotiza")
+        Dim product = Db.Exec("INSERT INTO product (product_name, seller_sku, supplier_id, active) VALUES ('Cotizado', 'COT-1', @p0, 1)", supplier)
+        For Each cost In {20D, 10D}
+            Db.Exec("INSERT INTO quotation_items (supplier_id, product_id, quantity, unit_cost, exchange_type, seafreight, current_status_id, date_production, date_created)
+                     VALUES (@p0, @p1, 10, @p2, 17, 50, 2, NOW(), NOW())", supplier, product, cost)
+        Next
+        Dim list = DirectCast(OpenMenu(Start().PaymentQuoteListMenuItem), PaymentQuoteList)
+        list.SupplierIdLB.ClearSelected()
+        list.SupplierIdLB.SelectedValue = supplier
+        list.Button3.PerformClick()
+        Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Assert.Equal({"90.00", "210.00", "100.00"}, {list.AdvanceUSDTxt.Text, list.SubTotalUSDTxt.Text, list.PaymentFinalWOSubUSDTxt.Text})
+    End Sub
+
 End Class
