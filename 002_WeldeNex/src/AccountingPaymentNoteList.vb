@@ -209,7 +209,7 @@ Public Class AccountingPaymentNoteList
 
         Dim date1 As Date = Date.Now
         Dim folderPath As String
-        folderPath = "C:\MerchantExportRALVENOR"
+        folderPath = "\MerchantExportRALVENOR"
         If Not System.IO.Directory.Exists(folderPath) Then
             System.IO.Directory.CreateDirectory(folderPath)
         End If
@@ -268,7 +268,7 @@ Public Class AccountingPaymentNoteList
         Next
         ofile.Close()
         MsgBox("Se exporto correctamente")
-        Process.Start(folderPath)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & folderPath.Replace("\", "/") & """") Else Process.Start(folderPath)
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick

@@ -455,7 +455,7 @@ Public Class AccountingPurchaseOrderList
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim fechahora = DateTime.Now
-        Dim myPath = "C:\MerchantExportRALVENOR"
+        Dim myPath = "\MerchantExportRALVENOR"
         If System.IO.Directory.Exists(myPath) = False Then
             System.IO.Directory.CreateDirectory(myPath)
         End If
@@ -499,7 +499,7 @@ Public Class AccountingPurchaseOrderList
         Next
         file.Close()
         MsgBox("Se exporto correctamente")
-        System.Diagnostics.Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & myPath.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(myPath)
     End Sub
 
     ''' <summary>

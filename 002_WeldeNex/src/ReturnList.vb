@@ -439,7 +439,7 @@ Public Class ReturnList
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim fecha As Date = DateTime.Now
-        Dim destDirectory As String = "C:\MerchantExportRALVENOR\return"
+        Dim destDirectory As String = "\MerchantExportRALVENOR\return"
         If Not System.IO.Directory.Exists(destDirectory) Then
             System.IO.Directory.CreateDirectory(destDirectory)
         End If
@@ -487,7 +487,7 @@ Public Class ReturnList
         MsgBox("Se exporto correctamente")
 
         ' Opens the export folder in the shell so the file can be picked up.
-        System.Diagnostics.Process.Start(destDirectory)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & destDirectory.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(destDirectory)
 
     End Sub
 

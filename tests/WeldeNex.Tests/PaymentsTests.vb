@@ -17,6 +17,17 @@ Public Class PaymentsTests
         Return StartProgram("pagos@test.local", "pagos")
     End Function
 
+    ''' <summary>Runs an "Exportar" button: returns the lines of the file it wrote, after checking it opened the folder.</summary>
+    Private Function Export(button As Button, prefix As String) As String()
+        Dim log = ReturnsTests.Opened()
+        Ui.Messages.Clear()
+        button.PerformClick()
+        Pump(300)
+        Assert.Equal({"Se exporto correctamente"}, Ui.Messages)
+        Assert.Matches("^/+MerchantExportRALVENOR$", IO.File.ReadAllText(log).Trim())
+        Return IO.File.ReadAllLines(New IO.DirectoryInfo("/MerchantExportRALVENOR").GetFiles(prefix & "*.txt").OrderBy(Function(f) f.LastWriteTime).Last().FullName)
+    End Function
+
     Private Function NewSupplier(name As String) As Integer
         Return Db.Exec("INSERT INTO supplier (supplier_name, active) VALUES (@p0, 1)", name)
     End Function
@@ -87,6 +98,10 @@ Public Class PaymentsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Equal("delivered", Db.Scalar("SELECT shipping_status FROM sale_order_header WHERE reference_order_number = 'PN-0101'"))
+        list.DataGridView1.Rows(0).Cells("chk").Value = True
+        Dim lines = Export(list.Button5, "bitacora_compras_")
+        Assert.Equal(2, lines.Length)
+        Assert.Contains(";PN-0101;", lines(1))
     End Sub
 
     ''' <summary>An open pay note of the supplier, with one line of the PO when given.</summary>
@@ -288,6 +303,8 @@ Public Class PaymentsTests
         Assert.Equal({"1,500.00", "1,200.00", "300.00", "2", "350.00", "450.00"}, seen)
         Assert.Equal(150D, CDec(Db.Scalar("SELECT amount_payed_usd FROM payment_note_purchase WHERE payment_note_id = @p0 AND source_id = @p1", note, po2)))
         Assert.Equal(1600D, CDec(Db.Scalar("SELECT amount_usd FROM payment_note WHERE payment_note_id = @p0", note)))
+        Handler(list, "LinkSelectAll_LinkClicked", list.LinkSelectAll, Nothing)
+        Assert.StartsWith("True;" & note & ";", Export(list.Button5, "paynotes_list_")(1))
     End Sub
 
     <Fact>
@@ -304,6 +321,8 @@ Public Class PaymentsTests
         list.Button3.PerformClick()
         Assert.Equal(2, list.DataGridView1.Rows.Count)
         Assert.Equal({"90.00", "210.00", "100.00"}, {list.AdvanceUSDTxt.Text, list.SubTotalUSDTxt.Text, list.PaymentFinalWOSubUSDTxt.Text})
+        Handler(list, "LinkSelectAll_LinkClicked", list.LinkSelectAll, Nothing)
+        Assert.Equal(3, Export(list.Button5, "quote_list_").Length)
     End Sub
 
 End Class

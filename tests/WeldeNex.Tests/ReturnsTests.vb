@@ -19,6 +19,19 @@ Public Class ReturnsTests
         Return StartProgram("dev@test.local", "dev")
     End Function
 
+    ''' <summary>"Exportar" opens the folder with the desktop's opener: its stand-in (stubs/pdfviewer) goes first on PATH.</summary>
+    Friend Shared Function Opened() As String
+        Dim root = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.Directory.Exists(IO.Path.Combine(root, "stubs", "pdfviewer"))
+            root = IO.Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Dim stub = IO.Path.Combine(root, "stubs", "pdfviewer")
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(stub) Then Environment.SetEnvironmentVariable("PATH", stub & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim log = IO.Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("PDFVIEWER_LOG", log)
+        Return log
+    End Function
+
     Private Function NewProduct(sku As String) As Integer
         Db.Exec("DELETE FROM `return` WHERE seller_sku = @p0", sku)
         Return Db.Exec("INSERT INTO product (product_name, seller_sku, supplier_id, active) VALUES (@p0, @p0, 1, 1)", sku)
@@ -241,6 +254,26 @@ Public Class ReturnsTests
         Dim r = Db.Table("SELECT * FROM `return` WHERE reference_order_number = 'ORD-7801' AND id_return <> @p0", id).Rows(0)
         Assert.Contains("Se creo correctamente la devolucion: " & r("id_return"), Ui.Messages)
         Assert.Equal({product, "TRK-7801", 1, 1, 7}, {r("product_id"), r("tracking_number"), r("current_status"), r("reason_id"), r("merchandise_state_id")})
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesTheTickedRows()
+        Dim product = NewProduct("DEV-EXP")
+        AddReturn(product, "DEV-EXP", "TRK-7901")
+        Dim id = AddReturn(product, "DEV-EXP", "TRK-7902")
+        Dim list = Search(Start(), "DEV-EXP")
+        Dim log = Opened()
+        Handler(list, "LinkUnselectAll_LinkClicked", list.LinkUnselectAll, Nothing)
+        list.DataGridView1.Rows(1).Cells("chk").Value = True
+        list.Button5.PerformClick()
+        Assert.Equal({"Se exporto correctamente"}, Ui.Messages)
+        Dim file = New IO.DirectoryInfo("/MerchantExportRALVENOR/return").GetFiles("returns_*.txt").OrderBy(Function(f) f.LastWriteTime).Last()
+        Dim lines = IO.File.ReadAllLines(file.FullName)
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("chk;id_return;", lines(0))
+        Assert.StartsWith("True;" & id & ";", lines(1))
+        Pump(300)
+        Assert.Equal({"/MerchantExportRALVENOR/return"}, IO.File.ReadAllLines(log))
     End Sub
 
 End Class
