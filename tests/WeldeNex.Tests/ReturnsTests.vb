@@ -135,6 +135,17 @@ Public Class ReturnsTests
     End Sub
 
     <Fact>
+    Public Sub WithoutTheReturnsRightNothingCanBeCreatedOrApplied()
+        Dim product = NewProduct("DEV-RO")
+        AddReturn(product, "DEV-RO", "TRK-7351")
+        Dim list = Search(Start("menu_warehouse=1"), "DEV-RO")
+        Assert.False(list.Button1.Enabled Or list.Button2.Enabled Or list.ActionMerchantCB.Enabled)
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Assert.False(Global.WeldeNex.My.MyProject.Forms.ReturnsForm.Button1.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ATrackingNumberIsRegisteredOnlyOnce()
         Dim product = NewProduct("DEV-DUP")
         AddReturn(product, "DEV-DUP", "TRK-7301")
