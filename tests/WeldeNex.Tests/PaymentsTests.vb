@@ -325,4 +325,38 @@ Public Class PaymentsTests
         Assert.Equal(3, Export(list.Button5, "quote_list_").Length)
     End Sub
 
+    <Fact>
+    Public Sub APaymentNoteIsAppliedToPurchaseOrdersUpToItsBalance()
+        Dim supplier = NewSupplier("Prov Aplica")
+        Dim pos = {NewPurchase(supplier, "PN-0701", 100D), NewPurchase(supplier, "PN-0702", 100D)}
+        Dim note = Db.Exec("INSERT INTO payment_note (supplier_id, amount_usd, payment_type_id, bank_type_id, date_payment, date_created) VALUES (@p0, 500, 2, 1, NOW(), NOW())", supplier)
+        Dim list = DirectCast(OpenMenu(Start("menu_purchase=1, menu_payment=1").PurchaseOrderListMenuItem), PurchaseOrderList)
+        list.CBSupplier_id.SelectedValue = supplier
+        list.Button3.PerformClick()
+        Handler(list, "LinkSelectAll_LinkClicked", list.LinkSelectAll, Nothing)
+        list.ActionMerchantCB.SelectedItem = "AplicarPago"
+        Dim apply = Sub(amounts As String())
+                        Ui.Dialogs.Enqueue(Sub(d)
+                                               Dim f = DirectCast(d, PurchaseSelectPaymentNote)
+                                               f.PaymentNoteListLBx.SelectedValue = CInt(note)
+                                               For i = 0 To amounts.Length - 1
+                                                   f.DataGridView1.Rows(i).Cells("amount_payed").Value = amounts(i)
+                                               Next
+                                               f.Btn1.PerformClick()
+                                               If Not f.IsDisposed Then f.Dispose()
+                                           End Sub)
+                        Ui.Messages.Clear()
+                        Ui.Answers.Enqueue(DialogResult.Yes)
+                        list.Button2.PerformClick()
+                        Pump()
+                    End Sub
+        apply({"300", "250"})
+        Assert.Equal("El monto aplicado es mayor al sado de la nota de pago. No se puede aplicar pago", Ui.Messages.Last())
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM payment_note_purchase WHERE payment_note_id = @p0", note))
+        apply({"300", "200"})
+        Assert.Equal("Se aplicaron cambios", Ui.Messages.Last())
+        Assert.Equal({pos(0) & ":300:2:PO", pos(1) & ":200:2:PO"}, Db.Table("SELECT CONCAT(source_id, ':', ROUND(amount_payed_usd), ':', payment_type_id, ':', source) FROM payment_note_purchase WHERE payment_note_id = @p0 ORDER BY source_id", note).Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        Assert.Equal(0D, CDec(Db.Scalar("SELECT balance FROM ralvenor_v_bitacora_payment_notes WHERE payment_note_id = @p0", note)))
+    End Sub
+
 End Class
