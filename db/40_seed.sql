@@ -119,7 +119,7 @@ INSERT INTO payment_concept (payment_concept_id, concept_name) VALUES
  (1,'Producto'),(2,'Flete maritimo'),(3,'Flete terrestre'),(4,'Aduana'),(5,'Impuestos'),(6,'Otros');
 INSERT INTO bank_name (id, bank_id, bank_name) VALUES
  (1,1,'BBVA'),(2,2,'Santander'),(3,3,'Banorte'),(4,4,'HSBC'),(5,5,'Citibanamex'),(6,6,'Scotiabank');
-INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
+INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Cancelada'),(3,'Facturada'),(4,'Pagada');
 INSERT INTO accounts_payable_status (accounts_payable_status_id, accounts_payable_status_name) VALUES
  (1,'Pendiente'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
 
