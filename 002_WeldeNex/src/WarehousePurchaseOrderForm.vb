@@ -3,7 +3,8 @@ Imports MySql.Data.MySqlClient
 ''' Receiving screen for one purchase order. WarehousePurchaseOrderList sets PurchaseOrderIdTxt before
 ''' Show. Each pending line goes into the location picked in WarehousePurchaseOrderRecLocationList
 ''' through SP_ProductStockUpdate_POReception (stock, kardex and average cost), then its line status
-''' becomes 2 when all that was ordered has arrived, or 3 when partial.
+''' becomes 2 when all that was ordered has arrived, or 3 when partial (the procedure sets the order's own
+''' status the same way).
 ''' </summary>
 Public Class WarehousePurchaseOrderForm
     Public location_id As Integer
@@ -83,13 +84,6 @@ Public Class WarehousePurchaseOrderForm
             MsgBox("No hay cantidades por recibir", MsgBoxStyle.Critical, "Error")
             Exit Sub
         End If
-
-        ' The order is complete (2) once every line is complete, otherwise incomplete (3).
-        Dim command As New MySqlCommand
-        command.CommandText = "SELECT COUNT(*) FROM purchase_order_detail WHERE purchase_order_id = @purchase_order_id AND IFNULL(purchase_order_status_id, 0) <> 2"
-        command.Parameters.AddWithValue("@purchase_order_id", po_id)
-        Dim pending As Integer = ModelMain._execScalar(command)
-        ModelPurchase._updPurchaseOrderHeaderStatus(po_id, If(pending = 0, 2, 3))
 
         MsgBox("Se recibieron correctamente los productos", MsgBoxStyle.Information, "Orden Surtida")
         Me.Dispose()
