@@ -132,4 +132,83 @@ Public Class WarehouseTests
         Assert.Equal(4, Stock(p, 434))
         Assert.Equal(2, CInt(Db.Scalar("SELECT current_status FROM transfer_header WHERE transfer_id = @p0", t)))
     End Sub
+    ''' <summary>A purchase order of supplier 1 with one line (quantity, c1..c4); returns (po, line).</summary>
+    Private Function PurchaseOrder(productId As Integer, qty As Integer, c1 As Decimal) As Integer()
+        Dim po = CInt(Db.Exec("INSERT INTO purchase_order_header (supplier_id, purchase_order_status_id, purchase_type_id, reference, date_created, date_add, user_id) VALUES (1, 8, 1, 'OC-PRUEBA', NOW(), NOW(), 1)"))
+        Dim line = CInt(Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, product_id, quantity, quantity_rec, c1, c2, c3, c4, dof, exchange_type, pedimento, purchase_order_status_id, unit_cost_tax_exc) VALUES (@p0, @p1, @p2, 0, @p3, 10, 5, 1, 17.5, 17.5, 'PED-1', 8, @p3)", po, productId, qty, c1))
+        Return {po, line}
+    End Function
+
+    Private Sub Receive(main As MDIParent1, po As Integer, qty As Integer, locationId As Integer)
+        Dim list = DirectCast(OpenMenu(main.WarehousePurchaseOrderListMenuItem), WarehousePurchaseOrderList)
+        list.SearchTxt.Text = CStr(po)
+        list.Button3.PerformClick()
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Dim f As WarehousePurchaseOrderForm = Forms.WarehousePurchaseOrderForm
+        Assert.Equal(CStr(po), f.PurchaseOrderIdTxt.Text)
+        Assert.Equal("Proveedor General", f.SupplierTxt.Text)
+        f.DataGridView1.Rows(0).Cells("qty_to_rec").Value = qty
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim pick = DirectCast(d, WarehousePurchaseOrderRecLocationList)
+                               pick.WarehouseIdCB.SelectedValue = locationId
+                               pick.Button1.PerformClick()
+                           End Sub)
+        f.Button1.PerformClick()
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOrderIsReceivedIntoTheChosenLocation()
+        Dim p = Product("OC-1")
+        Dim po = PurchaseOrder(p, 10, 100)
+        Dim main = Start()
+        Receive(main, po(0), 6, 36)
+        Assert.Equal({"¿Desea recibir la orden de compra " & po(0) & "?", "Se recibieron correctamente los productos"}, Ui.Messages)
+        Assert.Equal(6, Stock(p, 36))
+        Dim line = Db.Table("SELECT quantity_rec, purchase_order_status_id FROM purchase_order_detail WHERE purchase_order_detail_id = @p0", po(1)).Rows(0)
+        Assert.Equal({6, 3}, {CInt(line(0)), CInt(line(1))})
+        Assert.Equal(3, CInt(Db.Scalar("SELECT purchase_order_status_id FROM purchase_order_header WHERE purchase_order_id = @p0", po(0))))
+        Dim move = Db.Table("SELECT quantity, source, destination_location_id, c1, pedimento_org FROM stock_move WHERE product_id = @p0 AND move_type_id = 1", p).Rows(0)
+        Assert.Equal({"6", CStr(po(0)), "36", "100", "PED-1"}, {CDec(move(0)).ToString("0"), CStr(move(1)), CStr(move(2)), CDec(move(3)).ToString("0"), CStr(move(4))})
+        ' The rest arrives later: the line and the order become complete.
+        CloseProgram()
+        main = Start()
+        Receive(main, po(0), 4, 36)
+        Assert.Equal(10, Stock(p, 36))
+        Assert.Equal(2, CInt(Db.Scalar("SELECT purchase_order_status_id FROM purchase_order_detail WHERE purchase_order_detail_id = @p0", po(1))))
+        Assert.Equal(2, CInt(Db.Scalar("SELECT purchase_order_status_id FROM purchase_order_header WHERE purchase_order_id = @p0", po(0))))
+    End Sub
+
+    <Fact>
+    Public Sub ReceptionAveragesTheCostWithTheStockAlreadyHeld()
+        ' 10 units held at an average c1 of 100; 10 more arrive at 200: the average becomes 150.
+        Dim p = Product("OC-2", 433, 10)
+        Db.Exec("INSERT INTO product_avg_cost (product_id, cpp1, cpp2, cpp3, cpp4, avg_cost, date_created) VALUES (@p0, 100, 10, 5, 1, 116, NOW() - INTERVAL 1 DAY)", p)
+        Dim po = PurchaseOrder(p, 10, 200)
+        Dim main = Start()
+        ModelPurchase._Call_SP_ProductStockUpdate_POReception(po(0), p, 10, 19, 4, 200, 10, 5, 1, 17.5, 0, 17.5, "PED-2", "0")
+        Dim cpp = Db.Table("SELECT cpp1, cpp2, avg_cost FROM product_avg_cost WHERE product_id = @p0 ORDER BY date_created DESC LIMIT 1", p).Rows(0)
+        Assert.Equal({150D, 10D, 166D}, {CDec(cpp(0)), CDec(cpp(1)), CDec(cpp(2))})
+        Assert.Equal(10, Stock(p, 4))
+    End Sub
+
+    <Fact>
+    Public Sub ReceptionRefusesNegativeQuantitiesAndStopsOnNo()
+        Dim p = Product("OC-3")
+        Dim po = PurchaseOrder(p, 5, 50)
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.WarehousePurchaseOrderListMenuItem), WarehousePurchaseOrderList)
+        list.SearchTxt.Text = CStr(po(0))
+        list.Button3.PerformClick()
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Dim f As WarehousePurchaseOrderForm = Forms.WarehousePurchaseOrderForm
+        f.DataGridView1.Rows(0).Cells("qty_to_rec").Value = -1
+        f.Button1.PerformClick()
+        f.DataGridView1.Rows(0).Cells("qty_to_rec").Value = 5
+        Ui.Answers.Enqueue(DialogResult.No)
+        f.Button1.PerformClick()
+        Pump()
+        Assert.Equal({"No puede recibir cantidades negativas", "¿Desea recibir la orden de compra " & po(0) & "?"}, Ui.Messages)
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM stock_move WHERE product_id = @p0", p))
+    End Sub
 End Class
