@@ -33,10 +33,12 @@ Public Class LocationFormfrm
         End If
         Dim location_id As Integer = ModelWarehouse._addLocation(location_name, warehouse_id)
         MsgBox("Se guardo correctamente la ubicacion: " & location_id, MsgBoxStyle.Information, "Locaciones")
+        Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -284,6 +284,7 @@ Public Class ProductFormfrm
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
         Dispose()
     End Sub
 

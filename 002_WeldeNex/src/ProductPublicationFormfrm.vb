@@ -47,12 +47,14 @@ Public Class ProductPublicationFormfrm
             MsgBox("Se agrego publicacion correctamente")
             ' The window closes only after a save; a short reference leaves it open for
             ' correction.
+            Me.Close()
             Me.Dispose()
         End If
 
 
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -110,6 +110,7 @@ Public Class ProductStockUpdatefrm
         Else
             ' The product screen's stock view is refreshed before this dialog is disposed.
             ProductFormfrm._loadStockInfo()
+            Me.Close()
             Me.Dispose()
         End If
     End Sub
@@ -118,6 +119,7 @@ Public Class ProductStockUpdatefrm
     ''' Button2 is also the form's CancelButton, so Esc closes the dialog the same way.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -111,6 +111,7 @@ Public Class WarehousePickingProductSelection
                     WarehousePickingForm.ProductNameTxt.Text = dsrecords.Tables(0).Rows(0)("product_name")
                     WarehousePickingForm._productSelected(dsrecords.Tables(0).Rows(0)("product_id"))
 
+                    Me.Close()
                     Me.Dispose()
             End Select
         End If
@@ -137,6 +138,7 @@ Public Class WarehousePickingProductSelection
                     WarehousePickingForm.ScannedProductIdLbl.Text = dsrecords.Tables(0).Rows(0)("product_id")
                     WarehousePickingForm.ProductNameTxt.Text = dsrecords.Tables(0).Rows(0)("product_name")
 
+                    Me.Close()
                     Me.Dispose()
             End Select
         End If

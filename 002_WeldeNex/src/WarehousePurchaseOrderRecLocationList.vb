@@ -21,6 +21,7 @@ Public Class WarehousePurchaseOrderRecLocationList
         ' Handed back through the receiving form's location_id.
         WarehousePurchaseOrderFormOLD.location_id = CInt(id)
         WarehousePurchaseOrderForm.location_id = CInt(id)
+        Me.Close()
         Me.Dispose()
     End Sub
 End Class

@@ -211,4 +211,54 @@ Public Class WarehouseTests
         Assert.Equal({"No puede recibir cantidades negativas", "¿Desea recibir la orden de compra " & po(0) & "?"}, Ui.Messages)
         Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM stock_move WHERE product_id = @p0", p))
     End Sub
+    Private Function LocationRow(list As LocationListfrm, name As String) As DataGridViewRow
+        list.Button3.PerformClick()
+        Return list.DataGridView1.Rows.Cast(Of DataGridViewRow).Last(Function(r) CStr(r.Cells("location_name").Value) = name)
+    End Function
+
+    <Fact>
+    Public Sub LocationsAreCreatedUpdatedDeactivatedAndLabelled()
+        Dim name = "B-" & (DateTime.Now.Ticks Mod 100000000).ToString(), renamed = name & "X"
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.LocationListfrmMenuItem), LocationListfrm)
+        list.WarehouseIDCb.SelectedValue = 53
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, LocationFormfrm)
+                               f.WarehouseIdCB.SelectedValue = 53
+                               f.LocationNameTxt.Text = name
+                               f.Button1.PerformClick()
+                           End Sub)
+        list.Button1.PerformClick()
+        Pump()
+        Dim id = CInt(Db.Scalar("SELECT location_id FROM location WHERE location_name = @p0 AND warehouse_id = 53 AND active = 1 AND location_type_id = 1", name))
+        Assert.Equal("LocationFormfrm", Ui.Seen.Last())
+        Assert.Equal({"Se guardo correctamente la ubicacion: " & id}, Ui.Messages)
+
+        Dim row = LocationRow(list, name)
+        row.Cells("location_name").Value = renamed
+        row.Cells("z").Value = "3"
+        row.Cells("chk").Value = True
+        list.ActionCB.SelectedItem = "Actualizar"
+        list.Button2.PerformClick()
+        Assert.Equal(renamed & "|3", CStr(Db.Scalar("SELECT CONCAT(location_name, '|', z) FROM location WHERE location_id = @p0", id)))
+
+        LocationRow(list, renamed).Cells("chk").Value = True
+        list.ActionCB.SelectedItem = "Desactivar"
+        list.Button2.PerformClick()
+        Assert.Equal(0, CInt(Db.Scalar("SELECT active FROM location WHERE location_id = @p0", id)))
+
+        ' Labels: the ZPL goes to the label printer's stand-in spool file.
+        Dim spool = IO.Path.Combine(IO.Path.GetTempPath(), "weldenex-printer")
+        If IO.Directory.Exists(spool) Then IO.Directory.Delete(spool, True)
+        LocationRow(list, renamed).Cells("chk").Value = True
+        list.ActionCB.SelectedItem = "ImprimirEtiqueta"
+        Ui.Messages.Clear()
+        Ui.Dialogs.Enqueue(Sub(d) d.DialogResult = DialogResult.OK)
+        list.Button2.PerformClick()
+        Pump()
+        Assert.Equal({"Proceso completado." & vbCrLf & "Impresiones exitosas: 1" & vbCrLf & "Errores de impresión: 0"}, Ui.Messages)
+        Dim zpl = String.Join("", IO.Directory.GetFiles(spool, "*.zpl").Select(Function(f) IO.File.ReadAllText(f)))
+        Assert.Contains("^FD" & renamed & "^FS", zpl)
+        Assert.EndsWith("^PQ1,0,1,Y^XZ", zpl)
+    End Sub
 End Class
