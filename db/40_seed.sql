@@ -6,7 +6,8 @@ INSERT INTO warehouse_type (warehouse_type_id, warehouse_type_name) VALUES
 
 -- 28 = main warehouse (picking, shipping origin), 11/33/43 = fiscal stock columns (ALMEX, CTI, ALMEX2),
 -- 53 = Toluca plant (manufacturing), 1 and 3 = own warehouses counted in stock_move.balance, 60 = dropshipping
--- supplier, 90 = customers (the locations stock leaves to; 460 = destruction for sale orders of type 7).
+-- supplier, 90 = outside parties: 18 customers (where sales leave to and returns come from), 19 suppliers (where
+-- purchase receptions come from), 460 destruction (sale orders of type 7) and one location per customer name.
 INSERT INTO warehouse (warehouse_id, active, address_1, address_2, city, company, contact_email, contact_name, contact_phone,
   country, reference, state_2, statecode, warehouse_name, warehouse_type_id, zipcode, zipcode_2) VALUES
  (1,1,'Av. Central 100','Col. Centro','Ciudad de Mexico','WeldeNex','almacen@weldenex.local','Almacen General','5550000001','MX','GENERAL','DF','CDMX','Almacen General',1,'06000','06000'),
@@ -34,6 +35,8 @@ INSERT INTO location (location_id, active, barcode, is_return, is_scrap, locatio
  (433,1,'LOC0433',0,0,'A-01-01',1,'A',28,'1','1','1'),
  (434,1,'LOC0434',0,0,'A-01-01',1,'A',3,'1','1','1'),
  (435,1,'LOC0435',1,0,'DEVOLUCIONES',2,'D',1,'0','0','0'),
+ (18,1,'LOC0018',0,0,'CLIENTES',7,'Z',90,'0','0','0'),
+ (19,1,'LOC0019',0,0,'PROVEEDORES',7,'Z',90,'0','0','0'),
  (460,1,'LOC0460',0,0,'DESTRUCCION',7,'Z',90,'0','0','0'),
  (461,1,'LOC0461',0,0,'MX-Lormelix',7,'Z',90,'0','0','0'),
  (462,1,'LOC0462',0,0,'Linio Mexico',7,'Z',90,'0','0','0'),
@@ -66,7 +69,7 @@ INSERT INTO warranty_type (warranty_type_id, warranty_name) VALUES (1,'Cambio'),
 INSERT INTO channel (channel_id, channel_name) VALUES
  (1,'Mercado Libre'),(2,'Linio'),(3,'Amazon'),(4,'Walmart'),(5,'Liverpool'),(6,'Claroshop'),(7,'Sears'),(8,'Shopee'),(9,'Directo');
 INSERT INTO carrier (carrier_id, carrier_name) VALUES
- (1,'FedEx'),(2,'DHL'),(3,'Estafeta'),(4,'Mercado Envios'),(5,'99 Minutos'),(6,'Redpack'),(7,'Paquetexpress');
+ (1,'Fedex'),(2,'Mercado Envios'),(3,'99 Minutos'),(4,'ESTAFETA'),(5,'DHL'),(6,'Redpack'),(7,'Paquetexpress'),(8,'UPS'),(9,'Otro');
 INSERT INTO sale_order_folio (carrier_id, estatus, folio) VALUES (6,1,'RP0000001'),(6,1,'RP0000002'),(6,1,'RP0000003');
 INSERT INTO status_code (carrier_id, status_code, status_code_name) VALUES
  (1,'PU','Recolectado'),(1,'IT','En transito'),(1,'DL','Entregado'),(6,'1','En transito'),(6,'2','Entregado');
@@ -122,8 +125,10 @@ INSERT INTO accounts_payable_status (accounts_payable_status_id, accounts_payabl
 
 INSERT INTO return_reason (id, reason_name) VALUES
  (1,'No lo quiere'),(2,'Defectuoso'),(3,'Producto equivocado'),(4,'Paquete no entregado'),(5,'Garantia');
-INSERT INTO return_status (id, return_status_name) VALUES (1,'Registrada'),(2,'Recibida'),(3,'Ingresada a inventario'),(4,'Cerrada');
-INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto');
+INSERT INTO return_status (id, return_status_name) VALUES
+ (1,'Registrada'),(2,'Recibida'),(3,'Devuelta a proveedor'),(4,'Reacondicionamiento'),(5,'Ingresada a inventario');
+INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES
+ (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto'),(5,'Reparable'),(6,'Para destruccion'),(7,'Posventa');
 
 INSERT INTO product_mkp_status (mkp, status_name) VALUES
  ('MLM','active'),('MLM','paused'),('MLM','closed'),('LINIO','active'),('LINIO','inactive');
@@ -134,6 +139,8 @@ INSERT INTO m_statecode (state_2, state_name) VALUES
  ('JA','Jalisco'),('MX','Estado de Mexico'),('MI','Michoacan'),('MO','Morelos'),('NA','Nayarit'),('NL','Nuevo Leon'),('OA','Oaxaca'),
  ('PU','Puebla'),('QT','Queretaro'),('QR','Quintana Roo'),('SL','San Luis Potosi'),('SI','Sinaloa'),('SO','Sonora'),('TB','Tabasco'),
  ('TM','Tamaulipas'),('TL','Tlaxcala'),('VE','Veracruz'),('YU','Yucatan'),('ZA','Zacatecas');
+UPDATE warehouse AS w JOIN m_statecode AS s ON s.state_2 = w.state_2 SET w.state = s.state_name;
+
 INSERT INTO zipcode_state (state, zipcode) VALUES
  ('Ciudad de Mexico','06000'),('Ciudad de Mexico','02300'),('Estado de Mexico','54800'),('Estado de Mexico','50071'),('Jalisco','44100'),('Nuevo Leon','64000');
 
@@ -145,31 +152,33 @@ INSERT INTO work_centers (work_center_id, capacity, code, date_created, descript
 
 -- Settings the jobs read. Outside services point at the local stand-in server (stubs/servers/server.py, port 8099).
 INSERT INTO m_configuration (`name`, `value`, date_upd) VALUES
- ('ACCES-TOKEN-URL-REDPACK','http://127.0.0.1:8099/redpack/token',NOW()),
+ ('ACCES-TOKEN-URL-REDPACK','http://127.0.0.1:8099/lib_redpack/oauth/token',NOW()),
  ('ACCESSTOKE-REDPACK','',NOW()),
  ('TOKEN-REFRESH-REDPACK','',NOW()),
- ('ENPOINT-GETLABE-REDPACK','http://127.0.0.1:8099/redpack/',NOW()),
- ('RedPack_Cliente','0000',NOW()),
+ ('ENPOINT-GETLABE-REDPACK','http://127.0.0.1:8099/lib_redpack/guias',NOW()),
+ ('RedPack_Cliente','C-10045',NOW()),
  ('API_UPDATE_CLIENTE_SIIGO','http://127.0.0.1:8099/siigo/customers',NOW()),
  ('SIIGO_TOKE_FACTURA','local-token',NOW()),
  ('SIIGO_URL_FACTURA','http://127.0.0.1:8099/siigo/invoices',NOW()),
  ('SIIGO_URL_NOTA_CREDITO','http://127.0.0.1:8099/siigo/credit-notes',NOW()),
  ('SIIGO_URL_PDF','http://127.0.0.1:8099/siigo/pdf',NOW()),
- ('ENDPOINT_SHOPEE_API','http://127.0.0.1:8099/shopee/',NOW()),
- ('SHOPEE_ACCESS_TOKEN','local-token',NOW()),
- ('SHOPEE_SECRET_KEY','local-secret',NOW()),
- ('ENDPOINT_ZOHO_REFRESHTOKEN','http://127.0.0.1:8099/zoho/oauth/v2/token',NOW()),
+ ('ENDPOINT_SHOPEE_API','http://127.0.0.1:8099/lib_shopee',NOW()),
+ ('SHOPEE_ACCESS_TOKEN','shopee-token-01',NOW()),
+ ('SHOPEE_SECRET_KEY','shpk-test-secret',NOW()),
+ ('ENDPOINT_ZOHO_REFRESHTOKEN','http://127.0.0.1:8099/zoho/oauth/v2/token?refresh_token=1000.weldenex.refresh.token&client_id=1000.WELDENEXZOHOCLIENT&client_secret=weldenexzohosecret&grant_type=refresh_token',NOW()),
  ('ZOHO_APITOKEN','local-token',NOW()),
  ('ENPOINT-LP','http://127.0.0.1:8099/liverpool/',NOW()),
  ('LIVERPOOL-TOKEN','local-token',NOW()),
- ('MCO_ACCESS_TOKEN_COML','local-token',NOW()),
+ ('MCO_ACCESS_TOKEN_COML','APP_USR-5555-TEST',NOW()),
  ('MLM_ACCESS_TOKEN_TOML','local-token',NOW()),
  ('MLM_EXPIRES_IN_TOML','21600',NOW()),
  ('MLM_REFRSH_TOKEN_TOML','local-refresh',NOW()),
  ('INTERCO_TME','0.05',NOW()),
+ ('EK_USER','weldenex-ek',NOW()),
+ ('EK_PASSWORD','WeldeNexEkPassword',NOW()),
  ('NOTIFICACIONES-APPS-HOST','127.0.0.1',NOW()),
- ('NOTIFICACIONES-APPS-PUERTO','2525',NOW()),
+ ('NOTIFICACIONES-APPS-PUERTO','8025',NOW()),
  ('NOTIFICACIONES-MAILS-COLOMBIA','notificaciones@weldenex.local',NOW()),
- ('NOTIFICACIONES-MERCHANT-EMAIL','merchant@weldenex.local',NOW()),
- ('NOTIFICACIONES-MERCHANT-PASS','',NOW()),
+ ('NOTIFICACIONES-MERCHANT-EMAIL','sender@company.example',NOW()),
+ ('NOTIFICACIONES-MERCHANT-PASS','SMTP_PASSWORD_PLACEHOLDER',NOW()),
  ('version1.0.0.0','1.0.0.0',NOW());
