@@ -50,6 +50,7 @@ Public Class WarehouseInventoryList
                                 a.seller_sku,
                                 a.cbm,
                                 a.codebar,
+                                a.min_stock,
                                 b.supplier_name,
                                 fiscal.InvFiscal_CTI,
                                 fiscal.InvFiscal_ALMEX,
@@ -125,7 +126,7 @@ Public Class WarehouseInventoryList
             ' Seventeen text columns plus the checkbox inserted at 0 give indexes 0 to 17. The
             ' Rows.Add call below passes eighteen values in this same order, so the two must
             ' change together.
-            DataGridView1.ColumnCount = 17
+            DataGridView1.ColumnCount = 19
 
             Dim columnCheckbox As New DataGridViewCheckBoxColumn
             columnCheckbox.HeaderText = ""
@@ -219,6 +220,11 @@ Public Class WarehouseInventoryList
             DataGridView1.Columns(17).HeaderText = "¿Manufactura?"
             DataGridView1.Columns(17).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
             DataGridView1.Columns(17).ReadOnly = True
+            ' ActualizarOtros writes these two back to the product.
+            DataGridView1.Columns(18).Name = "codebar"
+            DataGridView1.Columns(18).HeaderText = "CodigoBarra"
+            DataGridView1.Columns(19).Name = "min_stock"
+            DataGridView1.Columns(19).HeaderText = "StockMin"
 
             For Each row As DataRow In ds.Tables(0).Rows
                 ' NULL quantities and ids become 0, so a product with no location rows shows 0 in
@@ -270,7 +276,9 @@ Public Class WarehouseInventoryList
                     dimension_weight,
                     dimension_v_weight,
                     all_dimensions,
-                    If(is_manufacturing, "Sí", "No")
+                    If(is_manufacturing, "Sí", "No"),
+                    row("codebar").ToString(),
+                    If(IsDBNull(row("min_stock")), 0, row("min_stock"))
                 )
 
                 ' Manufactured products are marked by colouring their seller SKU cell.

@@ -17,6 +17,8 @@ Public Module Wh
 
     ''' <summary>A product of supplier 1 with the given stock per location id; returns product_id.</summary>
     Public Function Product(sku As String, ParamArray stock() As Integer) As Integer
+        ' Products of earlier runs keep the database; their SKU is set aside so searches find this one.
+        Db.Exec("UPDATE product SET seller_sku = CONCAT(seller_sku, '~'), product_name = CONCAT(product_name, '~') WHERE seller_sku = @p0", sku)
         Dim id = CInt(Db.Exec("INSERT INTO product (product_name, seller_sku, reference, codebar, supplier_id, active, cost_tax_exc, cost_tax_inc, product_type_id, category_id, inventory_qty, qty_onhand, is_kit, upc, partnumber, default_price, discount, full_cost_tax_inc, full_cost_tax_exc, weight, height, width, length, v_weight) " &
                               "VALUES (@p0, @p1, @p1, @p1, 1, 1, 10, 11.6, 1, 0, 0, 0, 0, '', '', 20, 0, 11.6, 10, 1, 2, 3, 4, 5)", "Producto " & sku, sku))
         For i = 0 To stock.Length - 1 Step 2
@@ -47,6 +49,13 @@ Public Module Wh
     Public Sub DoubleClickCell(target As Object, grid As DataGridView, handler As String, row As Integer, col As Integer)
         grid.CurrentCell = grid.Rows(row).Cells(col)
         Fire(target, handler, New DataGridViewCellEventArgs(col, row))
+    End Sub
+
+    ''' <summary>Types a file name into Mono's open-file dialog and presses its Open button.</summary>
+    Public Sub ChooseFile(dialog As FileDialog, path As String)
+        Dim field = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+        DirectCast(field("fileNameComboBox"), Control).Text = path
+        DirectCast(field("openSaveButton"), Button).PerformClick()
     End Sub
 
     Public Sub TickAll(grid As DataGridView)
@@ -260,5 +269,77 @@ Public Class WarehouseTests
         Dim zpl = String.Join("", IO.Directory.GetFiles(spool, "*.zpl").Select(Function(f) IO.File.ReadAllText(f)))
         Assert.Contains("^FD" & renamed & "^FS", zpl)
         Assert.EndsWith("^PQ1,0,1,Y^XZ", zpl)
+    End Sub
+    Private Function Inventory(main As MDIParent1, search As String) As WarehouseInventoryList
+        Dim list = DirectCast(OpenMenu(main.WarehouseInventoryListMenuItem), WarehouseInventoryList)
+        list.SearchTxt.Text = search
+        list.Button3.PerformClick()
+        Return list
+    End Function
+
+    <Fact>
+    Public Sub InventoryListShowsStockAndOpensTheProductCardAndItsLocations()
+        Dim p = Product("INV-1", 398, 5, 433, 2)
+        Dim main = Start()
+        Dim list = Inventory(main, CStr(p))
+        Assert.Equal(1, list.DataGridView1.Rows.Count)
+        Assert.Equal("5", CStr(list.DataGridView1.Rows(0).Cells("InvFiscal_ALMEX").Value))
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Dim card = main.MdiChildren.OfType(Of ProductFormfrm).Single()
+        Assert.Equal("Producto INV-1", card.TXTProductName.Text)
+        Assert.Equal(2, card.DataGridView1.Rows.Count)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 6)
+        Dim byLocation = Application.OpenForms.OfType(Of WarehouseInventoryListStockLocation).Single()
+        Assert.Equal(2, byLocation.DataGridView1.Rows.Count)
+        Assert.Empty(Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub InventoryListSavesBarcodeAndMinimumAndClearsTheFreeColumn()
+        Dim p = Product("INV-2", 398, 1)
+        Db.Exec("UPDATE product SET inv_new = 9 WHERE product_id = @p0", p)
+        Dim main = Start()
+        Dim list = Inventory(main, CStr(p))
+        ' The designer hides "Aplicar" (Button2); its handler is run as the button would.
+        list.DataGridView1.Rows(0).Cells("codebar").Value = "7501234"
+        list.DataGridView1.Rows(0).Cells("min_stock").Value = 4
+        list.DataGridView1.Rows(0).Cells("chk").Value = True
+        list.ActionMerchantCB.SelectedItem = "ActualizarOtros"
+        Fire(list, "Button2_Click")
+        Assert.Equal("7501234|4", CStr(Db.Scalar("SELECT CONCAT(codebar, '|', min_stock) FROM product WHERE product_id = @p0", p)))
+        list.ActionMerchantCB.SelectedItem = "LimpiarCampoLibre"
+        Fire(list, "Button2_Click")
+        Assert.Equal(0, CInt(Db.Scalar("SELECT inv_new FROM product WHERE product_id = @p0", p)))
+        Assert.Equal(2, Ui.Messages.Where(Function(m) m = "Los cambios fueron registrados").Count())
+    End Sub
+
+    <Fact>
+    Public Sub BulkStockUpdateFromACsvFileSetsTheCountedQuantity()
+        Dim p = Product("INV-3", 398, 5)
+        Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), "inventario-prueba.csv")
+        IO.File.WriteAllLines(csv, {"sku,nombre,cantidad,ubicacion", p & ",x,7,STOCK", "999999,x,1,STOCK"})
+        Dim main = Start()
+        Dim list = Inventory(main, CStr(p))
+        list.Button1.PerformClick()
+        Pump()
+        Dim f As ProductStockUpdateCSV2 = Forms.ProductStockUpdateCSV2
+        f.WarehouseTypeIdCB.SelectedValue = 2
+        f.WarehouseTypeIdCB.SelectedValue = 1
+        f.LocationNameCB.SelectedValue = 11
+        f.SeparatorCB.SelectedItem = ","
+        Ui.Dialogs.Enqueue(Sub(d) ChooseFile(f.OpenFileDialog1, csv))
+        f.Button3.PerformClick()
+        Pump()
+        Assert.Equal({"398", "0"}, {CStr(f.DataGridView1.Rows(0).Cells("destination_id").Value), CStr(f.DataGridView1.Rows(1).Cells("destination_id").Value)})
+        f.ReasonCB.SelectedValue = 1
+        f.CommentsTXT.Text = "conteo anual"
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        f.Button1.PerformClick()
+        Pump()
+        Assert.Equal({"UPDATED", "IGNORED"}, {CStr(f.DataGridView1.Rows(0).Cells("response").Value), CStr(f.DataGridView1.Rows(1).Cells("response").Value)})
+        Assert.Equal(7, Stock(p, 398))
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM stock_update_csv WHERE product_id = @p0 AND quantity = 7 AND location_id = 398", p))
+        Assert.Equal(2D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
+        Assert.Equal("Se aplicaron correctamente los cambios", Ui.Messages.Last())
     End Sub
 End Class
