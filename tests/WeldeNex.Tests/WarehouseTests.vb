@@ -3,6 +3,8 @@ Imports WeldeNex
 
 ''' <summary>Seeds and handler calls the warehouse and catalogue tests share.</summary>
 Public Module Wh
+    ''' <summary>Differs on each run, for names that searches must find only once.</summary>
+    Public ReadOnly Tag As String = (DateTime.Now.Ticks \ 10000000 Mod 10000000).ToString()
     Public ReadOnly Property Forms As Object
         Get
             Return Global.WeldeNex.My.MyProject.Forms
@@ -32,18 +34,18 @@ Public Module Wh
     End Function
 
     ''' <summary>Runs a form's private event handler as the control would.</summary>
-    Public Sub Fire(target As Object, handler As String, Optional e As EventArgs = Nothing)
+    Public Sub Fire(target As Object, handler As String, Optional e As EventArgs = Nothing, Optional pump As Boolean = True)
         Dim m = target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
         Try
             m.Invoke(target, {target, If(e, EventArgs.Empty)})
         Catch ex As TargetInvocationException
             Throw ex.InnerException
         End Try
-        Pump(50)
+        If pump Then Ui.Pump(50)
     End Sub
 
-    Public Sub PressEnter(target As Object, handler As String)
-        Fire(target, handler, New KeyEventArgs(Keys.Enter))
+    Public Sub PressEnter(target As Object, handler As String, Optional pump As Boolean = True)
+        Fire(target, handler, New KeyEventArgs(Keys.Enter), pump)
     End Sub
 
     Public Sub DoubleClickCell(target As Object, grid As DataGridView, handler As String, row As Integer, col As Integer)
@@ -57,6 +59,13 @@ Public Module Wh
         DirectCast(field("fileNameComboBox"), Control).Text = path
         DirectCast(field("openSaveButton"), Button).PerformClick()
     End Sub
+
+    ''' <summary>A sale order (type 1, status 6 "por empacar", warehouse 28) with one line; returns sale_order_id.</summary>
+    Public Function SaleOrder(productId As Integer, qty As Integer, Optional tracking As String = "") As Integer
+        Dim so = CInt(Db.Exec("INSERT INTO sale_order_header (customer_id, sale_order_type_id, sale_order_status_id, warehouse_id, reference_order_number, tracking_number, date_add, user_id) VALUES (1, 1, 6, 28, CONCAT('PED-', UNIX_TIMESTAMP()), @p0, NOW(), 1)", tracking))
+        Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, unit_price_tax_inc, unit_price_tax_exc) VALUES (@p0, @p1, @p2, 6, 100, 86.21)", so, productId, qty)
+        Return so
+    End Function
 
     Public Sub TickAll(grid As DataGridView)
         For Each r As DataGridViewRow In grid.Rows
@@ -341,5 +350,64 @@ Public Class WarehouseTests
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM stock_update_csv WHERE product_id = @p0 AND quantity = 7 AND location_id = 398", p))
         Assert.Equal(2D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
         Assert.Equal("Se aplicaron correctamente los cambios", Ui.Messages.Last())
+    End Sub
+    <Fact>
+    Public Sub StockListsByLocationAndTheMovesTraceShowAProductsStock()
+        Dim p = Product("LOC-1", 398, 8)
+        Dim main = Start()
+        ModelStock._ProductStockUpdate(p, 3, 2, 77, "Ref:prueba", 398, 433)
+        Dim byLocation = DirectCast(OpenMenu(main.WarehouseInventoryListByLocationMenuItem), WarehouseInventoryListByLocation)
+        byLocation.WarehouseTypeIdCB.SelectedValue = 1
+        byLocation.WarehouseIdCB.SelectedValue = 11
+        byLocation.SearchTxt.Text = CStr(p)
+        byLocation.Button3.PerformClick()
+        Assert.Equal(1, byLocation.DataGridView1.Rows.Count)
+        Assert.Equal("5", CStr(byLocation.DataGridView1.Rows(0).Cells("quantity").Value))
+        Dim moves = DirectCast(OpenMenu(main.WarehouseStockMovesMenuItem), WarehouseStockMoves)
+        moves.SearchTxt.Text = CStr(p)
+        moves.Button3.PerformClick()
+        Assert.Equal(2, moves.DataGridView1.Rows.Count)
+        ' The kardex detail of one product and move type between two dates (its caller sets these).
+        Dim kardex As New WarehouseKardexStockMoves With {.kardex_product_id = p, .kardex_move_type_id = 2,
+            .kardex_fechaInicio = DateTime.Today.ToString("yyyy-MM-dd"), .kardex_fechaFinal = DateTime.Today.AddDays(1).ToString("yyyy-MM-dd")}
+        kardex.Show()
+        Pump()
+        Assert.Equal(2, kardex.DataGridView1.Rows.Count)
+        Assert.Empty(Ui.Messages)
+    End Sub
+    <Fact>
+    Public Sub PickingGuidesTheScanOfLocationAndProduct()
+        Dim sku = "PICK-" & Tag
+        Dim p = Product(sku, 433, 4)
+        Dim so = SaleOrder(p, 2)
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.WarehousePickingListMenuItem), WarehousePickingList)
+        list.SearchTxt.Text = sku
+        list.Button3.PerformClick()
+        Assert.Equal(CStr(so), CStr(list.DataGridView1.Rows(0).Cells("sale_order_id").Value))
+        Dim scanned As String = Nothing, selected As String = Nothing
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, WarehousePickingForm)
+                               f.SourceLocationBarCodeTxt.Text = "LOC0434"
+                               Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                               Dim refused = f.ErrorLbl.Text
+                               f.SourceLocationBarCodeTxt.Text = "LOC0433"
+                               Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                               f.ProductCodeBarTxt.Text = sku
+                               Fire(f, "ProductCodeBarTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                               scanned = refused & "|" & f.ScannedLocationIdLbl.Text & "|" & f.ProductNameTxt.Text
+                               Ui.Dialogs.Enqueue(Sub(d2)
+                                                      Dim pick = DirectCast(d2, WarehousePickingProductSelection)
+                                                      pick.TxtSearchSellerSku.Text = sku & " *" & p & " -> x"
+                                                      PressEnter(pick, "TxtSearchSellerSku_KeyDown", False)
+                                                  End Sub)
+                               f.Button3.PerformClick()
+                               selected = f.ScannedProductIdLbl.Text
+                               f.Close()
+                           End Sub)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Pump(300)
+        Assert.Equal("Ubicacion Invalida|433|Producto " & sku, scanned)
+        Assert.Equal(CStr(p), selected)
     End Sub
 End Class
