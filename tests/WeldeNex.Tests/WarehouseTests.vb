@@ -62,7 +62,10 @@ Public Module Wh
 
     ''' <summary>A sale order (type 1, status 6 "por empacar", warehouse 28) with one line; returns sale_order_id.</summary>
     Public Function SaleOrder(productId As Integer, qty As Integer, Optional tracking As String = "") As Integer
-        Dim so = CInt(Db.Exec("INSERT INTO sale_order_header (customer_id, sale_order_type_id, sale_order_status_id, warehouse_id, reference_order_number, tracking_number, date_add, user_id) VALUES (1, 1, 6, 28, CONCAT('PED-', UNIX_TIMESTAMP()), @p0, NOW(), 1)", tracking))
+        ' Ids of at least 4 digits: the scan stations refuse shorter order numbers.
+        Db.Exec("INSERT INTO sale_order_header (sale_order_id, customer_id, sale_order_type_id, sale_order_status_id, warehouse_id, reference_order_number, tracking_number, date_add, user_id) " &
+                "SELECT GREATEST(IFNULL(MAX(sale_order_id), 0) + 1, 1000), 1, 1, 6, 28, CONCAT('PED-', UNIX_TIMESTAMP()), @p0, NOW(), 1 FROM sale_order_header", tracking)
+        Dim so = CInt(Db.Scalar("SELECT MAX(sale_order_id) FROM sale_order_header"))
         Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, unit_price_tax_inc, unit_price_tax_exc) VALUES (@p0, @p1, @p2, 6, 100, 86.21)", so, productId, qty)
         Return so
     End Function
@@ -409,5 +412,30 @@ Public Class WarehouseTests
         Pump(300)
         Assert.Equal("Ubicacion Invalida|433|Producto " & sku, scanned)
         Assert.Equal(CStr(p), selected)
+    End Sub
+    <Fact>
+    Public Sub PackingScanOfOrderAndLabelMarksItShipped()
+        Dim p = Product("EMP-" & Tag, 433, 1)
+        Dim guide = (DateTime.Now.Ticks Mod 10000000000L).ToString("0000000000")
+        Dim so = SaleOrder(p, 1, guide)
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.WarehouseEmpaqueMenuItem), WarehouseEmpaque)
+        f.txtbox_sale_order_1.Text = "12"
+        Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("Pedido Invalido", f.ErrorLbl.Text)
+        f.txtbox_sale_order_1.Text = CStr(so)
+        Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal({"1", guide}, {CStr(f.DataGridView1.Rows.Count), f.TrackingNumberLBL.Text})
+        f.TrackingNumberTXT.Text = guide
+        Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("DHL", CStr(Db.Scalar("SELECT carrier_name FROM m_order_shipping WHERE sale_order_id = @p0 AND tracking_number = @p1", so, guide)))
+        Assert.Equal(2, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
+        ' The same label again is a duplicate.
+        f.txtbox_sale_order_1.Text = CStr(so)
+        Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        f.TrackingNumberTXT.Text = guide
+        Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("Guia Duplicada", f.ErrorLbl.Text)
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM m_order_shipping WHERE tracking_number = @p0", guide))
     End Sub
 End Class
