@@ -438,4 +438,19 @@ Public Class WarehouseTests
         Assert.Equal("Guia Duplicada", f.ErrorLbl.Text)
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM m_order_shipping WHERE tracking_number = @p0", guide))
     End Sub
+    <Fact>
+    Public Sub ReturnedParcelIsLoggedAndOpensAReturnForItsOrder()
+        Dim p = Product("DEV-" & Tag, 433, 1)
+        Dim guide = "RET" & (DateTime.Now.Ticks Mod 100000000L).ToString("00000000")
+        Dim so = SaleOrder(p, 1, guide)
+        Dim reference = CStr(Db.Scalar("SELECT reference_order_number FROM sale_order_header WHERE sale_order_id = @p0", so))
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.WarehousePackageReceptionMenuItem), WarehousePackageReception)
+        f.TrackingNumberTXT.Text = guide
+        Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Dim reception = Db.Table("SELECT carrier_name, reception_status FROM return_package_reception WHERE tracking_number = @p0", guide).Rows(0)
+        Assert.Equal({"Otro", "2"}, {CStr(reception(0)), CStr(reception(1))})
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = @p0", reference))
+        Assert.Empty(Ui.Messages)
+    End Sub
 End Class
