@@ -36,6 +36,7 @@ Public Class WarehouseBitacora
             .DataSource = ds_customerlist.Tables(0)
             .DisplayMember = "customer_name"
             .ValueMember = "customer_id"
+            .SelectedIndex = 0
         End With
 
         'Estatus orden de venta

@@ -437,6 +437,11 @@ Public Class WarehouseTests
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("Guia Duplicada", f.ErrorLbl.Text)
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM m_order_shipping WHERE tracking_number = @p0", guide))
+        ' The warehouse log shows who changed the order's status.
+        Dim log = DirectCast(OpenMenu(main.WarehouseBitacoraMenuItem), WarehouseBitacora)
+        log.SearchTxt.Text = CStr(so)
+        log.Button3.PerformClick()
+        Assert.Equal(1, log.DataGridView1.Rows.Count)
     End Sub
     <Fact>
     Public Sub ReturnedParcelIsLoggedAndOpensAReturnForItsOrder()
