@@ -704,7 +704,6 @@ Partial Class ProductFormfrm
         Me.BtnUpdProductInfo.TabIndex = 19
         Me.BtnUpdProductInfo.Text = "Guardar"
         Me.BtnUpdProductInfo.UseVisualStyleBackColor = True
-        Me.BtnUpdProductInfo.Visible = False
         '
         'GroupBox3
         '

@@ -328,6 +328,8 @@ Public Class ProductFormfrm
         f.ProductIDLBL.Text = TXTProductID.Text
 
         f.ShowDialog()
+        ' The dialog refreshes the default card; this card may be another instance.
+        _loadStockInfo()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click

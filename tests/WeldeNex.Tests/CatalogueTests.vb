@@ -1,0 +1,97 @@
+Imports WeldeNex
+
+Public Class CatalogueTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseProgram()
+    End Sub
+
+    ''' <summary>Opens the product card as the inventory list does (double-click on the SKU).</summary>
+    Private Function Card(main As MDIParent1, productId As Integer) As ProductFormfrm
+        Dim list = DirectCast(OpenMenu(main.WarehouseInventoryListMenuItem), WarehouseInventoryList)
+        list.SearchTxt.Text = CStr(productId)
+        list.Button3.PerformClick()
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Return main.MdiChildren.OfType(Of ProductFormfrm).Single()
+    End Function
+
+    <Fact>
+    Public Sub ProductCardSavesItsFieldsAndKeepsTheOthers()
+        Dim p = Product("CAT-" & Tag, 433, 1)
+        Dim main = Start()
+        Dim f = Card(main, p)
+        Assert.Equal({"1", "2", "3", "4", "10"}, {f.WeightTXT.Text, f.HeightTXT.Text, f.WidthTXT.Text, f.LenghtTXT.Text, f.TXTCostTaxExc.Text}.Select(Function(t) CDec(t).ToString("0")))
+        f.TXTProductName.Text = "Cable USB 2m"
+        f.TXTBarCode.Text = "7500000000017"
+        f.TXTCostTaxExc.Text = "12.5"
+        f.WeightTXT.Text = "0.3"
+        f.BtnUpdProductInfo.PerformClick()
+        Assert.Equal({"Se guardo correctamente la información: " & p & " (UPDATED)"}, Ui.Messages)
+        Dim row = Db.Table("SELECT * FROM product WHERE product_id = @p0", p).Rows(0)
+        Assert.Equal({"Cable USB 2m", "7500000000017", "12.50", "14.50", "0.30", "1", "20.00", "1"},
+                     {CStr(row("product_name")), CStr(row("codebar")), CDec(row("cost_tax_exc")).ToString("0.00"), CDec(row("cost_tax_inc")).ToString("0.00"),
+                      CDec(row("weight")).ToString("0.00"), CStr(row("supplier_id")), CDec(row("default_price")).ToString("0.00"), CStr(row("active"))})
+        Assert.Equal("UPDATED", CStr(Db.Scalar("SELECT response_str FROM product_change_log WHERE product_id = @p0", p)))
+    End Sub
+
+    <Fact>
+    Public Sub ProductCardWithoutIdCreatesTheProduct()
+        Dim sku = "NEW-" & Tag
+        Dim main = Start()
+        Dim f As New ProductFormfrm
+        f.MdiParent = main
+        f.Show()
+        f.TXTProductName.Text = "Producto nuevo"
+        f.TXTSellerSku.Text = sku
+        f.TXTCostTaxExc.Text = "100"
+        f.BtnUpdProductInfo.PerformClick()
+        Dim id = CInt(Db.Scalar("SELECT product_id FROM product WHERE seller_sku = @p0", sku))
+        Assert.Equal(CStr(id), f.TXTProductID.Text)
+        Assert.Equal("116.00", CDec(Db.Scalar("SELECT cost_tax_inc FROM product WHERE product_id = @p0", id)).ToString("0.00"))
+        Assert.Equal("INSERTED", CStr(Db.Scalar("SELECT response_str FROM product_change_log WHERE product_id = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub ProductCardAdjustsTheStockOfALocation()
+        Dim p = Product("UPD-" & Tag, 433, 5)
+        Dim main = Start()
+        Dim f = Card(main, p)
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim upd = DirectCast(d, ProductStockUpdatefrm)
+                               upd.LocationNameCB.SelectedValue = 433
+                               upd.NewStockOnHandTXT.Text = "9"
+                               upd.ReasonCB.SelectedValue = 1
+                               upd.CommentsTXT.Text = "conteo ciclico"
+                               upd.Button1.PerformClick()
+                           End Sub)
+        f.TabControl1.SelectedTab = f.TabPage2
+        f.BtnOnHandUpd.PerformClick()
+        Pump()
+        Assert.Equal(9, Stock(p, 433))
+        Assert.Equal(4D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
+        Assert.Equal("9", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("location_name").Value) = "A-01-01").Cells("quantity").Value))
+    End Sub
+
+    <Fact>
+    Public Sub VersionScreenShowsTheConfiguredVersionAndStartsTheUpdater()
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.MerchantVersionMenuItem), MerchantVersion)
+        Assert.Equal({"1.0.0.0", "1.0.0.0"}, {f.VersionLBL.Text, f.VersionTxt.Text})
+        ' The build puts updater.exe beside the program; here the program's folder is the test runner's.
+        Dim updater = IO.Path.Combine(Application.StartupPath, "updater.exe"), log = IO.Path.Combine(Application.StartupPath, "updater.log")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(New Uri(GetType(MerchantVersion).Assembly.CodeBase).LocalPath), "updater.exe"), updater, True)
+        If IO.File.Exists(log) Then IO.File.Delete(log)
+        Try
+            f.btnActualizar.PerformClick()
+            For i = 1 To 100
+                If IO.File.Exists(log) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Contains("updater started", IO.File.ReadAllText(log))
+        Finally
+            IO.File.Delete(updater)
+            If IO.File.Exists(log) Then IO.File.Delete(log)
+        End Try
+    End Sub
+End Class
