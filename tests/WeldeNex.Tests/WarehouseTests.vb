@@ -30,7 +30,7 @@ Public Module Wh
     End Function
 
     Public Function Stock(productId As Integer, locationId As Integer) As Integer
-        Return CInt(If(Db.Scalar("SELECT SUM(quantity) FROM product_location WHERE product_id = @p0 AND location_id = @p1", productId, locationId), 0))
+        Return CInt(Db.Scalar("SELECT IFNULL(SUM(quantity), 0) FROM product_location WHERE product_id = @p0 AND location_id = @p1", productId, locationId))
     End Function
 
     ''' <summary>Runs a form's private event handler as the control would.</summary>
@@ -457,5 +457,42 @@ Public Class WarehouseTests
         Assert.Equal({"Otro", "2"}, {CStr(reception(0)), CStr(reception(1))})
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = @p0", reference))
         Assert.Empty(Ui.Messages)
+    End Sub
+    Private Function Moves(productId As Integer) As String
+        Return String.Join(" ", Db.Table("SELECT move_type_id, source_location_id, destination_location_id, quantity FROM stock_move WHERE product_id = @p0 ORDER BY id", productId).Rows.Cast(Of DataRow).Select(Function(r) r(0) & ":" & r(1) & ">" & r(2) & "=" & CDec(r(3)).ToString("0")))
+    End Function
+
+    <Fact>
+    Public Sub StockMovesFollowTheirTypeRules()
+        Dim p = Product("MOV-" & Tag)
+        Dim main = Start()
+        ' 1 receives (a new row keeps the costs), 5 adds, 4 sets the counted quantity, 2 moves, 3 takes out.
+        Assert.True(ModelStock._ProductStockUpdate(p, 10, 1, 500, "entrada", 19, 433, "7.50"))
+        Assert.Equal(7.5D, CDec(Db.Scalar("SELECT c1 FROM product_location WHERE product_id = @p0 AND location_id = 433", p)))
+        ModelStock._ProductStockUpdate(p, 2, 5, 501, "devolucion", 431, 433)
+        ModelStock._ProductStockUpdate(p, 9, 4, 0, "conteo", 433, 433)
+        ModelStock._ProductStockUpdate(p, 4, 2, 502, "transferencia", 433, 434)
+        ModelStock._ProductStockUpdate(p, 1, 3, 503, "venta", 434, 463)
+        Assert.Equal({5, 3, 0}, {Stock(p, 433), Stock(p, 434), Stock(p, 463)})
+        Assert.Equal("1:19>433=10 5:431>433=2 4:433>433=-3 2:433>434=-4 2:434>433=4 3:434>463=-1", Moves(p))
+        ' Taking out of a location without a row leaves it at 0 and still logs the move.
+        ModelStock._ProductStockUpdate(p, 2, 3, 504, "venta", 398, 463)
+        Assert.Equal(0, Stock(p, 398))
+        Assert.EndsWith("3:398>463=-2", Moves(p))
+        ' The balance counts warehouses 1 and 3 only: 434 (warehouse 3) holds 3.
+        Assert.Equal(3D, CDec(Db.Scalar("SELECT balance FROM stock_move WHERE product_id = @p0 ORDER BY id DESC LIMIT 1", p)))
+        Assert.False(ModelWarehouse._inStock(p, 434, 4))
+        Assert.True(ModelWarehouse._inStock(p, 434, 3))
+    End Sub
+
+    <Fact>
+    Public Sub StockAdjustSetsTheCountAndRefreshesTheOnHand()
+        Dim p = Product("ADJ-" & Tag, 433, 6)
+        Dim main = Start()
+        Assert.True(ModelStock._ProductStockAdjust(p, 433, 433, 4, 8, "lote", "conteo"))
+        Assert.True(ModelStock._ProductStockAdjust(p, 434, 434, 4, 3, "lote", "conteo"))
+        Assert.Equal({8, 3}, {Stock(p, 433), Stock(p, 434)})
+        Assert.Equal(11, CInt(Db.Scalar("SELECT qty_onhand FROM product WHERE product_id = @p0", p)))
+        Assert.Equal("4:433>433=2 4:434>434=3", Moves(p))
     End Sub
 End Class
