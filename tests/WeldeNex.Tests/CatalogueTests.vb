@@ -94,4 +94,39 @@ Public Class CatalogueTests
             If IO.File.Exists(log) Then IO.File.Delete(log)
         End Try
     End Sub
+    <Fact>
+    Public Sub KitComponentsAreAddedOnceUpdatedByTheirKeysAndDeletedTogether()
+        Dim kit = Product("KIT-" & Tag), a = Product("KA-" & Tag, 433, 3), b = Product("KB-" & Tag)
+        Dim main = Start()
+        Assert.False(ModelProduct._existKit(kit, a))
+        ModelProduct._addKitProduct(kit, a, 2)
+        ModelProduct._addKitProduct(kit, b, 1)
+        Assert.True(ModelProduct._existKit(kit, a))
+        Dim kitId = CInt(Db.Scalar("SELECT kit_id FROM product_kit WHERE product_id = @p0 AND kit_product_id = @p1", kit, a))
+        ModelProduct._updKitProduct(kitId, kit, b, 5)   ' the kit_id is a's: nothing changes
+        ModelProduct._updKitProduct(kitId, kit, a, 4)
+        Dim items = ModelWarehouse._getKitItems(kit).Tables(0)
+        Assert.Equal({"4", "1"}, items.Rows.Cast(Of DataRow).OrderBy(Function(r) CInt(r("kit_product_id"))).Select(Function(r) CStr(r("quantity"))))
+        Assert.Equal(main.UserID_lbl.Text, CStr(items.Rows(0)("user_id")))
+        ModelProduct._addKitProduct(kit, a, 1)          ' a duplicate row: deleting the pair removes both
+        ModelProduct._delKitProduct(kit, a)
+        Assert.False(ModelProduct._existKit(kit, a))
+        Assert.True(ModelProduct._existKit(kit, b))
+    End Sub
+
+    <Fact>
+    Public Sub CostUpdatesWriteTheirOwnColumns()
+        Dim p = Product("COST-" & Tag)
+        Dim main = Start()
+        ModelProduct._updProductCost(p, 116, 100, 127.6, 110, 10)
+        Dim c = Db.Table("SELECT cost_tax_inc, cost_tax_exc, full_cost_tax_inc, full_cost_tax_exc, discount FROM product WHERE product_id = @p0", p).Rows(0)
+        Assert.Equal({116D, 100D, 127.6D, 110D, 10D}, c.ItemArray.Select(Function(v) CDec(v)))
+        ' The simple update changes the name and the cost with tax only; the cost before tax stays.
+        Assert.Equal("UPDATED", ModelProduct._PrductSimpleUpdate(p, 150, "Renombrado"))
+        c = Db.Table("SELECT cost_tax_inc, cost_tax_exc, product_name FROM product WHERE product_id = @p0", p).Rows(0)
+        Assert.Equal({"150", "100", "Renombrado"}, {CDec(c(0)).ToString("0"), CDec(c(1)).ToString("0"), CStr(c(2))})
+        Assert.True(ModelProduct._ProductExtist(p))
+        Assert.Equal(p, ModelProduct._ProductSearchBySellerSku("COST-" & Tag))
+        Assert.Equal(0, ModelProduct._ProductSearchBySellerSku("NO-EXISTE-" & Tag))
+    End Sub
 End Class
