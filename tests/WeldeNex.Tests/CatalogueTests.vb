@@ -129,4 +129,42 @@ Public Class CatalogueTests
         Assert.Equal(p, ModelProduct._ProductSearchBySellerSku("COST-" & Tag))
         Assert.Equal(0, ModelProduct._ProductSearchBySellerSku("NO-EXISTE-" & Tag))
     End Sub
+    <Fact>
+    Public Sub MercadoLibreListingsOpenTheProductCardWhichAddsAPublication()
+        Dim sku = "ML-" & Tag
+        Dim p = Product(sku, 433, 3)
+        Db.Exec("INSERT INTO m_meliitems (item_id, seller_custom_field, title, status, price, shipping_logistic_type, permalink) VALUES (@p0, @p1, 'Publicacion prueba', 'active', 199, 'drop_off', 'http://example.invalid/item')", "MLM" & Tag, sku)
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.CatPublicacionesMLMenuItem), CatPublicacionesML)
+        f.SearchTxt.Text = sku
+        f.Button3.PerformClick()
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+        Assert.Equal("3", CStr(f.DataGridView1.Rows(0).Cells("qty_available").Value))
+        Dim cardName As String = Nothing
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim card = DirectCast(d, ProductFormfrm)
+                               cardName = card.TXTProductName.Text
+                               ' "Nueva Publicacion" sits on a tab the card removes; its handler is run as the button would.
+                               Ui.Dialogs.Enqueue(Sub(d2)
+                                                      Dim pub = DirectCast(d2, ProductPublicationFormfrm)
+                                                      pub.CBChannel_id.SelectedIndex = 0
+                                                      pub.Reference1Txt.Text = "MLM" & Tag
+                                                      pub.Button1.PerformClick()
+                                                  End Sub)
+                               Fire(card, "Button3_Click", pump:=False)
+                               card.Button2.PerformClick()
+                           End Sub)
+        DoubleClickCell(f, f.DataGridView1, "DataGridView1_CellDoubleClick_1", 0, 1)
+        Pump(200)
+        Assert.Equal("Producto " & sku, cardName)
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM product_to_publication WHERE product_id = @p0 AND reference1 = @p1", p, "MLM" & Tag))
+        Assert.Equal({"Se agrego publicacion correctamente"}, Ui.Messages)
+        ' The marketplace listings of the SKU (its caller sets LBLProductId and LBLSellerSku).
+        Dim listings As New ProductListPublications
+        listings.LBLProductId.Text = CStr(p)
+        listings.LBLSellerSku.Text = sku
+        listings.Show()
+        Pump()
+        Assert.Equal(1, listings.MLGridView.Rows.Count)
+    End Sub
 End Class
