@@ -436,7 +436,7 @@ Partial Public Class CatPublicacionesML
 
         Dim _dtNow As Date = DateTime.Now
 
-        Dim _exportFolder As String = "C:\MerchantExportRALVENOR"
+        Dim _exportFolder As String = "\MerchantExportRALVENOR"
 
         '=========== CREATE DIR TO SAVE
         If Not Directory.Exists(_exportFolder) Then Directory.CreateDirectory(_exportFolder)
@@ -480,7 +480,7 @@ Partial Public Class CatPublicacionesML
 
 
         MsgBox("Se exporto correctamente")
-        Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & _exportFolder.Replace("\", "/") & """") Else Process.Start(_exportFolder)
     End Sub
 
 End Class

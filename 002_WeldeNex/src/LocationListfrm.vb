@@ -338,7 +338,7 @@ Public Class LocationListfrm
     Private Sub LogPrintError(ex As Exception, printerName As String, zpl As String, locationName As String)
         ' Every failure is swallowed so that logging can never interrupt the print loop.
         Try
-            Dim logFolder As String = "C:\MerchantExportRALVENOR"
+            Dim logFolder As String = "\MerchantExportRALVENOR"
             If Not Directory.Exists(logFolder) Then
                 Directory.CreateDirectory(logFolder)
             End If

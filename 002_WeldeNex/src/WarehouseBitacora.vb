@@ -497,7 +497,7 @@ Public Class WarehouseBitacora
 
         Dim datoFecha As Date = System.DateTime.Now
         ' This folder is fixed and is created if missing.
-        Dim ruta As String = "C:\MerchantExportRALVENOR"
+        Dim ruta As String = "\MerchantExportRALVENOR"
 
         If Not Directory.Exists(ruta) Then
             Directory.CreateDirectory(ruta)
@@ -560,7 +560,7 @@ Public Class WarehouseBitacora
 
         MsgBox("Se exporto correctamente")
         ' Opens the export folder after the file is closed.
-        Call Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & ruta.Replace("\", "/") & """") Else Call Process.Start(ruta)
 
 
     End Sub

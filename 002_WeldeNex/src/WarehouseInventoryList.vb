@@ -400,7 +400,7 @@ Public Class WarehouseInventoryList
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim dateTimeNow As DateTime = DateTime.Now()
-        Dim mondir As String = "C:\MerchantExportRALVENOR\inv"
+        Dim mondir As String = "\MerchantExportRALVENOR\inv"
         If Not System.IO.Directory.Exists(mondir) Then
             System.IO.Directory.CreateDirectory(mondir)
         End If
@@ -451,7 +451,7 @@ Public Class WarehouseInventoryList
         sw.Close()
         MsgBox("Se exporto correctamente")
 
-        Process.Start("C:\MerchantExportRALVENOR\inv")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & mondir.Replace("\", "/") & """") Else Process.Start(mondir)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

@@ -327,7 +327,7 @@ Public Class WarehouseInventoryListByLocation
     ''' </summary>
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim d As DateTime = DateTime.Now
-        Dim wrkdir = "C:\MerchantExportRALVENOR\inv"
+        Dim wrkdir = "\MerchantExportRALVENOR\inv"
         If Not System.IO.Directory.Exists(wrkdir) Then
             System.IO.Directory.CreateDirectory(wrkdir)
         End If
@@ -370,7 +370,7 @@ Public Class WarehouseInventoryListByLocation
         objWriter.Close()
         MsgBox("Se exporto correctamente")
         ' Opens the folder in the shell rather than the file.
-        System.Diagnostics.Process.Start("C:\MerchantExportRALVENOR\inv")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & wrkdir.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(wrkdir)
 
     End Sub
 

@@ -517,7 +517,7 @@ Public Class WarehouseStockMoves
         Dim currenttime As Date = Date.Now
 
         ' Fixed export folder, created on first use and opened once the file is written.
-        Dim toDir As String = "C:\MerchantExportRALVENOR"
+        Dim toDir As String = "\MerchantExportRALVENOR"
         If Not System.IO.Directory.Exists(toDir) Then
             System.IO.Directory.CreateDirectory(toDir)
         End If
@@ -561,7 +561,7 @@ Public Class WarehouseStockMoves
 
         objWriter.Close()
         MsgBox("Se exporto correctamente")
-        Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & toDir.Replace("\", "/") & """") Else Process.Start(toDir)
     End Sub
 
 End Class

@@ -495,4 +495,24 @@ Public Class WarehouseTests
         Assert.Equal(11, CInt(Db.Scalar("SELECT qty_onhand FROM product WHERE product_id = @p0", p)))
         Assert.Equal("4:433>433=2 4:434>434=3", Moves(p))
     End Sub
+    <Fact>
+    Public Sub InventoryExportWritesTheTickedRows()
+        ' The folder is opened with the desktop's opener: its stand-in (stubs/pdfviewer) goes first on PATH.
+        Dim root = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.Directory.Exists(IO.Path.Combine(root, "stubs", "pdfviewer"))
+            root = IO.Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Environment.SetEnvironmentVariable("PATH", IO.Path.Combine(root, "stubs", "pdfviewer") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim p = Product("EXP-" & Tag, 398, 4)
+        Dim main = Start()
+        Dim list = Inventory(main, CStr(p))
+        TickAll(list.DataGridView1)
+        Dim before = DateTime.Now.AddSeconds(-1)
+        list.Button5.PerformClick()
+        Assert.Equal({"Se exporto correctamente"}, Ui.Messages)
+        Dim file = IO.Directory.GetFiles("/MerchantExportRALVENOR/inv", "inv_*.txt").Single(Function(f) IO.File.GetLastWriteTime(f) >= before)
+        Dim lines = IO.File.ReadAllLines(file)
+        Assert.StartsWith("chk;product_id;seller_sku;", lines(0))
+        Assert.StartsWith("True;" & p & ";EXP-" & Tag & ";", lines(1))
+    End Sub
 End Class
