@@ -123,8 +123,8 @@ Public Class WarehouseInventoryList
             GroupBox2.Text = "Resultado: " & max & " registros"
 
             DataGridView1.AutoGenerateColumns = False
-            ' Seventeen text columns plus the checkbox inserted at 0 give indexes 0 to 17. The
-            ' Rows.Add call below passes eighteen values in this same order, so the two must
+            ' Nineteen text columns plus the checkbox inserted at 0 give indexes 0 to 19. The
+            ' Rows.Add call below passes twenty values in this same order, so the two must
             ' change together.
             DataGridView1.ColumnCount = 19
 
