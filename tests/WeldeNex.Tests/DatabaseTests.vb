@@ -3,7 +3,7 @@ Imports System.IO
 Imports WeldeNex
 
 ''' <summary>
-''' The database of issue 3: the schema loads into an empty server (tables, the 36 views, the
+''' The database of issue 3: the schema loads into an empty server (tables, the views, the
 ''' procedures, merchantu and merchantmx, the seed rows), every view runs, and the rules of each
 ''' stored procedure, called the way the program calls them.
 ''' The rows a test adds use ids of its own (products 9400xx, locations 94xx), removed first.
@@ -27,7 +27,7 @@ Public Class DatabaseTests
         "ralvenor_v_bitacora_payment_notes", "ralvenor_v_bitacora_quote", "ralvenor_v_bitacora_quote_ligth",
         "ralvenor_v_container_oc_product", "ralvenor_v_payment_container", "ralvenor_v_product_master",
         "ralvenor_v_purchase_order_detail", "ralvenor_v_purchase_order_detail_list", "ralvenor_v_purchase_order_header_list",
-        "ralvenor_v_purchase_order_list", "ralvenor_v_reception_oc", "v_getOrderlistSalidasMenudeo", "v_getProductListFull_2",
+        "ralvenor_v_purchase_order_list", "ralvenor_v_quotelist", "ralvenor_v_reception_oc", "v_getOrderlistSalidasMenudeo", "v_getProductListFull_2",
         "v_getPurchaseOrderDetailByPOID2", "v_getPurchaseOrderHeaderByID", "v_getSaleOrderDetailList2", "v_getSaleOrderHeaderList",
         "v_supplierinfo"}
 

@@ -84,6 +84,8 @@ Public Module Ui
     End Sub
 
     Private Sub Tick(sender As Object, e As EventArgs)
+        ' A dialog that was closed without being disposed is answered again when it is shown again.
+        handled.RemoveWhere(Function(d) d.IsDisposed OrElse Not d.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
             handled.Add(f)
