@@ -107,7 +107,7 @@ SELECT v.*,
          AND x.purchase_order_status_id = 2 ORDER BY x.date_add DESC LIMIT 1) AS unit_cost_tax_exc_last_rec,
        (SELECT a.avg_cost FROM product_avg_cost AS a WHERE a.product_id = v.product_id ORDER BY a.date_created DESC LIMIT 1) AS product_avg_cost,
        (SELECT so.comission FROM sale_order_statement AS so WHERE so.reference_order_number = v.reference_order_number LIMIT 1) AS comission,
-       (SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1) AS mediation_status,
+       IFNULL((SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1), '') AS mediation_status,
        (SELECT sc.comments FROM sale_order_comments AS sc WHERE sc.sale_order_id = v.sale_order_id ORDER BY sc.date_created DESC LIMIT 1) AS canceled_comments
 FROM v_getSaleOrderDetailList2 AS v;
 
@@ -219,8 +219,10 @@ LEFT JOIN return_status AS rs ON rs.id = r.current_status
 LEFT JOIN mu_v_locationinfo AS li ON li.location_id = r.location_id
 LEFT JOIN `user` AS u ON u.user_id = r.user_id;
 
+-- Packages received at the returns desk (ModelWarehouse): status 1 received, 2 a return is registered for it.
 CREATE VIEW mu_v_return_package_reception AS
-SELECT rp.tracking_number, rp.carrier_name, rp.reception_status, rp.reception_status AS status_name, rp.user_id,
+SELECT rp.tracking_number, rp.carrier_name, rp.reception_status,
+       CASE rp.reception_status WHEN 1 THEN 'Recibido' WHEN 2 THEN 'Devolucion registrada' ELSE 'Sin estatus' END AS status_name, rp.user_id,
        u.user_fullname, rp.date_created
 FROM return_package_reception AS rp
 LEFT JOIN `user` AS u ON u.user_id = rp.user_id;
@@ -345,7 +347,8 @@ LEFT JOIN payment_type AS pt ON pt.payment_type_id = pnp.payment_type_id
 LEFT JOIN `user` AS u ON u.user_id = pn.user_id
 WHERE pnp.source = 'CONT';
 
--- Purchase order totals (from the quotations of its lines) and what has been paid on them by payment type.
+-- Purchase order totals (from the quotations of its lines), what has been paid on them by payment type, and the rest
+-- left to pay (pago_restante: total less what payment notes applied to the PO).
 CREATE VIEW ralvenor_v_purchase_order_list AS
 SELECT h.purchase_order_id, s.supplier_name,
        (SELECT c.container_name FROM container_oc_product AS co JOIN container AS c ON c.container_id = co.container_id
@@ -357,7 +360,10 @@ SELECT h.purchase_order_id, s.supplier_name,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_usd,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc * IFNULL(d.exchange_type,0)),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_mxn,
        (SELECT IFNULL(SUM(d.quantity * d.special_price),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_usd,
-       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn
+       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS subtotal_usd,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id)
+         - (SELECT IFNULL(SUM(x.amount_payed_usd),0) FROM payment_note_purchase AS x WHERE x.source_id = h.purchase_order_id AND x.source = 'PO') AS pago_restante
 FROM purchase_order_header AS h
 LEFT JOIN supplier AS s ON s.supplier_id = h.supplier_id;
 
