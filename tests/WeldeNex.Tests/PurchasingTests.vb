@@ -464,4 +464,23 @@ Public Class PurchasingTests
         Assert.Empty(Ui.Messages)
     End Sub
 
+    ' ---------- E-mail to the supplier ----------
+
+    ''' <summary>
+    ''' ModelPurchase._sendEmail (the mail button of WarehousePurchaseOrderFormOLD, a screen no menu
+    ''' opens) signs in to the SMTP server of the settings and sends; the stand-in keeps the message.
+    ''' </summary>
+    <Fact>
+    Public Sub SendEmail_GoesThroughTheSmtpServerOfTheSettings()
+        Dim dir = If(Environment.GetEnvironmentVariable("WELDENEX_MAIL_DIR"), "/tmp/weldenex-mail")
+        Dim before = If(IO.Directory.Exists(dir), IO.Directory.GetFiles(dir).Length, 0)
+        ModelPurchase._sendEmail()
+        Assert.Equal({"mail send"}, Ui.Messages)
+        Dim mail = IO.Directory.GetFiles(dir).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()
+        Assert.Equal(before + 1, IO.Directory.GetFiles(dir).Length)
+        Dim text = IO.File.ReadAllText(mail)
+        Assert.Contains("X-Envelope-To: recipient@mail.example", text)
+        Assert.Contains("Subject: Test Mail", text)
+    End Sub
+
 End Class
