@@ -483,4 +483,28 @@ Public Class PurchasingTests
         Assert.Contains("Subject: Test Mail", text)
     End Sub
 
+    ''' <summary>The order's "Agregar cotizacion" lists the supplier's approved quotations (status 2).</summary>
+    <Fact>
+    Public Sub PurchaseOrder_AddQuotationListsTheSuppliersApprovedQuotes()
+        Dim q = AddQuote()
+        AddPurchaseOrder(q)
+        Dim approved = AddQuote(status:=2)
+        AddQuote(status:=1)
+        Dim ql = SearchQuotes()
+        Dim row = RowOf(ql.DataGridView1, "quote_id", q)
+        ql.DataGridView1.CurrentCell = row.Cells("zoho_quote_status")
+        Dim listed As New List(Of String)
+        OnDialog(Of PurchaseOrderFormOLD)(Sub(pof)
+                                              Assert.Equal("Prov " & tag, pof.supplierNameTxt.Text)
+                                              pof.addQuotation.PerformClick()
+                                          End Sub)
+        OnDialog(Of PurchaseOrderFormAddQuotation)(Sub(a)
+                                                       For Each r As DataGridViewRow In a.DataGridView1.Rows
+                                                           If CInt(r.Cells("quote_id").Value) >= q Then listed.Add(CStr(r.Cells("quote_id").Value))
+                                                       Next
+                                                   End Sub)
+        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(2, row.Index))
+        Assert.Equal({CStr(approved)}, listed)
+    End Sub
+
 End Class
