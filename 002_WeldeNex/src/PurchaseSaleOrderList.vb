@@ -535,7 +535,7 @@ Public Class PurchaseSaleOrderList
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim _datetime As Date = Date.Now
-        Dim _folder As String = "C:\MerchantExportRALVENOR"
+        Dim _folder As String = _ExportPath("C:\MerchantExportRALVENOR")
 
         If Not Directory.Exists(_folder) Then
             Directory.CreateDirectory(_folder)
@@ -587,7 +587,7 @@ Public Class PurchaseSaleOrderList
 
         MsgBox("Se exporto correctamente",, Nothing)
         ' This opens the export folder in Windows Explorer.
-        Process.Start("C:\MerchantExportRALVENOR")
+        _OpenFolder(_folder)
         Return
     End Sub
 End Class

@@ -910,7 +910,7 @@ Public Class QuoteList
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim today As DateTime = DateTime.Now
-        Dim folderPath As String = "C:\MerchantExportRALVENOR"
+        Dim folderPath As String = _ExportPath("C:\MerchantExportRALVENOR")
         Dim value As String
 
         If Not System.IO.Directory.Exists(folderPath) Then ''verificar si existe ese directorio
@@ -965,7 +965,7 @@ Public Class QuoteList
 
         MsgBox("Se exporto correctamente")
         ' Opens the export folder through the shell.
-        System.Diagnostics.Process.Start("C:\MerchantExportRALVENOR")
+        _OpenFolder(folderPath)
     End Sub
 
     ''' <summary>

@@ -507,4 +507,24 @@ Public Class PurchasingTests
         Assert.Equal({CStr(approved)}, listed)
     End Sub
 
+    ''' <summary>"Exportar" writes the ticked rows to the export folder of the settings (ExportDir).</summary>
+    <Fact>
+    Public Sub Exportar_WritesTheTickedRowsToTheExportFolder()
+        Dim q = AddQuote()
+        Dim po = AddPurchaseOrder(q)
+        Dim dir = Configuration.ConfigurationManager.AppSettings("ExportDir")
+        Dim started = DateTime.Now.AddSeconds(-1)
+        Dim bc = DirectCast(OpenMenu(main.BitacoraComprasMenuItem), BitacoraCompras)
+        bc.SearchTxt.Text = "SKU-" & tag
+        bc.Button3.PerformClick()
+        RowOf(bc.DataGridView1, "purchase_order_id", po).Cells(0).Value = True
+        bc.Button5.PerformClick()
+        Dim ql = SearchQuotes()
+        RowOf(ql.DataGridView1, "quote_id", q).Cells("chk").Value = True
+        ql.Button5.PerformClick()
+        Assert.Equal({"Se exporto correctamente", "Se exporto correctamente"}, Ui.Messages)
+        Dim written = IO.Directory.GetFiles(dir).Where(Function(f) IO.File.GetLastWriteTime(f) >= started).Select(Function(f) IO.File.ReadAllText(f)).ToList()
+        Assert.Equal(2, written.Where(Function(t) t.Contains("SKU-" & tag)).Count())
+    End Sub
+
 End Class
