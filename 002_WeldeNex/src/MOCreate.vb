@@ -562,7 +562,7 @@ Public Class MOCreate
 
         ' Mostrar PDF
         If File.Exists(rutaCompleta) Then
-            ' Opens the file with whatever program Windows associates with PDF.
+            ' Opens the file with the desktop's default PDF program (xdg-open on Unix).
             If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & rutaCompleta.Replace("\", "/") & """") Else Process.Start(rutaCompleta)
         End If
     End Sub
