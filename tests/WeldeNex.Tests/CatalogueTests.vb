@@ -167,4 +167,26 @@ Public Class CatalogueTests
         Pump()
         Assert.Equal(1, listings.MLGridView.Rows.Count)
     End Sub
+    <Fact>
+    Public Sub MercadoLibreBulkPauseGoesToTheApiAndIsLogged()
+        Dim sku = "MLP-" & Tag
+        Dim p = Product(sku, 433, 3)
+        Db.Exec("INSERT INTO m_meliitems (item_id, seller_custom_field, title, status, price, shipping_logistic_type) VALUES ('MLM100000001', @p0, 'Lavabo', 'active', 899, 'drop_off')", sku)
+        Dim main = Start()
+        Dim f = DirectCast(OpenMenu(main.CatPublicacionesMLMenuItem), CatPublicacionesML)
+        f.SearchTxt.Text = sku
+        f.Button3.PerformClick()
+        TickAll(f.DataGridView1)
+        f.ActionMerchantCB.SelectedItem = "Pausar"
+        Dim responses As String() = Nothing
+        Ui.Dialogs.Enqueue(Sub(d)
+                               responses = DirectCast(d, ProductApiResponseList).DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value) & " " & CStr(r.Cells(3).Value)).ToArray()
+                               d.Close()
+                           End Sub)
+        f.Button2.PerformClick()
+        Pump()
+        Assert.StartsWith("MLM100000001 ", responses.Single())
+        Assert.Contains("""paused""", responses.Single())
+        Assert.Contains("paused", CStr(Db.Scalar("SELECT request_str FROM product_change_log WHERE product_id = @p0 AND channel_id = 1", p)))
+    End Sub
 End Class
