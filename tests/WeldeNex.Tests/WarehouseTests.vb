@@ -135,15 +135,16 @@ Public Class WarehouseTests
     <Fact>
     Public Sub TransferListOpensASavedTransferWithItsLines()
         Dim p = Product("TR-3", 433, 5)
-        Dim t = Db.Exec("INSERT INTO transfer_header (reference, comments, source_location_id, destination_location_id, current_status, date_created) VALUES ('TR-0003', 'abierta', 433, 434, 1, NOW())")
+        Dim reference = "TR3-" & Tag
+        Dim t = Db.Exec("INSERT INTO transfer_header (reference, comments, source_location_id, destination_location_id, current_status, date_created) VALUES (@p0, 'abierta', 433, 434, 1, NOW())", reference)
         Db.Exec("INSERT INTO transfer_detail (transfer_id, product_id, quantity, source_location_id, destination_location_id) VALUES (@p0, @p1, 4, 433, 434)", t, p)
         Dim main = Start()
         Dim list = DirectCast(OpenMenu(main.WarehouseTransferListMenuItem), WarehouseTransferList)
-        list.SearchTxt.Text = "TR-0003"
+        list.SearchTxt.Text = reference
         list.Button3.PerformClick()
         DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
         Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
-        Assert.Equal("TR-0003", f.TransReferenceTxt.Text)
+        Assert.Equal(reference, f.TransReferenceTxt.Text)
         Assert.True(f.Button1.Enabled)
         Assert.Equal("4", CStr(f.DataGridView1.Rows(0).Cells("quantity").Value))
         ' Saving again rewrites the lines from the grid and applies the transfer.
