@@ -336,7 +336,7 @@ Public Class BitacoraCompras
 
   Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
     Dim _dt As DateTime = DateTime.Now
-    Dim _directory As String = _ExportPath("C:\MerchantExportRALVENOR")
+    Dim _directory As String = "\MerchantExportRALVENOR"
     If Not System.IO.Directory.Exists(_directory) Then System.IO.Directory.CreateDirectory(_directory)
     ' The file name joins month, day and minute with no padding and no hour, so month 1, day 12,
     ' minute 5 and month 11, day 2, minute 5 both give "1125", and File.CreateText replaces any
@@ -382,7 +382,7 @@ Public Class BitacoraCompras
     Next
     _file_name.Close()
     MsgBox("Se exporto correctamente")
-    _OpenFolder(_directory)
+    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & _directory.Replace("\", "/") & """") Else Process.Start(_directory)
   End Sub
 
   Private Sub DataGridView1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting

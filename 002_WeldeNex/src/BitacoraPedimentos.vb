@@ -383,7 +383,7 @@ Public Class BitacoraPedimentos
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim d = DateTime.Now
-        Dim exportDir As String = _ExportPath("C:\MerchantExportRALVENOR\pedimentos")
+        Dim exportDir As String = "\MerchantExportRALVENOR\pedimentos"
         If Not Directory.Exists(exportDir) Then
             ' CreateDirectory also creates any missing parent folders.
             Directory.CreateDirectory(exportDir)
@@ -438,6 +438,6 @@ Public Class BitacoraPedimentos
         MsgBox("Se exportó correctamente")
 
         ' Passing a folder path to Process.Start opens it in the shell's file browser.
-        _OpenFolder(exportDir)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & exportDir.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(exportDir)
     End Sub
 End Class

@@ -444,7 +444,7 @@ Public Class PaymentQuoteList
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim today_date As Date = Date.Now
         ' The export folder is fixed and is created on first use.
-        Dim chromedir As String = _ExportPath("C:\MerchantExportRALVENOR")
+        Dim chromedir As String = "\MerchantExportRALVENOR"
         If Not IO.Directory.Exists(chromedir) Then
             IO.Directory.CreateDirectory(chromedir)
         End If
@@ -503,6 +503,6 @@ Public Class PaymentQuoteList
         swFile.Close()
         MsgBox("Se exporto correctamente")
         ' This opens the export folder so the user can see the new file.
-        _OpenFolder(chromedir)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & chromedir.Replace("\", "/") & """") Else Process.Start(chromedir)
     End Sub
 End Class

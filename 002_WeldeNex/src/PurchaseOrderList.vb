@@ -306,7 +306,7 @@ Public Class PurchaseOrderList
 
         Dim today As Date = Date.Now
 
-        Dim _direccion As String = _ExportPath("C:\MerchantExportRALVENOR")
+        Dim _direccion As String = "\MerchantExportRALVENOR"
 
         If Directory.Exists(_direccion) = False Then
             System.IO.Directory.CreateDirectory(_direccion)
@@ -363,7 +363,7 @@ Public Class PurchaseOrderList
         fic.Close()
         MsgBox("Se exporto correctamente")
         ' This opens the export folder so the file can be found.
-        _OpenFolder(_direccion)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & _direccion.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(_direccion)
 
     End Sub
 #End Region

@@ -535,7 +535,7 @@ Public Class PurchaseSaleOrderList
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim _datetime As Date = Date.Now
-        Dim _folder As String = _ExportPath("C:\MerchantExportRALVENOR")
+        Dim _folder As String = "\MerchantExportRALVENOR"
 
         If Not Directory.Exists(_folder) Then
             Directory.CreateDirectory(_folder)
@@ -587,7 +587,7 @@ Public Class PurchaseSaleOrderList
 
         MsgBox("Se exporto correctamente",, Nothing)
         ' This opens the export folder in Windows Explorer.
-        _OpenFolder(_folder)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & _folder.Replace("\", "/") & """") Else Process.Start(_folder)
         Return
     End Sub
 End Class

@@ -910,7 +910,7 @@ Public Class QuoteList
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim today As DateTime = DateTime.Now
-        Dim folderPath As String = _ExportPath("C:\MerchantExportRALVENOR")
+        Dim folderPath As String = "\MerchantExportRALVENOR"
         Dim value As String
 
         If Not System.IO.Directory.Exists(folderPath) Then ''verificar si existe ese directorio
@@ -965,7 +965,7 @@ Public Class QuoteList
 
         MsgBox("Se exporto correctamente")
         ' Opens the export folder through the shell.
-        _OpenFolder(folderPath)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & folderPath.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(folderPath)
     End Sub
 
     ''' <summary>

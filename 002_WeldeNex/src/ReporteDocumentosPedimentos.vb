@@ -251,7 +251,7 @@ Public Class ReporteDocumentosPedimentos
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Resultados a exportar
         Dim timespan = DateTime.Now
-        Dim MyDocPath = _ExportPath("C:\MerchantExportRALVENOR\documentosFaltantes")
+        Dim MyDocPath = "\MerchantExportRALVENOR\documentosFaltantes"
         If (Not System.IO.Directory.Exists(MyDocPath)) Then
             System.IO.Directory.CreateDirectory(MyDocPath)
         End If
@@ -296,6 +296,6 @@ Public Class ReporteDocumentosPedimentos
         ' Close flushes the writer; lines may not be on disk before this.
         objWriter.Close()
         MsgBox("Se exportó correctamente")
-        _OpenFolder(MyDocPath)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & MyDocPath.Replace("\", "/") & """") Else Process.Start(MyDocPath)
     End Sub
 End Class

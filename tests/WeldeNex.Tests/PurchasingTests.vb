@@ -507,12 +507,12 @@ Public Class PurchasingTests
         Assert.Equal({CStr(approved)}, listed)
     End Sub
 
-    ''' <summary>"Exportar" writes the ticked rows to the export folder of the settings (ExportDir).</summary>
+    ''' <summary>"Exportar" writes the ticked rows to the export folder (no drive letter here) and opens it.</summary>
     <Fact>
-    Public Sub Exportar_WritesTheTickedRowsToTheExportFolder()
+    Public Sub Exportar_WritesTheTickedRowsAndOpensTheFolder()
         Dim q = AddQuote()
         Dim po = AddPurchaseOrder(q)
-        Dim dir = Configuration.ConfigurationManager.AppSettings("ExportDir")
+        Dim log = ReturnsTests.Opened()
         Dim started = DateTime.Now.AddSeconds(-1)
         Dim bc = DirectCast(OpenMenu(main.BitacoraComprasMenuItem), BitacoraCompras)
         bc.SearchTxt.Text = "SKU-" & tag
@@ -522,9 +522,11 @@ Public Class PurchasingTests
         Dim ql = SearchQuotes()
         RowOf(ql.DataGridView1, "quote_id", q).Cells("chk").Value = True
         ql.Button5.PerformClick()
+        Pump(300)
         Assert.Equal({"Se exporto correctamente", "Se exporto correctamente"}, Ui.Messages)
-        Dim written = IO.Directory.GetFiles(dir).Where(Function(f) IO.File.GetLastWriteTime(f) >= started).Select(Function(f) IO.File.ReadAllText(f)).ToList()
-        Assert.Equal(2, written.Where(Function(t) t.Contains("SKU-" & tag)).Count())
+        Assert.Equal(2, IO.File.ReadAllLines(log).Count(Function(l) Text.RegularExpressions.Regex.IsMatch(l, "^/+MerchantExportRALVENOR$")))
+        Dim written = New IO.DirectoryInfo("/MerchantExportRALVENOR").GetFiles().Where(Function(f) f.LastWriteTime >= started).Select(Function(f) IO.File.ReadAllText(f.FullName))
+        Assert.Equal(2, written.Count(Function(t) t.Contains("SKU-" & tag)))
     End Sub
 
 End Class
