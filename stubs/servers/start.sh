@@ -24,7 +24,7 @@ up() { python3 -c "import socket,sys; s=socket.socket(); s.settimeout(0.5); sys.
 
 start() { # name port script
     if up "$2"; then return 0; fi
-    nohup python3 "$3" >"$STUB_LOG_DIR/$1.log" 2>&1 &
+    setsid nohup python3 "$3" >"$STUB_LOG_DIR/$1.log" 2>&1 &
     echo $! >"$STUB_LOG_DIR/$1.pid"
     i=0
     while ! up "$2"; do

@@ -151,4 +151,103 @@ Public Class OutsideServersTests
         Assert.Contains("400", Ui.Messages(0))
         Assert.Equal({"/v2/codigo_postal/99999", "/v2/codigo_postal/12a45"}, Sent("cp").Select(Function(r) CStr(r("path"))).ToArray())
     End Sub
+
+    ' ---- CatPublicacionesML: mass pause / activate / stock update of Mercado Libre listings ----
+
+    ''' <summary>Listings of the stand-in (data/meli.json) joined to products with stock in location 1.</summary>
+    Private Shared Sub SeedListings()
+        Db.Exec("DELETE FROM m_meliitems WHERE seller_custom_field LIKE 'OUTSIDE-%'")
+        Db.Exec("DELETE FROM product_location WHERE product_id BETWEEN 990101 AND 990199")
+        Db.Exec("DELETE FROM product_change_log WHERE product_id BETWEEN 990101 AND 990199")
+        Db.Exec("DELETE FROM product WHERE product_id BETWEEN 990101 AND 990199")
+        For Each p In {New Object() {990101, "OUTSIDE-LAV", "MLM100000001", 9}, New Object() {990104, "OUTSIDE-ESP", "MLM100000004", 0},
+                       New Object() {990199, "OUTSIDE-NOPE", "MLM199999999", 3}}
+            Db.Exec("INSERT INTO product (product_id, product_name, seller_sku, active, is_kit) VALUES (@p0, @p1, @p1, 1, 0)", p(0), p(1))
+            Db.Exec("INSERT INTO product_location (product_id, location_id, quantity, date_creation) VALUES (@p0, 1, @p1, NOW())", p(0), p(3))
+            Db.Exec("INSERT INTO m_meliitems (item_id, seller_custom_field, title, status, price, sold_quantity, permalink) VALUES (@p0, @p1, @p1, 'active', 100, 0, '')", p(2), p(1))
+        Next
+        SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
+    End Sub
+
+    ''' <summary>Searches the listings of one SKU, checks them all, runs the action and returns the answer list.</summary>
+    Private Shared Function RunListingAction(main As MDIParent1, sku As String, action As String) As List(Of String())
+        ModelUser.ds_userinfo.Tables(0).Rows(0)("product_publication_actions") = 1
+        Dim screen = DirectCast(OpenMenu(main.CatPublicacionesMLMenuItem), CatPublicacionesML)
+        screen.SearchTxt.Text = sku
+        screen.Button3.PerformClick()
+        Pump()
+        For Each row As DataGridViewRow In screen.DataGridView1.Rows
+            row.Cells("chk").Value = True
+        Next
+        screen.ActionMerchantCB.SelectedItem = action
+        Dim answers As List(Of String()) = Nothing
+        Ui.Dialogs.Enqueue(Sub(f)
+                               answers = GridRows(DirectCast(f, ProductApiResponseList).DataGridView1)
+                               f.Close()
+                           End Sub)
+        screen.Button2.PerformClick()
+        Pump()
+        screen.Close()
+        ' The answer list is a default instance shown as a dialog: a new one for the next run.
+        Global.WeldeNex.My.MyProject.Forms.ProductApiResponseList.Dispose()
+        Return answers
+    End Function
+
+    <Fact>
+    Public Sub CatPublicacionesMLPausesActivatesAndUpdatesStockOfListings()
+        SeedListings()
+        Dim main = Login()
+        Dim paused = RunListingAction(main, "OUTSIDE-LAV", "Pausar").Single()
+        Assert.Equal({"990101", "MLM100000001", "Pausar"}, paused.Take(3).ToArray())
+        Assert.Equal("paused", CStr(JObject.Parse(paused(3))("status")))
+        Dim activated = JObject.Parse(RunListingAction(main, "OUTSIDE-LAV", "Activar").Single()(3))
+        Assert.Equal("active", CStr(activated("status")))
+        Assert.Equal(9, CInt(activated("available_quantity")))
+        Db.Exec("UPDATE product_location SET quantity = 6 WHERE product_id = 990101")
+        Dim stock = JObject.Parse(RunListingAction(main, "OUTSIDE-LAV", "StockUpd").Single()(3))
+        Assert.Equal(6, CInt(stock("available_quantity")))
+
+        Assert.Equal({"{""status"":""paused""}", "{""available_quantity"":""9"", ""status"":""active""}", "{""available_quantity"":""6""}"},
+                     Sent("meli").Select(Function(r) CStr(r("body"))).ToArray())
+        Assert.True(Sent("meli").All(Function(r) CStr(r("path")) = "/items/MLM100000001" AndAlso CStr(r("query")("access_token")) = "local-token"))
+        ' Each accepted change is logged with what was sent and what the API answered.
+        Dim log = Db.Table("SELECT request_str, response_str FROM product_change_log WHERE product_id = 990101 ORDER BY date_created")
+        Assert.Equal(3, log.Rows.Count)
+        Assert.Equal("{""status"":""paused""}", CStr(log.Rows(0)("request_str")))
+        Assert.Equal(paused(3), CStr(log.Rows(0)("response_str")))
+    End Sub
+
+    <Fact>
+    Public Sub CatPublicacionesMLListsTheApiErrorsAndLogsNothing()
+        SeedListings()
+        Dim main = Login()
+        ' An item the marketplace does not know: 404.
+        Assert.Contains("(404)", RunListingAction(main, "OUTSIDE-NOPE", "Pausar").Single()(3))
+        ' Activating a listing with no stock: 400.
+        Assert.Contains("(400)", RunListingAction(main, "OUTSIDE-ESP", "Activar").Single()(3))
+        ' A token the marketplace does not accept: 401.
+        SetConfig("MLM_ACCESS_TOKEN_TOML", "expired-token")
+        Assert.Contains("(401)", RunListingAction(main, "OUTSIDE-LAV", "StockUpd").Single()(3))
+        Assert.Equal({404, 400, 401}, Sent("meli").Select(Function(r) CInt(r("status"))).ToArray())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM product_change_log WHERE product_id BETWEEN 990101 AND 990199")))
+        SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
+    End Sub
+
+    <Fact>
+    Public Sub MeliAccessDataSavesTheNewTokenThatTheNextCallUses()
+        SeedListings()
+        Dim main = Login()
+        Dim answer = JObject.Parse(CStr(ModelMeli._Meli_getAccessData("5512345678901234", "WeldeNexMeliSecret", "TOML")))
+        Dim token = CStr(answer("access_token"))
+        Assert.StartsWith("APP_USR-5512345678901234-", token)
+        Assert.Equal(token, CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'MLM_ACCESS_TOKEN_TOML'")))
+        Assert.Equal(CStr(answer("refresh_token")), CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'MLM_REFRSH_TOKEN_TOML'")))
+        RunListingAction(main, "OUTSIDE-LAV", "Pausar")
+        Assert.Equal(token, CStr(Sent("meli").Last()("query")("access_token")))
+        Assert.Equal(200, CInt(Sent("meli").Last()("status")))
+        ' A wrong secret: the API refuses and the stored token stays.
+        Assert.Contains("(401)", CStr(ModelMeli._Meli_getAccessData("5512345678901234", "wrong", "TOML")))
+        Assert.Equal(token, CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'MLM_ACCESS_TOKEN_TOML'")))
+        SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
+    End Sub
 End Class
