@@ -744,7 +744,7 @@ Public Class BitacoraVentasCS
                 ' The mediation colour goes on the sale_order_id cell only: opened claims or
                 ' disputes are red, closed ones yellow, and returns blue. Other values leave the
                 ' style unchanged.
-                medtion_status = CStr(DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value)
+                medtion_status = Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value)
 
                 If medtion_status = "claim_opened" Or medtion_status = "dispute_opened" Then
                     DataGridView1.Rows(e.RowIndex).Cells("sale_order_id").Style.BackColor = Color.IndianRed

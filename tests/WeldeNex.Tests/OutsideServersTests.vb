@@ -250,4 +250,267 @@ Public Class OutsideServersTests
         Assert.Equal(token, CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'MLM_ACCESS_TOKEN_TOML'")))
         SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
     End Sub
+
+    ' ---- SaleOrderDetailForm: marketplace sync (Mercado Libre, EK), auto-invoicing, FedEx return label ----
+
+    ''' <summary>
+    ''' Opens the sale order screen as the sales logs do (their fields set on the default instance,
+    ''' then ShowDialog), runs act on it and closes it.
+    ''' </summary>
+    Private Shared Sub OnSaleOrder(customerId As Integer, reference As String, act As Action(Of SaleOrderDetailForm),
+                                   Optional shippingId As String = "0", Optional tracking As String = "", Optional carrier As String = "")
+        Dim user = ModelUser.ds_userinfo.Tables(0).Rows(0)
+        user("menu_warehouse") = 1 : user("sales_invoicing") = 1 : user("cs_returnlabels") = 1
+        Dim form = Global.WeldeNex.My.MyProject.Forms.SaleOrderDetailForm
+        form.SaleOrderDetailIdLBL.Text = "0"
+        form.CustomerIdLBL.Text = CStr(customerId)
+        form.SaleOrderStatusIdTxt.Text = "1"
+        form.SaleOrderStatusNameTxt.Text = "Pendiente"
+        form.ShippingIdNumberTxt.Text = shippingId
+        form.ProductIdTXT.Text = "990101"
+        form.QuantityTxt.Text = "1"
+        form.ReferenceOrderTxt.Text = reference
+        form.CarrierTxt.Text = carrier
+        form.TrackingNumberTxt.Text = tracking
+        form.WarrantyStateTxt.TabPages.RemoveByKey("TabPage2")
+        form.isKitLBL.Text = "0"
+        form.WarrantyStateTxt.TabPages.RemoveByKey("TabPage3")
+        form.isCartLBL.Text = "0"
+        form.SaleOrderIdTxt.Text = "990500"
+        Ui.Dialogs.Enqueue(Sub(f)
+                               act(DirectCast(f, SaleOrderDetailForm))
+                               f.Close()
+                           End Sub)
+        form.ShowDialog()
+        form.Dispose()
+    End Sub
+
+    ''' <summary>Brings the button's tab page to the front (a hidden button takes no click) and clicks it.</summary>
+    Private Shared Sub ClickOnItsTab(button As Button)
+        Dim parent As Control = button.Parent
+        While parent IsNot Nothing
+            If TypeOf parent Is TabPage Then DirectCast(parent.Parent, TabControl).SelectedTab = DirectCast(parent, TabPage)
+            parent = parent.Parent
+        End While
+        Pump(50)
+        button.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderSyncMarksTheMercadoLibreShipmentShipped()
+        Db.Exec("DELETE FROM m_meliorder WHERE meli_oid IN ('2000000000001', '2000000000002')")
+        Db.Exec("INSERT INTO m_meliorder (buyer_id, meli_oid) VALUES (310000001, '2000000000001'), (999, '2000000000002')")
+        SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
+        Login()
+        OnSaleOrder(27, "2000000000001", Sub(f) f.SyncBtn.PerformClick(), "40000000001", "794610000123", "FEDEX")
+        Assert.Equal({"Sincronizacion con Marketplace completa"}, Ui.Messages)
+        Dim ship = Sent("meli").Single()
+        Assert.Equal("/shipments/40000000001", CStr(ship("path")))
+        Assert.Equal(200, CInt(ship("status")))
+        Dim body = JObject.Parse(CStr(ship("body")))
+        Assert.Equal("310000001", CStr(body("receiver_id")))
+        Assert.Equal("FEDEX794610000123", CStr(body("tracking_number")))
+        Assert.Equal("shipped", CStr(JObject.Parse(CStr(ship("response")))("status")))
+
+        ' The buyer on file is not the shipment's: the API refuses (400); the job still reports the sync.
+        Ui.Messages.Clear()
+        OnSaleOrder(27, "2000000000002", Sub(f) f.SyncBtn.PerformClick(), "40000000002", "794610000124", "FEDEX")
+        Assert.Equal({"Sincronizacion con Marketplace completa"}, Ui.Messages)
+        Assert.Equal(400, CInt(Sent("meli").Last()("status")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderSyncSendsTheEkPackage()
+        SetConfig("EK_USER", "weldenex-ek")
+        SetConfig("EK_PASSWORD", "WeldeNexEkPassword")
+        Login()
+        OnSaleOrder(96, "EK-1002-01", Sub(f) f.SyncBtn.PerformClick(), "0", "794610000200", "FEDEX")
+        Assert.Equal({"Sincronizacion con Marketplace completa"}, Ui.Messages)
+        Dim calls = Sent("ek")
+        Assert.Equal({"/login", "/orders/EK-1002-01/start-handling", "/orders/EK-1002-01/invoice"}, calls.Select(Function(r) CStr(r("path"))).ToArray())
+        Assert.Equal("weldenex-ek", CStr(JObject.Parse(CStr(calls(0)("body")))("user")))
+        Dim token = CStr(JObject.Parse(CStr(calls(0)("response")))("token"))
+        Assert.Equal("Bearer " & token, CStr(calls(2)("headers")("authorization")))
+        Assert.Equal("794610000200", CStr(JObject.Parse(CStr(calls(2)("body")))("trackingNumber")))
+        Assert.Equal(200, CInt(calls(2)("status")))
+        Assert.Equal("invoiced", CStr(JObject.Parse(CStr(calls(2)("response")))("status")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderSyncWithEkRefusingTheLoginOrTheOrderSendsNothing()
+        SetConfig("EK_USER", "weldenex-ek")
+        SetConfig("EK_PASSWORD", "wrong")
+        Login()
+        OnSaleOrder(96, "EK-1003-01", Sub(f) f.SyncBtn.PerformClick(), "0", "794610000300", "FEDEX")
+        Assert.Equal({"Sincronizacion con Marketplace completa"}, Ui.Messages)
+        Assert.Equal({401, 401, 401}, Sent("ek").Select(Function(r) CInt(r("status"))).ToArray())
+        ' A canceled order: logged in, but both steps are refused.
+        SetConfig("EK_PASSWORD", "WeldeNexEkPassword")
+        OnSaleOrder(96, "EK-1004-01", Sub(f) f.SyncBtn.PerformClick(), "0", "794610000400", "FEDEX")
+        Assert.Equal({401, 401, 401, 200, 409, 409}, Sent("ek").Select(Function(r) CInt(r("status"))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderAutoInvoiceSendsTheOrderOnceAndShowsTheRefusals()
+        Login()
+        Dim reference = "20" & DateTime.Now.ToString("MMddHHmmssfff")
+        OnSaleOrder(27, reference, Sub(f) ClickOnItsTab(f.BtnAutofactura))
+        Assert.Equal({"El pedido esta listo para ser facturado"}, Ui.Messages)
+        Dim call1 = Sent("pilotoautomatico").Single()
+        Assert.Equal("/sendOrderML.php", CStr(call1("path")))
+        Assert.Equal(reference, CStr(call1("query")("ref")))
+
+        ' The same order again, an Amazon reference that is no Amazon order, and a generic channel
+        ' (keyed by the sale order id).
+        Ui.Messages.Clear()
+        OnSaleOrder(27, reference, Sub(f) ClickOnItsTab(f.BtnAutofactura))
+        OnSaleOrder(53, "not-an-order", Sub(f) ClickOnItsTab(f.BtnAutofactura))
+        OnSaleOrder(5, "", Sub(f) ClickOnItsTab(f.BtnAutofactura))
+        Assert.Equal(3, Ui.Messages.Count)
+        Assert.StartsWith("Ocurrio un error al enviar este pedido: El pedido " & reference & " ya fue enviado a facturar", Ui.Messages(0))
+        Assert.Equal("Ocurrio un error al enviar este pedido: La referencia not-an-order no es un pedido de Amazon", Ui.Messages(1))
+        Dim generic = Sent("pilotoautomatico").Last()
+        Assert.Equal("/sendOrderGen.php", CStr(generic("path")))
+        Assert.Equal("990500", CStr(generic("query")("ref")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderReturnLabelIsCreatedForTheShipperFoundByPostalCode()
+        Db.Exec("DELETE FROM return_tracking_number WHERE sale_order_id = 990500")
+        Login()
+        Dim form As SaleOrderDetailForm = Nothing
+        OnSaleOrder(27, "2000000000777", Sub(f)
+                                              form = f
+                                              f.WarrantyStateTxt.SelectedTab = f.TabPage5
+                                              f.ShipperZipCodeTxt.Text = "64000"
+                                              PressKey(f.ShipperZipCodeTxt, ChrW(13))
+                                              f.ShipperNameTxt.Text = "Juan Perez Lopez"
+                                              f.ShipperPhoneTxt.Text = "8112345678"
+                                              f.ShipperAddressLine1Txt.Text = "Av. Constitucion"
+                                              f.ShipperAddressLine2Txt.Text = "100"
+                                              f.ShipperWeightTxt.Text = "2"
+                                              f.ShipperLengthTxt.Text = "30"
+                                              f.ShipperWidthTxt.Text = "20"
+                                              f.ShipperHeightTxt.Text = "10"
+                                              ClickOnItsTab(f.BtnShippmentReturnList)
+                                              Assert.Equal("Monterrey", f.ShipperCityTxt.Text)
+                                              Assert.Equal("NL", f.ShipperStateCodeLBL.Text)
+                                          End Sub)
+        Dim label = Sent("fedexlabel").First()
+        Dim body = JObject.Parse(CStr(label("body")))
+        Assert.Equal("64000", CStr(body("shipper_zipcode")))
+        Assert.Equal("NL", CStr(body("shipper_statecode")))
+        Assert.Equal("02300", CStr(body("shipping_zipcode")))
+        Dim tracking = CStr(JObject.Parse(CStr(label("response")))("tracking_number"))
+        Assert.Equal("Se genero numero de guia : " & tracking, Ui.Messages(0))
+        Assert.Equal(tracking, CStr(Db.Scalar("SELECT return_tracking_number FROM return_tracking_number WHERE sale_order_id = 990500")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderReturnLabelRefusedShowsTheReasonAndSavesNothing()
+        Db.Exec("DELETE FROM return_tracking_number WHERE sale_order_id = 990500")
+        Login()
+        OnSaleOrder(27, "2000000000778", Sub(f)
+                                              f.WarrantyStateTxt.SelectedTab = f.TabPage5
+                                              f.ShipperZipCodeTxt.Text = "64000"
+                                              PressKey(f.ShipperZipCodeTxt, ChrW(13))
+                                              f.ShipperNameTxt.Text = "Juan Perez Lopez"
+                                              f.ShipperPhoneTxt.Text = "8112345678"
+                                              f.ShipperAddressLine1Txt.Text = "Av. Constitucion"
+                                              f.ShipperAddressLine2Txt.Text = "100"
+                                              f.ShipperWeightTxt.Text = "90"
+                                              f.ShipperLengthTxt.Text = "30"
+                                              f.ShipperWidthTxt.Text = "20"
+                                              f.ShipperHeightTxt.Text = "10"
+                                              ClickOnItsTab(f.BtnShippmentReturnList)
+                                          End Sub)
+        Assert.Equal("Ocurrio un problema: El peso 90.00 kg excede el maximo de 68 kg", Ui.Messages(0))
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM return_tracking_number WHERE sale_order_id = 990500")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderShippingPostalCodeFillsThePlaceOrShowsTheServerError()
+        Login()
+        OnSaleOrder(27, "2000000000779", Sub(f)
+                                              f.TxtShippingPostalcode.Text = "44100"
+                                              PressKey(f.TxtShippingPostalcode, ChrW(13))
+                                              Assert.Equal("Guadalajara", f.TxtShippingCity.Text)
+                                              Assert.Equal("Jalisco", f.TxtShippingState.Text)
+                                              Assert.Equal("JA", f.StateCodeLBL.Text)
+                                              f.TxtShippingPostalcode.Text = "441"
+                                              PressKey(f.TxtShippingPostalcode, ChrW(13))
+                                          End Sub)
+        Assert.Equal({"Ocurrio un error con el servidor de codigos postales, conserve la calma y no se desespere"}, Ui.Messages)
+        Assert.Equal({200, 400}, Sent("cp").Select(Function(r) CInt(r("status"))).ToArray())
+    End Sub
+
+    ' ---- BitacoraVentasCS: mass auto-invoicing of the checked orders ----
+
+    <Fact>
+    Public Sub BitacoraVentasCSSendsTheCheckedOrdersToInvoicingAndShowsTheRefusals()
+        SeedListings()
+        Dim stamp = DateTime.Now.ToString("MMddHHmmssfff")
+        Dim orders = {New Object() {990601, 27, "21" & stamp}, New Object() {990602, 53, "701-0000000-0000099"}, New Object() {990603, 81, "31" & stamp},
+                      New Object() {990604, 96, "EK-9" & stamp}}
+        For Each o In orders
+            Db.Exec("DELETE FROM sale_order_detail WHERE sale_order_id = @p0", o(0))
+            Db.Exec("DELETE FROM sale_order_header WHERE sale_order_id = @p0", o(0))
+            Db.Exec("INSERT INTO sale_order_header (sale_order_id, customer_id, reference_order_number, sale_order_type_id, sale_order_status_id, date_add) VALUES (@p0, @p1, @p2, 1, 1, NOW())", o(0), o(1), o(2))
+            Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, unit_price_tax_inc) VALUES (@p0, 990101, 1, 1, 100)", o(0))
+        Next
+        Dim main = Login()
+        Dim screen = DirectCast(OpenMenu(main.BitacoraVentasCSMenuItem), BitacoraVentasCS)
+        screen.SearchTxt.Text = String.Join(",", orders.Select(Function(o) CStr(o(2))))
+        screen.Button3.PerformClick()
+        Pump()
+        Assert.Equal(4, screen.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        For Each row As DataGridViewRow In screen.DataGridView1.Rows
+            row.Cells("chk").Value = True
+        Next
+        Ui.Messages.Clear()
+        screen.Button1.PerformClick()
+        Pump()
+        ' Mercado Libre and Walmart are accepted silently; Amazon reports the order cancelled; the EK
+        ' order has no endpoint here and stops the run.
+        Assert.Equal({"¿Esta a punto de hacer un cambio masivo en MERCHANT, desea continuar?",
+                      "Ocurrio un error al enviar este pedido: El pedido 701-0000000-0000099 esta cancelado en Amazon",
+                      "Aun no podemos facturar los pedidos de esta plataforma"}, Ui.Messages)
+        Dim calls = Sent("pilotoautomatico")
+        Assert.Equal({"/sendOrderML.php", "/sendOrderAZ.php", "/sendOrderWM.php"}, calls.Select(Function(r) CStr(r("path"))).ToArray())
+        Assert.Equal({CStr(orders(0)(2)), "701-0000000-0000099", CStr(orders(2)(2))}, calls.Select(Function(r) CStr(r("query")("ref"))).ToArray())
+        Assert.Equal({0, 1, 0}, calls.Select(Function(r) CInt(JObject.Parse(CStr(r("response")))("error"))).ToArray())
+    End Sub
+
+    ' ---- WarehousePurchaseOrderFormOLD: e-mail through SMTP ----
+
+    Private Shared Function MailDir() As String
+        Return If(Environment.GetEnvironmentVariable("WELDENEX_MAIL_DIR"), "/tmp/weldenex-mail")
+    End Function
+
+    Private Shared Sub SendMailFromReception()
+        Db.Exec("DELETE FROM container WHERE container_id = 990700")
+        Db.Exec("INSERT INTO container (container_id, container_name, departure_city, CBM) VALUES (990700, 'CONT-OUTSIDE', 'Shanghai', 60)")
+        Login()
+        Dim form = Global.WeldeNex.My.MyProject.Forms.WarehousePurchaseOrderFormOLD
+        form.cont_id = 990700
+        form.Show()
+        Pump()
+        ' The reception screen says it found no lines for the container; only the mail matters here.
+        Ui.Messages.Clear()
+        form.Button4.PerformClick()
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub ReceptionSendsTheMailThroughSmtp()
+        Dim before = If(IO.Directory.Exists(MailDir()), IO.Directory.GetFiles(MailDir(), "*.eml"), New String() {})
+        SendMailFromReception()
+        Assert.Equal({"mail send"}, Ui.Messages)
+        Dim mail = IO.Directory.GetFiles(MailDir(), "*.eml").Except(before).Single()
+        Dim text = IO.File.ReadAllText(mail)
+        Assert.Contains("X-Envelope-From: sender@company.example", text)
+        Assert.Contains("X-Envelope-To: recipient@mail.example", text)
+        Assert.Contains("Subject: Test Mail", text)
+        Assert.Contains("This is for testing SMTP mail from ZOHO", text)
+    End Sub
 End Class
