@@ -107,7 +107,7 @@ SELECT v.*,
          AND x.purchase_order_status_id = 2 ORDER BY x.date_add DESC LIMIT 1) AS unit_cost_tax_exc_last_rec,
        (SELECT a.avg_cost FROM product_avg_cost AS a WHERE a.product_id = v.product_id ORDER BY a.date_created DESC LIMIT 1) AS product_avg_cost,
        (SELECT so.comission FROM sale_order_statement AS so WHERE so.reference_order_number = v.reference_order_number LIMIT 1) AS comission,
-       (SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1) AS mediation_status,
+       IFNULL((SELECT mm.status FROM m_melimediations AS mm WHERE mm.meli_oid = v.reference_order_number ORDER BY mm.date_created DESC LIMIT 1), '') AS mediation_status,
        (SELECT sc.comments FROM sale_order_comments AS sc WHERE sc.sale_order_id = v.sale_order_id ORDER BY sc.date_created DESC LIMIT 1) AS canceled_comments
 FROM v_getSaleOrderDetailList2 AS v;
 
@@ -219,8 +219,10 @@ LEFT JOIN return_status AS rs ON rs.id = r.current_status
 LEFT JOIN mu_v_locationinfo AS li ON li.location_id = r.location_id
 LEFT JOIN `user` AS u ON u.user_id = r.user_id;
 
+-- Packages received at the returns desk (ModelWarehouse): status 1 received, 2 a return is registered for it.
 CREATE VIEW mu_v_return_package_reception AS
-SELECT rp.tracking_number, rp.carrier_name, rp.reception_status, rp.reception_status AS status_name, rp.user_id,
+SELECT rp.tracking_number, rp.carrier_name, rp.reception_status,
+       CASE rp.reception_status WHEN 1 THEN 'Recibido' WHEN 2 THEN 'Devolucion registrada' ELSE 'Sin estatus' END AS status_name, rp.user_id,
        u.user_fullname, rp.date_created
 FROM return_package_reception AS rp
 LEFT JOIN `user` AS u ON u.user_id = rp.user_id;
@@ -345,7 +347,8 @@ LEFT JOIN payment_type AS pt ON pt.payment_type_id = pnp.payment_type_id
 LEFT JOIN `user` AS u ON u.user_id = pn.user_id
 WHERE pnp.source = 'CONT';
 
--- Purchase order totals (from the quotations of its lines) and what has been paid on them by payment type.
+-- Purchase order totals (from the quotations of its lines), what has been paid on them by payment type, and the rest
+-- left to pay (pago_restante: total less what payment notes applied to the PO).
 CREATE VIEW ralvenor_v_purchase_order_list AS
 SELECT h.purchase_order_id, s.supplier_name,
        (SELECT c.container_name FROM container_oc_product AS co JOIN container AS c ON c.container_id = co.container_id
@@ -357,7 +360,10 @@ SELECT h.purchase_order_id, s.supplier_name,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_usd,
        (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc * IFNULL(d.exchange_type,0)),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS final_payment_mxn,
        (SELECT IFNULL(SUM(d.quantity * d.special_price),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_usd,
-       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn
+       (SELECT IFNULL(SUM(d.quantity * d.special_price * IFNULL(d.exchange_type,0)),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS total_special_mxn,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) * 0.70 FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id) AS subtotal_usd,
+       (SELECT IFNULL(SUM(d.quantity * d.unit_cost_tax_exc),0) FROM purchase_order_detail AS d WHERE d.purchase_order_id = h.purchase_order_id)
+         - (SELECT IFNULL(SUM(x.amount_payed_usd),0) FROM payment_note_purchase AS x WHERE x.source_id = h.purchase_order_id AND x.source = 'PO') AS pago_restante
 FROM purchase_order_header AS h
 LEFT JOIN supplier AS s ON s.supplier_id = h.supplier_id;
 
@@ -458,3 +464,22 @@ FROM container_oc_product AS co
 JOIN purchase_order_detail AS d ON d.purchase_order_id = co.purchase_order_id AND d.product_id = co.product_id
 LEFT JOIN product AS p ON p.product_id = d.product_id
 LEFT JOIN purchase_order_status AS st ON st.purchase_order_status_id = d.purchase_order_status_id;
+
+-- QuoteList: the Zoho quotations (m_zohoquotations) and the program's own (quotation_items, written by QuoteForm and
+-- QuoteList's Clonar) in one list. The program's rows carry the ids and costs QuoteList's actions read (status,
+-- container, CrearOC, Clonar); Zoho rows have them NULL.
+CREATE VIEW ralvenor_v_quotelist AS
+SELECT z.zoho_id, z.quote_number, z.usd_cost, z.invoice_cost, z.comercial_cost, z.invoice_ralvenor_cost, z.sobre, z.sub, z.exchange_type, z.product_zoho_id, z.product_name, z.seller_sku, z.quantity_real, z.quantity, z.shipment_quantity, z.supplier_zoho_id, z.supplier_name, z.container_zoho_id, z.container_number, z.quote_type, z.container_name, z.`user`, z.date_created, z.date_update, z.date_delivery, z.quantity_supplier, z.quantity_sbe, z.date_sbe, z.container_sbe, z.zoho_date_created, z.date_shipped, z.real_container_name, z.country, z.cbm, z.m_cubico, z.verify, z.reference_sbe, z.link_sbe, z.password_sbe, z.quote_status, z.eta, z.zoho_delivered_estimated_date, z.zoho_arrival_warehouse_estimated_date, z.pedimento, z.zoho_quote_status,
+       NULL AS quote_id, NULL AS product_id, NULL AS supplier_id, NULL AS container_id, NULL AS date_production, NULL AS unit_cost, NULL AS special_price, NULL AS m3, NULL AS arancel, NULL AS dta, NULL AS seafreight, NULL AS landfreight, NULL AS aduana, NULL AS nom, NULL AS aditional_cost, NULL AS production_days
+FROM m_zohoquotations AS z
+UNION ALL
+SELECT NULL AS zoho_id, q.quote_id AS quote_number, q.unit_cost AS usd_cost, NULL AS invoice_cost, NULL AS comercial_cost, NULL AS invoice_ralvenor_cost, NULL AS sobre, NULL AS sub, q.exchange_type AS exchange_type, NULL AS product_zoho_id, p.product_name AS product_name, p.seller_sku AS seller_sku, NULL AS quantity_real, q.quantity AS quantity, NULL AS shipment_quantity, NULL AS supplier_zoho_id, s.supplier_name AS supplier_name, NULL AS container_zoho_id, c.container_id AS container_number, 'Merchant' AS quote_type, c.container_name AS container_name, u.user_name AS `user`, q.date_created AS date_created, NULL AS date_update, c.date_delivery AS date_delivery, NULL AS quantity_supplier, NULL AS quantity_sbe, NULL AS date_sbe, NULL AS container_sbe, NULL AS zoho_date_created, NULL AS date_shipped, c.container_name AS real_container_name, NULL AS country, q.cbm AS cbm, q.m3 AS m_cubico, NULL AS verify, NULL AS reference_sbe, NULL AS link_sbe, NULL AS password_sbe, qs.status_name AS quote_status, c.date_arrival AS eta, NULL AS zoho_delivered_estimated_date, NULL AS zoho_arrival_warehouse_estimated_date, c.nbr_pediment AS pedimento, qs.status_name AS zoho_quote_status,
+       q.quote_id AS quote_id, q.product_id AS product_id, q.supplier_id AS supplier_id, co.container_id AS container_id, q.date_production AS date_production, q.unit_cost AS unit_cost, q.special_price AS special_price, q.m3 AS m3, q.arancel AS arancel, q.dta AS dta, q.seafreight AS seafreight, q.landfreight AS landfreight, q.aduana AS aduana, q.nom AS nom, q.aditional_cost AS aditional_cost, q.production_days AS production_days
+FROM quotation_items AS q
+LEFT JOIN product AS p ON p.product_id = q.product_id
+LEFT JOIN supplier AS s ON s.supplier_id = q.supplier_id
+LEFT JOIN quotation_status AS qs ON qs.status_id = q.current_status_id
+LEFT JOIN `user` AS u ON u.user_id = q.user_id
+LEFT JOIN (SELECT quote_id, MAX(purchase_order_id) AS purchase_order_id FROM purchase_order_detail WHERE quote_id IS NOT NULL GROUP BY quote_id) AS d ON d.quote_id = q.quote_id
+LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = q.product_id
+LEFT JOIN container AS c ON c.container_id = co.container_id;

@@ -214,7 +214,7 @@ namespace MerchantBLLWPF.Modelos
                         // One log file is created per failing row, named by month, day, minute and
                         // second; two failures within the same second share a name and the later
                         // write replaces the earlier one.
-                        StreamWriter sw = File.CreateText(Path.Combine("C:\\MerchantExportCOL", "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                        StreamWriter sw = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                         sw.WriteLine(DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") + " SO: " + salordid + " " + ex.Message);
                         sw.WriteLine("================================================");
                         sw.Close();
@@ -225,8 +225,14 @@ namespace MerchantBLLWPF.Modelos
             {
                 // Failures outside the per-row handler, such as opening the file or the product
                 // query, are shown to the user instead of propagating.
-                MessageBox.Show(ex.Message, "Error", MessageBoxButton.OK, MessageBoxImage.Error);
+                MuestraError(ex.Message);
             }
+        }
+
+        // The WPF message box sits in its own method so that EnviaAF runs where WPF is absent (Mono); only an error needs it.
+        private static void MuestraError(string mensaje)
+        {
+            MessageBox.Show(mensaje, "Error", MessageBoxButton.OK, MessageBoxImage.Error);
         }
 
         public DataTable ExcelADatatable(string archivo, byte hoja)
