@@ -513,4 +513,66 @@ Public Class OutsideServersTests
         Assert.Contains("Subject: Test Mail", text)
         Assert.Contains("This is for testing SMTP mail from ZOHO", text)
     End Sub
+
+    ' ---- SaleOrderExtraction: Zoho token refresh and one Creator record per extracted line ----
+
+    Private Shared Sub ExtractOneLine(main As MDIParent1)
+        Dim screen = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
+        screen.CustomerIDCB.SelectedValue = 1
+        Pump()
+        screen.NoContenedorTxt.Text = "CONT-OUTSIDE"
+        screen.PedimentoOrigenTxt.Text = "24 47 3005 4000123"
+        screen.CustomerWarehouseIDCB.SelectedValue = 4
+        ' The line as the product search adds it: product, SKU, name, stock, requested, c4, c1, c2,
+        ' c3, location, pedimento, tc1, ralvenor, zoho quote id, zoho product id.
+        screen.DataGridView1.Rows.Add({"990101", "OUTSIDE-LAV", "OUTSIDE-LAV", "9", "2", "0", "100", "86.21", "0.00", "GENERAL", "24 47 3005 4000123", "0.00", "", "4432000000009001", "4432000000007001"})
+        screen.Button1.PerformClick()
+        Pump()
+    End Sub
+
+    Private Shared Function ZohoRefreshAddress(secret As String) As String
+        Return System.Configuration.ConfigurationManager.AppSettings("ZohoCreatorUrl") &
+            "/oauth/v2/token?refresh_token=1000.weldenex.refresh.token&client_id=1000.WELDENEXZOHOCLIENT&client_secret=" & secret & "&grant_type=refresh_token"
+    End Function
+
+    <Fact>
+    Public Sub SaleOrderExtractionRefreshesTheZohoTokenAndPostsTheLine()
+        SeedListings()
+        SetConfig("ENDPOINT_ZOHO_REFRESHTOKEN", ZohoRefreshAddress("weldenexzohosecret"))
+        SetConfig("ZOHO_APITOKEN", "local-token")
+        Dim main = Login()
+        ExtractOneLine(main)
+        Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
+        Dim calls = Sent("zoho")
+        Assert.Equal({"/oauth/v2/token", "/api/v2/calrolin/order-management/form/extracciones_a4"}, calls.Select(Function(r) CStr(r("path"))).ToArray())
+        Dim token = CStr(JObject.Parse(CStr(calls(0)("response")))("access_token"))
+        Assert.Equal(token, CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'ZOHO_APITOKEN'")))
+        Assert.Equal("Zoho-oauthtoken " & token, CStr(calls(1)("headers")("authorization")))
+        Dim record = JObject.Parse(CStr(calls(1)("body")))("data")
+        Assert.Equal("MX-Lormelix", CStr(record("customer")))
+        Assert.Equal(2, CInt(record("q")))
+        Assert.Equal("4432000000007001", CStr(record("seller_SKU")))
+        Assert.Equal("CONT-OUTSIDE", CStr(record("num_contenedor")))
+        Dim saleOrderId = CInt(record("ov"))
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM sale_order_header WHERE sale_order_id = @p0 AND customer_id = 1", saleOrderId)))
+        Assert.Equal(3000, CInt(JObject.Parse(CStr(calls(1)("response")))("code")))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderExtractionWithZohoRefusingKeepsTheTokenAndTheRecordIsRefused()
+        SeedListings()
+        SetConfig("ENDPOINT_ZOHO_REFRESHTOKEN", ZohoRefreshAddress("wrong-secret"))
+        SetConfig("ZOHO_APITOKEN", "expired-token")
+        Dim main = Login()
+        ExtractOneLine(main)
+        ' The job does not look at Zoho's answers: the sale order is saved and the success message shown.
+        Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
+        Dim calls = Sent("zoho")
+        Assert.Equal("invalid_code", CStr(JObject.Parse(CStr(calls(0)("response")))("error")))
+        Assert.Equal("expired-token", CStr(Db.Scalar("SELECT `value` FROM m_configuration WHERE `name` = 'ZOHO_APITOKEN'")))
+        Assert.Equal(401, CInt(calls(1)("status")))
+        Assert.Equal(1030, CInt(JObject.Parse(CStr(calls(1)("response")))("code")))
+        Assert.False(ModelZoho._AddZohoRecord("order-management", "extracciones_a4", "{""data"":{""ov"":1}}"))
+        SetConfig("ZOHO_APITOKEN", "local-token")
+    End Sub
 End Class
