@@ -7,13 +7,14 @@ Imports MySql.Data.MySqlClient
 Module Container
 
     ''' <summary>
-    ''' Creates a container stamped with the server's NOW(). Returns the executor's result.
+    ''' Creates a container stamped with the server's NOW(), with no customs declaration yet (nbr_pediment
+    ''' '0', which ContainerForm's first document upload replaces). Returns the executor's result.
     ''' </summary>
     Public Function _SaveContainer(ByVal container_name, ByVal departure_city, ByVal container_type_id, ByVal cbm, ByVal date_production, ByVal date_delivery, ByVal date_arrival, ByVal status_id, ByVal user_id, ByVal warehouse_id, ByVal company_id) As Boolean
         Dim cmd As New MySqlCommand
         cmd.CommandText = "INSERT INTO container (container_name, departure_city, container_type_id, CBM, date_production, date_delivery, " &
-            "date_arrival, status_id, user_id, warehouse_id, company_id, date_created) VALUES (@container_name, @departure_city, " &
-            "@container_type_id, @cbm, @date_production, @date_delivery, @date_arrival, @status_id, @user_id, @warehouse_id, @company_id, NOW())"
+            "date_arrival, status_id, user_id, warehouse_id, company_id, nbr_pediment, date_created) VALUES (@container_name, @departure_city, " &
+            "@container_type_id, @cbm, @date_production, @date_delivery, @date_arrival, @status_id, @user_id, @warehouse_id, @company_id, '0', NOW())"
         cmd.Parameters.AddWithValue("@container_name", container_name)
         cmd.Parameters.AddWithValue("@departure_city", departure_city)
         cmd.Parameters.AddWithValue("@container_type_id", container_type_id)

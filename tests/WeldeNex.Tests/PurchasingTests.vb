@@ -57,7 +57,7 @@ Public Class PurchasingTests
 
     Private Function AddContainer(cbm As Integer, Optional status As Integer = 1) As Integer
         Return CInt(Db.Exec("INSERT INTO container (container_name, departure_city, container_type_id, CBM, status_id, warehouse_id, company_id, user_id, " &
-            "date_production, date_delivery, date_arrival, date_created) VALUES (@p0, 'Shanghai', 3, @p1, @p2, 28, 1, 1, NOW(), NOW(), NOW(), NOW())", "CONT-" & tag & "-" & cbm, cbm, status))
+            "nbr_pediment, date_production, date_delivery, date_arrival, date_created) VALUES (@p0, 'Shanghai', 3, @p1, @p2, 28, 1, 1, '0', NOW(), NOW(), NOW(), NOW())", "CONT-" & tag & "-" & cbm, cbm, status))
     End Function
 
     ''' <summary>Opens QuoteList from the menu and searches this test's SKU.</summary>
@@ -222,8 +222,9 @@ Public Class PurchasingTests
         Assert.Equal({"PurchaseOrderFormOLD", "PurchaseAssignContainer", "ContainerForm"}, Ui.Seen)
         Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Espacio insuficiente"))
         Assert.Contains("Contenedor Guardado", Ui.Messages)
-        Dim created = Db.Table("SELECT container_id, CBM FROM container WHERE container_name = @p0", "NUEVO-" & tag)
+        Dim created = Db.Table("SELECT container_id, CBM, nbr_pediment FROM container WHERE container_name = @p0", "NUEVO-" & tag)
         Assert.Equal(68D, CDec(created.Rows(0)("CBM")))
+        Assert.Equal("0", CStr(created.Rows(0)("nbr_pediment")))
         Dim assigned = Db.Table("SELECT container_id, m3_used FROM container_oc_product WHERE purchase_order_id = @p0 AND product_id = @p1", po, productId)
         Assert.Equal(1, assigned.Rows.Count)
         Assert.Equal(CInt(created.Rows(0)("container_id")), CInt(assigned.Rows(0)("container_id")))
@@ -527,6 +528,37 @@ Public Class PurchasingTests
         Assert.Equal(2, IO.File.ReadAllLines(log).Count(Function(l) Text.RegularExpressions.Regex.IsMatch(l, "^/+MerchantExportRALVENOR$")))
         Dim written = New IO.DirectoryInfo("/MerchantExportRALVENOR").GetFiles().Where(Function(f) f.LastWriteTime >= started).Select(Function(f) IO.File.ReadAllText(f.FullName))
         Assert.Equal(2, written.Count(Function(t) t.Contains("SKU-" & tag)))
+    End Sub
+
+    ''' <summary>
+    ''' ContainerForm tab "Documentos": the first upload asks for the customs declaration number, stores
+    ''' the file and moves the container to status 4 (En aduana).
+    ''' </summary>
+    <Fact>
+    Public Sub ContainerForm_FirstDocumentSetsTheCustomsDeclaration()
+        Dim c = AddContainer(28)
+        Dim cl = SearchContainers()
+        Dim row = RowOf(cl.DataGridView1, "container_id", c)
+        cl.DataGridView1.CurrentCell = row.Cells("container_id")
+        Dim file = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, "%PDF-1.4 pedimento")
+        OnDialog(Of ContainerForm)(Sub(cf)
+                                       cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage4")
+                                       cf.upAttachBtn.PerformClick()
+                                   End Sub)
+        OnDialog(Of Form)(Sub(inputBox)
+                              inputBox.Controls.OfType(Of TextBox).First().Text = "2647-" & tag
+                              inputBox.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                          End Sub)
+        OnDialog(Of Form)(Sub(fileDialog)
+                              fileDialog.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
+                              fileDialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                          End Sub)
+        Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Assert.Contains("Archivo(s) Cargado(s)", Ui.Messages)
+        Assert.Equal("2647-" & tag, CStr(Db.Scalar("SELECT nbr_pediment FROM container WHERE container_id = @p0", c)))
+        Assert.Equal(4, ContainerStatus(c))
+        Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(file)), CStr(Db.Scalar("SELECT document_encode FROM document_attachment WHERE container_id = @p0", c)))
     End Sub
 
 End Class
