@@ -561,4 +561,27 @@ Public Class PurchasingTests
         Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(file)), CStr(Db.Scalar("SELECT document_encode FROM document_attachment WHERE container_id = @p0", c)))
     End Sub
 
+    ''' <summary>ContainerForm tab "Ordenes" lists the order lines in the container; Delete takes one out.</summary>
+    <Fact>
+    Public Sub ContainerForm_OrdersTabListsTheLinesAndDeleteTakesOneOut()
+        Dim q = AddQuote()
+        Dim po = AddPurchaseOrder(q)
+        Dim c = AddContainer(68)
+        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 20)", c, po, productId)
+        Dim cl = SearchContainers()
+        Dim row = RowOf(cl.DataGridView1, "container_id", c)
+        cl.DataGridView1.CurrentCell = row.Cells("container_id")
+        Dim listed As Integer = -1
+        OnDialog(Of ContainerForm)(Sub(cf)
+                                       cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage2")
+                                       listed = cf.DataGridView1.Rows.Count
+                                       cf.DataGridView1.CurrentCell = cf.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
+                                       Ui.Answers.Enqueue(DialogResult.Yes)
+                                       Invoke(cf, "DataGridView1_KeyDown", cf.DataGridView1, New KeyEventArgs(Keys.Delete))
+                                   End Sub)
+        Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Assert.Equal(1, listed)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM container_oc_product WHERE container_id = @p0", c)))
+    End Sub
+
 End Class
