@@ -685,10 +685,10 @@ Public Class BitacoraVentasBalance
             SaleOrderDetailForm.SupplierNameTxt.Text = DataGridView1.CurrentRow.Cells("supplier_name").Value
             SaleOrderDetailForm.QuantityTxt.Text = DataGridView1.CurrentRow.Cells("quantity").Value
             SaleOrderDetailForm.SupplierIdTxt.Text = DataGridView1.CurrentRow.Cells("supplier_id").Value
-            If IsDBNull(DataGridView1.CurrentRow.Cells("cost_tax_exc").Value) Then
+            If IsDBNull(CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("cost_tax_exc")) Then
                 SaleOrderDetailForm.CostTaxExcTxt.Text = 0
             Else
-                SaleOrderDetailForm.CostTaxExcTxt.Text = DataGridView1.CurrentRow.Cells("cost_tax_exc").Value
+                SaleOrderDetailForm.CostTaxExcTxt.Text = CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("cost_tax_exc")
             End If
             If IsDBNull(DataGridView1.CurrentRow.Cells("reference_order_number").Value) Then
                 SaleOrderDetailForm.ReferenceOrderTxt.Text = ""

@@ -19,7 +19,7 @@ Public Class SaleOrderDetailChangeChannelStatus
             _InsertUpdateData(cmd2)
             ' The parent's label changes only after the update call returns.
             SaleOrderDetailForm.ShippingStatus.Text = new_shipping_status
-            Me.Dispose()
+            Me.Close()
         Else
             MsgBox("No se seleccino un pedido de venta", MsgBoxStyle.Information, "Aviso")
         End If

@@ -31,7 +31,7 @@ Public Class SaleOrderDetailChangeMediationCS
             _InsertUpdateData(cmd2)
             ' The parent reloads by reference order number, not by sale order id.
             SaleOrderDetailForm._loadMediationCustomerServiceInfo(reference_order_number)
-            Me.Dispose()
+            Me.Close()
         Else
             MsgBox("No se seleccino un pedido de venta", MsgBoxStyle.Information, "Aviso")
         End If

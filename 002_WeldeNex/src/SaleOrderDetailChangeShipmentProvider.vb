@@ -20,7 +20,7 @@ Public Class SaleOrderDetailChangeShipmentProvider
             _InsertUpdateData(cmd)
             ' Shows the new carrier on the open detail screen without reloading it.
             SaleOrderDetailForm.CarrierTxt.Text = ShipmentProvider
-            Me.Dispose()
+            Me.Close()
         Else
             MsgBox("No se seleccino un pedido de venta", vbInformation, "Aviso")
         End If

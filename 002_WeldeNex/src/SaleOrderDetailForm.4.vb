@@ -388,7 +388,7 @@ Partial Class SaleOrderDetailForm
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BtnCloseForm.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
@@ -440,7 +440,7 @@ Partial Class SaleOrderDetailForm
                 _loadComments()
                 ' The form closes after a successful change. On a failed existence check it stays
                 ' open so the user can try again.
-                Me.Dispose()
+                Me.Close()
             Else
                 MsgBox("Este SKU: " & NewProductId & " no existe o es incorrecto, favor de verificarlo", MsgBoxStyle.Information, "Aviso")
             End If

@@ -156,7 +156,7 @@ Public Class SaleOrderFormFrm
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub SaleOrderFormFrm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

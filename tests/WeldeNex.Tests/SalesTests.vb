@@ -40,6 +40,16 @@ Public Class SalesTests
         Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(column).Value) = CStr(value))
     End Function
 
+    ''' <summary>Clicks a button as the user does: first brings up the tab page it sits on.</summary>
+    Private Sub Press(b As Button)
+        Dim p = b.Parent
+        While p IsNot Nothing AndAlso Not TypeOf p Is TabPage
+            p = p.Parent
+        End While
+        If p IsNot Nothing Then DirectCast(p.Parent, TabControl).SelectedTab = DirectCast(p, TabPage)
+        b.PerformClick()
+    End Sub
+
     Private Sub Invoke(target As Object, method As String, ParamArray args() As Object)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Sub
@@ -48,11 +58,17 @@ Public Class SalesTests
     Private Sub OpenDetail(log As Form, grid As DataGridView, orderId As Integer, inDetail As Action(Of SaleOrderDetailForm))
         Dim row = RowOf(grid, "sale_order_id", orderId)
         grid.CurrentCell = row.Cells("sale_order_id")
+        Dim err As Exception = Nothing
         Ui.Dialogs.Enqueue(Sub(f)
-                               inDetail(DirectCast(f, SaleOrderDetailForm))
+                               Try
+                                   inDetail(DirectCast(f, SaleOrderDetailForm))
+                               Catch ex As Exception
+                                   err = ex
+                               End Try
                                If Not f.IsDisposed Then f.Close()
                            End Sub)
         Invoke(log, "DataGridView1_CellDoubleClick", grid, New DataGridViewCellEventArgs(2, row.Index))
+        If err IsNot Nothing Then Throw New Exception("In the detail form: " & err.Message, err)
     End Sub
 
     ' ---------- Sales logs ----------
@@ -65,9 +81,179 @@ Public Class SalesTests
         log.Button3.PerformClick()
         Assert.Equal(1, log.DataGridView1.Rows.Count)
         Dim loaded As String = Nothing
-        OpenDetail(log, log.DataGridView1, so, Sub(d) loaded = d.SaleOrderIdTxt.Text & "/" & d.ProductIdTXT.Text & "/" & d.CommentTypeCB.Text)
+        Dim closed = False
+        OpenDetail(log, log.DataGridView1, so, Sub(d)
+                                                   loaded = d.SaleOrderIdTxt.Text & "/" & d.ProductIdTXT.Text & "/" & d.CommentTypeCB.Text
+                                                   Press(d.BtnCloseForm)
+                                                   closed = d.IsDisposed
+                                               End Sub)
         Assert.Equal(so & "/" & productId & "/General", loaded)
+        Assert.True(closed And log.Enabled)
         Assert.Empty(Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub BitacoraVentasBalance_SearchListsTheOrderWithItsStatement()
+        Dim so = AddOrder("REF" & tag)
+        Db.Exec("INSERT INTO sale_order_statement (reference_order_number, balance, charges, comission, others, shipping_charge) VALUES (@p0, 400, 10, 30, 0, 60)", "REF" & tag)
+        Dim log = DirectCast(OpenMenu(main.BitacoraVentasBalanceMenuItem), BitacoraVentasBalance)
+        log.SearchTxt.Text = "REF" & tag
+        log.Button3.PerformClick()
+        Dim row = RowOf(log.DataGridView1, "sale_order_id", so)
+        Assert.Equal(400D, CDec(row.Cells("balance").Value))
+        Dim loaded As String = Nothing
+        OpenDetail(log, log.DataGridView1, so, Sub(d) loaded = d.SaleOrderIdTxt.Text)
+        Assert.Equal(CStr(so), loaded)
+        Assert.Empty(Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub BitacoraVentasCS_SearchThenEnviarAFSendsTheTickedOrdersToAutoInvoicing()
+        Dim ref = "7" & New Random().Next(100000000, 999999999) & "01"
+        Dim so = AddOrder(ref)
+        Dim log = DirectCast(OpenMenu(main.BitacoraVentasCSMenuItem), BitacoraVentasCS)
+        log.SearchTxt.Text = ref
+        log.Button3.PerformClick()
+        RowOf(log.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
+        log.Button1.PerformClick()
+        Assert.Equal({"¿Esta a punto de hacer un cambio masivo en MERCHANT, desea continuar?"}, Ui.Messages)
+        ' The stand-in takes a reference once: sending it again is refused with its reason.
+        log.Button1.PerformClick()
+        Assert.StartsWith("Ocurrio un error al enviar este pedido: ", Ui.Messages.Last())
+        Dim loaded As String = Nothing
+        OpenDetail(log, log.DataGridView1, so, Sub(d) loaded = d.MediationStatusTxt.Text & "/" & d.ReferenceOrderTxt.Text)
+        Assert.Equal("/" & ref, loaded)
+    End Sub
+
+    ' ---------- Sale order detail (opened from the sales log) ----------
+
+    ''' <summary>Opens the order from BitacoraVentas as the user does and runs inDetail on the detail form.</summary>
+    Private Sub WithDetail(orderId As Integer, inDetail As Action(Of SaleOrderDetailForm))
+        Dim log = DirectCast(OpenMenu(main.BitacoraVentasMenuItem), BitacoraVentas)
+        log.SearchTxt.Text = CStr(Db.Scalar("SELECT reference_order_number FROM sale_order_header WHERE sale_order_id = @p0", orderId))
+        log.Button3.PerformClick()
+        OpenDetail(log, log.DataGridView1, orderId, inDetail)
+    End Sub
+
+    <Fact>
+    Public Sub Detail_CommentAndShippingAddressAreSaved()
+        Dim so = AddOrder("REF" & tag)
+        Dim comments = 0
+        WithDetail(so, Sub(d)
+                           d.TxtSaleOrderComments.Text = "Cliente pide factura"
+                           d.CommentTypeCB.SelectedValue = 2
+                           Press(d.Button15)
+                           comments = d.DataGridViewComments.Rows.Count
+                           d.TxtShippingRecipient.Text = "Maria Lopez"
+                           d.TxtShippingAddress1.Text = "Calle 5 de Mayo 10"
+                           d.TxtShippingPostalcode.Text = "06000"
+                           d.WeightTXT.Text = "2.5"
+                           Press(d.Button10)
+                       End Sub)
+        Assert.Equal(1, comments)
+        Dim c = Db.Table("SELECT comments, comment_type_id, user_id FROM sale_order_comments WHERE sale_order_id = @p0", so).Rows(0)
+        Assert.Equal({"Cliente pide factura", "2", CStr(userId)}, {CStr(c(0)), CStr(c(1)), CStr(c(2))})
+        Dim h = Db.Table("SELECT shipping_recipient, shipping_address1, shipping_zipcode FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
+        Assert.Equal({"Maria Lopez", "Calle 5 de Mayo 10", "06000"}, {CStr(h(0)), CStr(h(1)), CStr(h(2))})
+        Assert.Equal(2.5D, CDec(Db.Scalar("SELECT weight FROM product WHERE product_id = @p0", productId)))
+        Assert.Equal({"Informacion actualizada"}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Detail_ChannelStatusCarrierAndMediationDialogsSave()
+        Dim so = AddOrder("REF" & tag)
+        ' The mediation tab (and its follow-up button) is there only for an order with a claim.
+        Db.Exec("INSERT INTO m_melimediations (meli_oid, status, date_created) VALUES (@p0, 'claim_opened', NOW())", "REF" & tag)
+        Dim shown As String = Nothing
+        WithDetail(so, Sub(d)
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  Dim c = DirectCast(f, SaleOrderDetailChangeMediationCS)
+                                                  c.StatusCSCB.SelectedItem = "Afecta"
+                                                  c.AreaCB.SelectedItem = "Otro"
+                                                  c.Button1.PerformClick()
+                                              End Sub)
+                           Press(d.BtnMediaciones)
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  Dim c = DirectCast(f, SaleOrderDetailChangeChannelStatus)
+                                                  c.NewChannelStatus.SelectedIndex = 0
+                                                  c.Button1.PerformClick()
+                                              End Sub)
+                           Press(d.ChangeStatusChannelBtn)
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  Dim c = DirectCast(f, SaleOrderDetailChangeShipmentProvider)
+                                                  c.NewShipmentProvider.SelectedValue = "DHL"
+                                                  c.Button1.PerformClick()
+                                              End Sub)
+                           Press(d.ChangeCarrierBtn)
+                           shown = d.ShippingStatus.Text & "/" & d.CarrierTxt.Text
+                       End Sub)
+        Dim h = Db.Table("SELECT shipping_status, shipment_provider FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
+        Assert.Equal(CStr(h(0)) & "/DHL", shown)
+        Assert.Equal("DHL", CStr(h(1)))
+        Assert.Equal("Afecta", CStr(Db.Scalar("SELECT status_cs FROM sale_order_mediation_customer_service WHERE sale_order_id = @p0", so)))
+    End Sub
+
+    Private Function StubLog() As String()
+        Return IO.File.ReadAllLines(IO.Path.Combine(If(Environment.GetEnvironmentVariable("STUB_LOG_DIR"), "/tmp/weldenex-stubs"), "requests.jsonl"))
+    End Function
+
+    <Fact>
+    Public Sub Detail_SyncSendsTheTrackingToEK()
+        Db.Exec("INSERT IGNORE INTO customer (customer_id, customer_name, enable, grouptype) VALUES (96, 'Elektra', 1, 1)")
+        Dim so = AddOrder("EK-1001-01", customer:=96)
+        Db.Exec("UPDATE sale_order_header SET tracking_number = @p1 WHERE sale_order_id = @p0", so, "7946" & tag)
+        WithDetail(so, Sub(d) Press(d.SyncBtn))
+        Assert.Equal({"Sincronizacion con Marketplace completa"}, Ui.Messages)
+        Assert.Contains(StubLog(), Function(l) l.Contains("""server"": ""ek""") AndAlso l.Contains("/orders/EK-1001-01/invoice") AndAlso l.Contains("7946" & tag))
+    End Sub
+
+    <Fact>
+    Public Sub Detail_AutofacturaSendsTheOrderAndShowsTheAnswer()
+        Dim so = AddOrder("REF" & tag, customer:=2)
+        WithDetail(so, Sub(d) Press(d.BtnAutofactura))
+        Assert.Equal({"El pedido esta listo para ser facturado"}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Detail_ShipmentListsShowTheOrdersLabelsByType()
+        Dim so = AddOrder("REF" & tag)
+        For t = 1 To 3
+            Db.Exec("INSERT INTO shipping_label_info (sale_order_id, tracking_number, carrier_name, service_type, shipment_cost, shipment_type, user_id, date_created) VALUES (@p0, @p1, 'Fedex', 'Express', 100, @p2, @p3, NOW())", so, "GUIA" & t & tag, t, userId)
+        Next
+        Db.Exec("INSERT INTO sale_order_warranty (sale_order_id, warranty_type_id, comments, user_id, date_created) VALUES (@p0, 1, 'Cambio', @p1, NOW())", so, userId)
+        Dim seen As New List(Of String)
+        Dim keep = Sub(f As Form)
+                       Dim g = f.Controls.OfType(Of DataGridView).Single()
+                       seen.Add(f.GetType().Name & ":" & String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NoGuia").Value))))
+                       f.Close()
+                   End Sub
+        WithDetail(so, Sub(d)
+                           Ui.Dialogs.Enqueue(keep) : Press(d.BtnShippmentList)
+                           Ui.Dialogs.Enqueue(keep) : Press(d.BtnShippmentWarranty)
+                           seen.Add("grid:" & d.DataGridViewReturnLabel.Rows.Count)
+                       End Sub)
+        Assert.Equal({"ShippmentList:GUIA1" & tag, "ShipmentWarranty:GUIA3" & tag, "grid:1"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub Detail_ReturnLabelIsCreatedThenTheReturnListShows()
+        Dim so = AddOrder("REF" & tag)
+        Dim listed = -1
+        WithDetail(so, Sub(d)
+                           d.ShipperWeightTxt.Text = "2" : d.ShipperLengthTxt.Text = "30" : d.ShipperWidthTxt.Text = "20" : d.ShipperHeightTxt.Text = "10"
+                           d.ShipperNameTxt.Text = "Juan Perez" : d.ShipperPhoneTxt.Text = "5512345678"
+                           d.ShipperAddressLine1Txt.Text = "Av. Reforma" : d.ShipperAddressLine2Txt.Text = "100"
+                           d.ShipperZipCodeTxt.Text = "06600"
+                           Invoke(d, "ShipperZipCodeTxt_KeyPress", d.ShipperZipCodeTxt, New KeyPressEventArgs(ChrW(13)))
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  listed = f.Controls.OfType(Of DataGridView).Single().Rows.Count
+                                                  f.Close()
+                                              End Sub)
+                           Press(d.BtnShippmentReturnList)
+                       End Sub)
+        Dim tracking = CStr(Db.Scalar("SELECT return_tracking_number FROM return_tracking_number WHERE sale_order_id = @p0", so))
+        Assert.Equal("Se genero numero de guia : " & tracking, Ui.Messages(0))
+        Assert.Equal(0, listed)
     End Sub
 
 End Class
