@@ -431,7 +431,7 @@ Partial Class SaleOrderDetailForm
 
                 _InsertUpdateData(oSqlBitacora)
 
-                BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
+                If BitacoraVentasCS.Visible Then BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
                 MsgBox("El cambio se realizo correctamente", MsgBoxStyle.Information, "Aviso")
 
                 ' ProductIdTXT still holds the SKU from before the update because the form is not

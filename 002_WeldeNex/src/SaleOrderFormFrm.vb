@@ -146,6 +146,7 @@ Public Class SaleOrderFormFrm
 
         If SourceLBL.Text = 1 Then
         Else
+            _LoadProductListbySO()
         End If
 
         LblLoadComplete.Text = 1

@@ -503,6 +503,9 @@ Public Class SaleOrderListfrm
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        SaleOrderFormFrm.SourceLBL.Text = 0
+        SaleOrderFormFrm.TxtSaleOrderId.Text = DataGridView1.CurrentRow.Cells("sale_order_id").Value
+        SaleOrderFormFrm.ShowDialog()
     End Sub
 
 

@@ -128,12 +128,14 @@ Public Class SalesTests
     ' ---------- Sale order detail (opened from the sales log) ----------
 
     ''' <summary>Opens the order from BitacoraVentas as the user does and runs inDetail on the detail form.</summary>
-    Private Sub WithDetail(orderId As Integer, inDetail As Action(Of SaleOrderDetailForm))
-        Dim log = DirectCast(OpenMenu(main.BitacoraVentasMenuItem), BitacoraVentas)
-        log.SearchTxt.Text = CStr(Db.Scalar("SELECT reference_order_number FROM sale_order_header WHERE sale_order_id = @p0", orderId))
-        log.Button3.PerformClick()
-        OpenDetail(log, log.DataGridView1, orderId, inDetail)
-    End Sub
+    Private Function WithDetail(orderId As Integer, inDetail As Action(Of SaleOrderDetailForm), Optional fromCS As Boolean = False) As DataGridView
+        Dim log = OpenMenu(If(fromCS, main.BitacoraVentasCSMenuItem, main.BitacoraVentasMenuItem))
+        Dim grid = log.Controls.Find("DataGridView1", True).OfType(Of DataGridView).Single()
+        log.Controls.Find("SearchTxt", True).Single().Text = CStr(Db.Scalar("SELECT reference_order_number FROM sale_order_header WHERE sale_order_id = @p0", orderId))
+        log.Controls.Find("Button3", True).OfType(Of Button).Single().PerformClick()
+        OpenDetail(log, grid, orderId, inDetail)
+        Return grid
+    End Function
 
     <Fact>
     Public Sub Detail_CommentAndShippingAddressAreSaved()
@@ -254,6 +256,170 @@ Public Class SalesTests
         Dim tracking = CStr(Db.Scalar("SELECT return_tracking_number FROM return_tracking_number WHERE sale_order_id = @p0", so))
         Assert.Equal("Se genero numero de guia : " & tracking, Ui.Messages(0))
         Assert.Equal(0, listed)
+    End Sub
+
+    ''' <summary>Answers a file dialog with the given file, as the user picks it.</summary>
+    Private Sub PickFile(f As Form, file As String)
+        Dim owner = CType(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), FileDialog)
+        CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), ComboBox).Text = file
+        CType(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Detail_ChangeSkuAttachLabelTrackingAndReturn()
+        Dim so = AddOrder("REF" & tag)
+        Dim other = CInt(Db.Exec("INSERT INTO product (product_name, seller_sku, supplier_id, active) VALUES (@p0, @p1, 1, 1)", "Mesa " & tag, "SKU2-" & tag))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "guia" & tag & ".pdf")
+        IO.File.WriteAllText(pdf, "%PDF-1.4 guia")
+        Dim returnForm As String = Nothing
+        Dim log = WithDetail(so, Sub(d)
+                           ' Attach a PDF label: the tracking number is asked for, the label kept as Base64.
+                           d.TrackingNumberTxt.Text = ""
+                           Ui.Dialogs.Enqueue(Sub(f) PickFile(f, pdf))
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  f.Controls.OfType(Of TextBox).First().Text = "7777" & tag
+                                                  f.AcceptButton.PerformClick()
+                                              End Sub)
+                           Press(d.AddPdfLblBtn)
+                           ' Create a return of the order: it opens in ReturnsForm.
+                           Ui.Answers.Enqueue(DialogResult.Yes)
+                           Press(d.BtnCrearDev)
+                           returnForm = Global.WeldeNex.My.MyProject.Forms.ReturnsForm.ReturnIdTXT.Text
+                           ' Change the SKU of the line: asked for, confirmed, logged; the form closes.
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  f.Controls.OfType(Of TextBox).First().Text = CStr(other)
+                                                  f.AcceptButton.PerformClick()
+                                              End Sub)
+                           Press(d.BtnChangeSku)
+                       End Sub, fromCS:=True)
+        Assert.Equal("7777" & tag, CStr(Db.Scalar("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = @p0", so)))
+        Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(pdf).Concat({CByte(0)}).ToArray()), CStr(Db.Scalar("SELECT tracking_base64 FROM sale_order_tracking_number WHERE sale_order_id = @p0", so)))
+        Assert.Equal(CStr(Db.Scalar("SELECT MAX(id_return) FROM `return` WHERE reference_order_number = @p0", "REF" & tag)), returnForm)
+        Assert.Equal(other, CInt(Db.Scalar("SELECT product_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
+        Assert.Equal(13, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_tracking WHERE sale_order_id = @p0", so)))
+        Assert.Equal("Cambio de Sku:" & productId & " -> " & other, CStr(Db.Scalar("SELECT comments FROM sale_order_comments WHERE sale_order_id = @p0", so)))
+        Assert.Contains("El cambio se realizo correctamente", Ui.Messages)
+        ' The customer-service log the order was opened from is searched again and shows the new SKU.
+        Assert.Equal(CStr(other), CStr(RowOf(log, "sale_order_id", so).Cells("product_id").Value))
+    End Sub
+
+    ' ---------- Retail outbound orders (SaleOrderListfrm, SaleOrderFormFrm) ----------
+
+    Private Function SearchOutbound(reference As String) As SaleOrderListfrm
+        Dim list = DirectCast(OpenMenu(main.SaleOrderListfrmMenuItem), SaleOrderListfrm)
+        list.SearchTxt.Text = reference
+        list.Button3.PerformClick()
+        Return list
+    End Function
+
+    <Fact>
+    Public Sub SaleOrderList_CancelSetsTheTickedLinesCancelled()
+        Dim so = AddOrder("REF" & tag)
+        Dim list = SearchOutbound("REF" & tag)
+        RowOf(list.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
+        list.ActionMerchantCB.SelectedItem = "Cancelar"
+        list.Button2.PerformClick()
+        Assert.Equal(5, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
+        Assert.Equal("Cancelado", CStr(RowOf(list.DataGridView1, "sale_order_id", so).Cells("status_name").Value))
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderList_DoubleClickOpensTheLinesToEditAndSave()
+        Dim so = AddOrder("REF" & tag)
+        Dim list = SearchOutbound("REF" & tag)
+        Dim row = RowOf(list.DataGridView1, "sale_order_id", so)
+        list.DataGridView1.CurrentCell = row.Cells("sale_order_id")
+        Dim lines = 0
+        Ui.Dialogs.Enqueue(Sub(f)
+                               Dim form = DirectCast(f, SaleOrderFormFrm)
+                               lines = form.DataGridView1.Rows.Count
+                               form.DataGridView1.Rows(0).Cells("quantity").Value = "3"
+                               form.DataGridView1.Rows(0).Cells("suggested_price").Value = "348"
+                               form.TxtReferenceOrderNumber.Text = "REF" & tag
+                               form.Button1.PerformClick()
+                           End Sub)
+        Invoke(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Assert.Equal(1, lines)
+        Assert.Equal({"Orden de Venta creada: " & so}, Ui.Messages)
+        Dim d = Db.Table("SELECT quantity, unit_price_tax_inc, unit_price_tax_exc, unit_cost_tax_inc FROM sale_order_detail WHERE sale_order_id = @p0", so).Rows(0)
+        Assert.Equal({3D, 348D, 300D, 116D}, {CDec(d(0)), CDec(d(1)), Math.Round(CDec(d(2)), 2), CDec(d(3))})
+    End Sub
+
+    ' ---------- Extractions, pending orders, shipping quote ----------
+
+    <Fact>
+    Public Sub SaleOrderExtraction_SavesOneOrderPerLineAndPostsItToZoho()
+        Dim ex = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
+        ex.CustomerIDCB.SelectedValue = 1
+        ex.CustomerWarehouseIDCB.SelectedValue = 398
+        ex.NoContenedorTxt.Text = "CONT" & tag
+        ex.PedimentoOrigenTxt.Text = "PED" & tag
+        ex.DataGridView1.Rows.Add(CStr(productId), "SKU-" & tag, "Silla", "10", "4", "0", "100", "110", "0.00", "CONT" & tag, "PED" & tag, "0.00", "R1", "QZ1", "PZ1")
+        ex.Button1.PerformClick()
+        Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
+        Dim h = Db.Table("SELECT h.sale_order_type_id, h.num_contenedor, h.pedimento_original, h.warehouse_id, d.quantity, d.c2, d.zoho_quote_id, d.tasa_interco FROM sale_order_header AS h JOIN sale_order_detail AS d ON d.sale_order_id = h.sale_order_id WHERE d.product_id = @p0", productId).Rows(0)
+        Assert.Equal({"4", "CONT" & tag, "PED" & tag, "398", "4", "110.0000", "QZ1", "0.0500"}, h.ItemArray.Select(Function(v) CStr(v)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderExtractionBatch_LoadsTheCsvAndCreatesTheExtractions()
+        Dim loc = CInt(Db.Exec("INSERT INTO location (location_name, warehouse_id, location_type_id, active) VALUES (@p0, 11, 1, 1)", "CONT" & tag))
+        Db.Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 5)", productId, loc)
+        Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), "extracciones" & tag & ".csv")
+        IO.File.WriteAllLines(csv, {"SKU,SELLER,NOMBRE,ALMACEN,CONTENEDOR,PEDIMENTO,PROVEEDOR,CANTIDAD",
+                                    productId & ",SKU-" & tag & ",Silla,ALMEX,CONT" & tag & ",PED" & tag & ",Prov,3"})
+        Dim batch = DirectCast(OpenMenu(main.SaleOrderExtractionBatchMenuItem), SaleOrderExtractionBatch)
+        Ui.Dialogs.Enqueue(Sub(f) PickFile(f, csv))
+        batch.Button1.PerformClick()
+        Assert.Equal("5", CStr(batch.DataGridView1.Rows(0).Cells("inventario_disponible").Value))
+        Assert.Equal("OK", CStr(batch.DataGridView1.Rows(0).Cells("advertencia").Value))
+        batch.Button2.PerformClick()
+        Assert.Equal({"Datos guardados en extracciones_csv correctamente."}, Ui.Messages)
+        Dim so = CInt(Db.Scalar("SELECT sale_order_id FROM extracciones_csv WHERE contenedor = @p0", "CONT" & tag))
+        Assert.Equal(3, CInt(Db.Scalar("SELECT quantity FROM sale_order_detail WHERE sale_order_id = @p0", so)))
+    End Sub
+
+    <Fact>
+    Public Sub CatPendingOrders_ListsTheImportResultsByStatus()
+        Db.Exec("INSERT INTO tblResults (channel_name, meli_oid, sale_order_id, product, result, date_created) VALUES ('Mercado Libre', @p0, 0, @p1, 'ITEM NOT FOUND', NOW())", "OID" & tag, "SKU-" & tag)
+        Dim cat = DirectCast(OpenMenu(main.CatPendingOrdersMenuItem), CatPendingOrders)
+        cat.StatusCB.SelectedItem = "ITEM NOT FOUND"
+        cat.Button3.PerformClick()
+        Assert.Contains(cat.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("meli_oid").Value) = "OID" & tag)
+        cat.StatusCB.SelectedItem = "DUPLICATED"
+        Db.Exec("DELETE FROM tblResults WHERE result = 'DUPLICATED'")
+        cat.Button3.PerformClick()
+        Assert.Equal({"Sin resultados en la busqueda"}, Ui.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ShippmentQuote_PostalCodeThenQuoteListsFedexAndSrEnviosPrices()
+        Dim q = DirectCast(OpenMenu(main.ShippmentQuoteMenuItem), ShippmentQuote)
+        q.TxtShippingPostalcode.Text = "44100"
+        Invoke(q, "TxtShippingPostalcode_KeyPress", q.TxtShippingPostalcode, New KeyPressEventArgs(ChrW(13)))
+        Assert.NotEqual("", q.TxtShippingCity.Text)
+        q.WeightTXT.Text = "3" : q.LenghtTXT.Text = "30" : q.WidthTXT.Text = "20" : q.HeightTXT.Text = "10"
+        q.BtnShippmentQuote.PerformClick()
+        Dim apis = q.ShippmentQuoteDataGridView.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
+        Assert.Contains("Lormelix", apis)
+        Assert.Contains("SrEnvios", apis)
+        Assert.Empty(Ui.Messages)
+    End Sub
+
+    ' ---------- ModelSales: the status rules ----------
+
+    <Fact>
+    Public Sub ModelSales_StatusChangeSetsLineAndHeaderAndLogsTheUser()
+        Dim so = AddOrder("REF" & tag)
+        Dim line = LineOf(so)
+        ModelSales._updSaleOrderStatus(so, line, 11)
+        ModelSales._updSaleOrderStatus(CStr(so), line, 11)
+        Assert.Equal(11, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_detail WHERE sale_order_detail_id = @p0", line)))
+        Assert.Equal(11, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_header WHERE sale_order_id = @p0", so)))
+        ' One history row per call, with the signed-in user, even when the status does not change.
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0 AND sale_order_status_id = 11 AND user_id = @p1", so, userId)))
+        ModelSales._updSaleOrderDropshipping(so, 60)
+        Assert.Equal(60, CInt(Db.Scalar("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @p0", so)))
     End Sub
 
 End Class
