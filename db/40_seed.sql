@@ -119,7 +119,7 @@ INSERT INTO payment_concept (payment_concept_id, concept_name) VALUES
  (1,'Producto'),(2,'Flete maritimo'),(3,'Flete terrestre'),(4,'Aduana'),(5,'Impuestos'),(6,'Otros');
 INSERT INTO bank_name (id, bank_id, bank_name) VALUES
  (1,1,'BBVA'),(2,2,'Santander'),(3,3,'Banorte'),(4,4,'HSBC'),(5,5,'Citibanamex'),(6,6,'Scotiabank');
-INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
+INSERT INTO paynote_status (status_id, status_name) VALUES (1,'Abierta'),(2,'Cancelada'),(3,'Facturada'),(4,'Pagada');
 INSERT INTO accounts_payable_status (accounts_payable_status_id, accounts_payable_status_name) VALUES
  (1,'Pendiente'),(2,'Facturada'),(3,'Pagada'),(4,'Cancelada');
 
@@ -167,8 +167,8 @@ INSERT INTO m_configuration (`name`, `value`, date_upd) VALUES
  ('SHOPEE_SECRET_KEY','shpk-test-secret',NOW()),
  ('ENDPOINT_ZOHO_REFRESHTOKEN','http://127.0.0.1:8099/zoho/oauth/v2/token?refresh_token=1000.weldenex.refresh.token&client_id=1000.WELDENEXZOHOCLIENT&client_secret=weldenexzohosecret&grant_type=refresh_token',NOW()),
  ('ZOHO_APITOKEN','local-token',NOW()),
- ('ENPOINT-LP','http://127.0.0.1:8099/liverpool/',NOW()),
- ('LIVERPOOL-TOKEN','local-token',NOW()),
+ ('ENPOINT-LP','http://127.0.0.1:8099/lib_liverpoollp/guias',NOW()),
+ ('LIVERPOOL-TOKEN','lp-key-0001',NOW()),
  ('MCO_ACCESS_TOKEN_COML','APP_USR-5555-TEST',NOW()),
  ('MLM_ACCESS_TOKEN_TOML','local-token',NOW()),
  ('MLM_EXPIRES_IN_TOML','21600',NOW()),

@@ -2,7 +2,6 @@ using iTextSharp.text;
 using iTextSharp.text.pdf;
 using iTextSharp.text.pdf.parser;
 using ImageMagick;
-using MerchantBLLWPF.wsLinio;
 using Newtonsoft.Json;
 using RestSharp;
 using System;
@@ -67,7 +66,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/orders/" + pedido + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/orders/" + pedido + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -87,7 +86,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/orders/" + pedido + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/orders/" + pedido + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -107,7 +106,7 @@ namespace MerchantBLLWPF.Modelos
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + id + "?access_token=" + this.Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + id + "?access_token=" + this.Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -342,7 +341,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 // Uses the rotated size of page 1 only. Later pages of a different size are still
@@ -397,7 +396,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -458,7 +457,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -509,7 +508,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -565,7 +564,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -621,7 +620,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -671,7 +670,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -720,7 +719,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -769,7 +768,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -824,7 +823,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -884,7 +883,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             try
             {
                 // --- IO
-                var outPath = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                var outPath = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 // Splits each source page into labelsPerPage equal horizontal bands and writes
                 // each kept band as its own page, sized exactly to the band.
                 var src = Convert.FromBase64String(origenBase64);
@@ -1009,7 +1008,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                             {
                                 // Rotates 90 degrees and shifts by the band height so the rotated
                                 // band lands inside the band-sized page.
-                                content.ConcatCTM(0f, 1f, -1f, 0f, band.Height, 0f);
+                                content.ConcatCtm(0f, 1f, -1f, 0f, band.Height, 0f);
 
                                 // Ahora dibujamos alineando la banda en (0,0)
                                 content.AddTemplate(imported, 1f, 0f, 0f, 1f, -band.Left, -band.Bottom);
@@ -1037,7 +1036,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1114,7 +1113,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1190,7 +1189,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1279,7 +1278,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1326,7 +1325,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1401,13 +1400,13 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 {
                     // At 300 dpi, 21.59 cm is 2550 px. 13.5 cm becomes 1594 px and 16 cm becomes
                     // 1889 px. Crop starts at the top-left corner.
-                    images[i].Crop(CmADPI(21.59), (i < images.Count - 1) ? CmADPI(13.5) : CmADPI(16));
+                    images[i].Crop((uint)CmADPI(21.59), (uint)((i < images.Count - 1) ? CmADPI(13.5) : CmADPI(16)));
                     // RePage clears the virtual canvas offset left by Crop so the PDF page matches
                     // the cropped size.
-                    images[i].RePage();
+                    images[i].ResetPage();
                 }
 
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 using (FileStream output = new FileStream(Path, FileMode.Create))
                 {
                     images.Write(output, MagickFormat.Pdf);
@@ -1435,12 +1434,12 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string folderPath = @"C:\MerchantExportCOL\guias";
+                string folderPath = Properties.Settings.Default.ExportRoot + @"\guias";
                 string fileName = sale_order_id + ".pdf";
 
                 if (!Directory.Exists(folderPath))
                     Directory.CreateDirectory(folderPath);
-                var client = new RestClient("https://api.mercadolibre.com/shipment_labels?shipment_ids=" + shipmentId + "&response_type=pdf&access_token=" + Token);
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipment_labels?shipment_ids=" + shipmentId + "&response_type=pdf&access_token=" + Token);
                 var request = new RestRequest(Method.GET);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 IRestResponse response = client.Execute(request);
@@ -1464,7 +1463,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1513,7 +1512,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1562,7 +1561,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -1612,7 +1611,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/messages/action_guide/packs/" + pedido + "/option");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/messages/action_guide/packs/" + pedido + "/option");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 string linkLormelix = "https://store.example/content/9-problemas-con-tu-compra";
@@ -1661,7 +1660,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1741,7 +1740,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number + "?access_token=" + Token))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "?access_token=" + Token))
                     {
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1772,7 +1771,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number+ "?access_token=" + Token))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number+ "?access_token=" + Token))
                     {
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1848,7 +1847,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
 
                 using (var httpClient = new HttpClient())
                 {
-                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), "https://api.mercadolibre.com/shipments/" + shipping_id_number))
+                    using (var request = new HttpRequestMessage(new HttpMethod("PUT"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Accept", "application/json");
@@ -1993,7 +1992,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     }
 
 
-                    using (var request = new HttpRequestMessage(new HttpMethod("POST"), "https://api.mercadolibre.com/shipments/" + shipping_id_number + "/seller_notifications"))
+                    using (var request = new HttpRequestMessage(new HttpMethod("POST"), Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/seller_notifications"))
                     {
                         request.Headers.TryAddWithoutValidation("Authorization", "Bearer " + Token);
                         request.Headers.TryAddWithoutValidation("Content-Type", "application/json");
@@ -2065,7 +2064,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             string result;
             try
             {
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + shipping_id_number + "/split");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/split");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 
@@ -2120,7 +2119,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
             try
             {
                 string result;
-                var client = new RestClient("https://api.mercadolibre.com/shipments/" + shipping_id_number + "/split");
+                var client = new RestClient(Properties.Settings.Default.MercadoLibreApiUrl + "/shipments/" + shipping_id_number + "/split");
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("Authorization", $"Bearer {Token}");
                 request.AddHeader("x-split-order" , "true");
@@ -2181,7 +2180,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2237,7 +2236,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2287,7 +2286,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2334,7 +2333,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2384,7 +2383,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
@@ -2437,7 +2436,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
         {
             try
             {
-                string Path = @"C:\MerchantExportCOL\guias\" + sale_order_id + ".pdf";
+                string Path = Properties.Settings.Default.ExportRoot + @"\guias\" + sale_order_id + ".pdf";
                 PdfReader sourceDocument = new PdfReader(new MemoryStream(Convert.FromBase64String(origenBase64)));
 
                 Rectangle sourceSize = sourceDocument.GetPageSize(1);
