@@ -308,6 +308,7 @@ Public Class SalesTests
     Private Function SearchOutbound(reference As String) As SaleOrderListfrm
         Dim list = DirectCast(OpenMenu(main.SaleOrderListfrmMenuItem), SaleOrderListfrm)
         list.SearchTxt.Text = reference
+        list.CustomerIdCB.SelectedValue = 0
         list.Button3.PerformClick()
         Return list
     End Function
