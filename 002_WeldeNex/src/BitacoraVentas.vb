@@ -482,7 +482,7 @@ Public Class BitacoraVentas
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim _Today As Date = DateTime.Now
-        Dim directoryPath As String = "C:\MerchantExportRALVENOR"
+        Dim directoryPath As String = "\MerchantExportRALVENOR"
         If (Not System.IO.Directory.Exists(directoryPath)) Then
             System.IO.Directory.CreateDirectory(directoryPath)
         End If
@@ -550,7 +550,7 @@ Public Class BitacoraVentas
         sw.Close()
         MsgBox("Se exporto correctamente")
         ' Opens the export folder.
-        Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & "\MerchantExportRALVENOR".Replace("\", "/") & """") Else Process.Start("\MerchantExportRALVENOR")
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick

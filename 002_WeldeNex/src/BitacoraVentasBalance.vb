@@ -575,7 +575,7 @@ Public Class BitacoraVentasBalance
         'Get Date For Label
         Dim lbd_MoveDate As DateTime = DateTime.Now
         'Specify a "CurrentDirectory"
-        Dim DirName As String = "C:\SeldaDor"
+        Dim DirName As String = "\SeldaDor"
 
         ' Determine if the same file or subdirectory already exists. 
         If System.IO.Directory.Exists(DirName) = False Then
@@ -652,7 +652,7 @@ Public Class BitacoraVentasBalance
 
         MsgBox("Se exporto correctamente")
         ' Opens the export folder in the shell, not the file itself.
-        Process.Start("C:\SeldaDor")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & "\SeldaDor".Replace("\", "/") & """") Else Process.Start("\SeldaDor")
     End Sub
 
     ''' <summary>

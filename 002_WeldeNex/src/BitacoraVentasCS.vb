@@ -667,7 +667,7 @@ Public Class BitacoraVentasCS
         Dim file_temp_name As String
         Dim date_now As Date = Date.Now
 
-        strFolder = "C:\MerchantExportRALVENOR"
+        strFolder = "\MerchantExportRALVENOR"
         'verify file name
 
         If Not Directory.Exists(strFolder) Then
@@ -729,7 +729,7 @@ Public Class BitacoraVentasCS
         outFile.Close()
         MsgBox("Se exporto correctamente")
         ' Opens the export folder after the file is closed.
-        Process.Start(strFolder)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & strFolder.Replace("\", "/") & """") Else Process.Start(strFolder)
     End Sub
 
 

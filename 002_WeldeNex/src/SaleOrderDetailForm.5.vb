@@ -326,7 +326,7 @@ Partial Public Class SaleOrderDetailForm
                 mySqlCmd.Parameters.AddWithValue("@user_id", MDIParent1.UserID_lbl.Text)
                 _execScalar(mySqlCmd)
                 ' The returned url is relative to the fedex path and opens in the default browser.
-                Process.Start(System.Configuration.ConfigurationManager.AppSettings("FedexLabelUrl") & json.SelectToken("url").ToString())
+                If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", System.Configuration.ConfigurationManager.AppSettings("FedexLabelUrl") & json.SelectToken("url").ToString()) Else Process.Start(System.Configuration.ConfigurationManager.AppSettings("FedexLabelUrl") & json.SelectToken("url").ToString())
                 _loadReturnLabels()
 
             Catch ex As Exception

@@ -432,7 +432,7 @@ Public Class SaleOrderListfrm
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Dim dr As DateTime = DateTime.Now
-        Dim daypath As String = "C:\MerchantExportRALVENOR"
+        Dim daypath As String = "\MerchantExportRALVENOR"
         'directory for txt export
         If Not System.IO.Directory.Exists(daypath) Then
             System.IO.Directory.CreateDirectory(daypath)
@@ -483,7 +483,7 @@ Public Class SaleOrderListfrm
         objWriter2.Close()
         MsgBox("Se exporto correctamente")
         ' Opens the export folder in the shell so the new file can be picked up.
-        Process.Start("C:\MerchantExportRALVENOR")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & "\MerchantExportRALVENOR".Replace("\", "/") & """") Else Process.Start("\MerchantExportRALVENOR")
     End Sub
 
     ''' <summary>

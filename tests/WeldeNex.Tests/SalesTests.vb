@@ -42,12 +42,16 @@ Public Class SalesTests
 
     ''' <summary>Clicks a button as the user does: first brings up the tab page it sits on.</summary>
     Private Sub Press(b As Button)
-        Dim p = b.Parent
+        ShowTab(b)
+        b.PerformClick()
+    End Sub
+
+    Private Sub ShowTab(c As Control)
+        Dim p = c.Parent
         While p IsNot Nothing AndAlso Not TypeOf p Is TabPage
             p = p.Parent
         End While
         If p IsNot Nothing Then DirectCast(p.Parent, TabControl).SelectedTab = DirectCast(p, TabPage)
-        b.PerformClick()
     End Sub
 
     Private Sub Invoke(target As Object, method As String, ParamArray args() As Object)
@@ -240,6 +244,7 @@ Public Class SalesTests
     <Fact>
     Public Sub Detail_ReturnLabelIsCreatedThenTheReturnListShows()
         Dim so = AddOrder("REF" & tag)
+        ReturnsTests.Opened()
         Dim listed = -1
         WithDetail(so, Sub(d)
                            d.ShipperWeightTxt.Text = "2" : d.ShipperLengthTxt.Text = "30" : d.ShipperWidthTxt.Text = "20" : d.ShipperHeightTxt.Text = "10"
@@ -254,7 +259,8 @@ Public Class SalesTests
                            Press(d.BtnShippmentReturnList)
                        End Sub)
         Dim tracking = CStr(Db.Scalar("SELECT return_tracking_number FROM return_tracking_number WHERE sale_order_id = @p0", so))
-        Assert.Equal("Se genero numero de guia : " & tracking, Ui.Messages(0))
+        ' The label is handed to the desktop's opener (the browser) without an error.
+        Assert.Equal({"Se genero numero de guia : " & tracking}, Ui.Messages)
         Assert.Equal(0, listed)
     End Sub
 
@@ -421,6 +427,37 @@ Public Class SalesTests
         Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM sale_order_tracking WHERE sale_order_id = @p0 AND sale_order_status_id = 11 AND user_id = @p1", so, userId)))
         ModelSales._updSaleOrderDropshipping(so, 60)
         Assert.Equal(60, CInt(Db.Scalar("SELECT warehouse_id FROM sale_order_header WHERE sale_order_id = @p0", so)))
+    End Sub
+
+    <Fact>
+    Public Sub BitacoraVentas_SelectAllThenExportWritesTheTickedRows()
+        Dim so = AddOrder("REF" & tag)
+        Dim log = DirectCast(OpenMenu(main.BitacoraVentasMenuItem), BitacoraVentas)
+        log.SearchTxt.Text = "REF" & tag
+        log.Button3.PerformClick()
+        Invoke(log, "LinkSelectAll_LinkClicked", log.LinkSelectAll, Nothing)
+        Dim opened = ReturnsTests.Opened()
+        log.Button5.PerformClick()
+        Assert.Equal({"Se exporto correctamente"}, Ui.Messages)
+        Assert.EndsWith("/MerchantExportRALVENOR", IO.File.ReadAllLines(opened).Single())
+        Dim file = IO.Directory.GetFiles("/MerchantExportRALVENOR", "bitacora_ventas_*.txt").OrderBy(Function(x) IO.File.GetLastWriteTime(x)).Last()
+        Assert.Contains(IO.File.ReadAllLines(file), Function(l) l.Contains(";REF" & tag & ";"))
+    End Sub
+
+    <Fact>
+    Public Sub Detail_PostalCodeFillsTheAddressAndTrackingNumberChanges()
+        Dim so = AddOrder("REF" & tag)
+        Dim place As String = Nothing
+        WithDetail(so, Sub(d)
+                           ShowTab(d.TxtShippingPostalcode)
+                           d.TxtShippingPostalcode.Text = "44100"
+                           Invoke(d, "TxtShippingPostalcode_KeyPress", d.TxtShippingPostalcode, New KeyPressEventArgs(ChrW(13)))
+                           place = d.TxtShippingCity.Text & "/" & d.StateCodeLBL.Text
+                           d.TrackingNumberTxt.Text = "NEW" & tag
+                           Press(d.BtnChangeTrackingNumber)
+                       End Sub)
+        Assert.Equal("Guadalajara/JA", place)
+        Assert.Equal("NEW" & tag, CStr(Db.Scalar("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = @p0", so)))
     End Sub
 
 End Class
