@@ -460,4 +460,25 @@ Public Class SalesTests
         Assert.Equal("NEW" & tag, CStr(Db.Scalar("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = @p0", so)))
     End Sub
 
+    <Fact>
+    Public Sub OtherSalesListsExportTheirTickedRows()
+        AddOrder("REF" & tag)
+        Dim opened = ReturnsTests.Opened()
+        For Each item In {main.BitacoraVentasBalanceMenuItem, main.BitacoraVentasCSMenuItem, main.SaleOrderListfrmMenuItem}
+            Dim screen = OpenMenu(item)
+            screen.Controls.Find("SearchTxt", True).Single().Text = "REF" & tag
+            If TypeOf screen Is SaleOrderListfrm Then DirectCast(screen, SaleOrderListfrm).CustomerIdCB.SelectedValue = 0
+            screen.Controls.Find("Button3", True).OfType(Of Button).Single().PerformClick()
+            Invoke(screen, "LinkSelectAll_LinkClicked", Nothing, Nothing)
+            screen.Controls.Find("Button5", True).OfType(Of Button).Single().PerformClick()
+        Next
+        Assert.Equal(3, Ui.Messages.Count)
+        Assert.Equal(3, IO.File.ReadAllLines(opened).Length)
+        For Each pattern In {"/SeldaDor|bitacora_ventas_balance_*.txt", "/MerchantExportRALVENOR|*.txt", "/MerchantExportRALVENOR|SOlisting_*.txt"}
+            Dim p = pattern.Split("|"c)
+            Dim file = IO.Directory.GetFiles(p(0), p(1)).OrderBy(Function(x) IO.File.GetLastWriteTime(x)).Last()
+            Assert.Contains(IO.File.ReadAllLines(file), Function(l) l.Contains("REF" & tag))
+        Next
+    End Sub
+
 End Class
