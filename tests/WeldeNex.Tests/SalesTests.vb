@@ -54,6 +54,15 @@ Public Class SalesTests
         If p IsNot Nothing Then DirectCast(p.Parent, TabControl).SelectedTab = DirectCast(p, TabPage)
     End Sub
 
+    ''' <summary>The paths handed to the desktop's opener (it runs apart: waits up to 3 s for the count).</summary>
+    Private Function OpenedPaths(log As String, count As Integer) As String()
+        Dim until = DateTime.Now.AddSeconds(3)
+        Do While IO.File.ReadAllLines(log).Length < count AndAlso DateTime.Now < until
+            Threading.Thread.Sleep(50)
+        Loop
+        Return IO.File.ReadAllLines(log)
+    End Function
+
     Private Sub Invoke(target As Object, method As String, ParamArray args() As Object)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, args)
     End Sub
@@ -439,7 +448,7 @@ Public Class SalesTests
         Dim opened = ReturnsTests.Opened()
         log.Button5.PerformClick()
         Assert.Equal({"Se exporto correctamente"}, Ui.Messages)
-        Assert.EndsWith("/MerchantExportRALVENOR", IO.File.ReadAllLines(opened).Single())
+        Assert.EndsWith("/MerchantExportRALVENOR", OpenedPaths(opened, 1).Single())
         Dim file = IO.Directory.GetFiles("/MerchantExportRALVENOR", "bitacora_ventas_*.txt").OrderBy(Function(x) IO.File.GetLastWriteTime(x)).Last()
         Assert.Contains(IO.File.ReadAllLines(file), Function(l) l.Contains(";REF" & tag & ";"))
     End Sub
@@ -473,7 +482,7 @@ Public Class SalesTests
             screen.Controls.Find("Button5", True).OfType(Of Button).Single().PerformClick()
         Next
         Assert.Equal(3, Ui.Messages.Count)
-        Assert.Equal(3, IO.File.ReadAllLines(opened).Length)
+        Assert.Equal(3, OpenedPaths(opened, 3).Length)
         For Each pattern In {"/SeldaDor|bitacora_ventas_balance_*.txt", "/MerchantExportRALVENOR|*.txt", "/MerchantExportRALVENOR|SOlisting_*.txt"}
             Dim p = pattern.Split("|"c)
             Dim file = IO.Directory.GetFiles(p(0), p(1)).OrderBy(Function(x) IO.File.GetLastWriteTime(x)).Last()
