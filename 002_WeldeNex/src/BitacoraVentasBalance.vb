@@ -575,7 +575,7 @@ Public Class BitacoraVentasBalance
         'Get Date For Label
         Dim lbd_MoveDate As DateTime = DateTime.Now
         'Specify a "CurrentDirectory"
-        Dim DirName As String = "C:\SeldaDor"
+        Dim DirName As String = "\SeldaDor"
 
         ' Determine if the same file or subdirectory already exists. 
         If System.IO.Directory.Exists(DirName) = False Then
@@ -652,7 +652,7 @@ Public Class BitacoraVentasBalance
 
         MsgBox("Se exporto correctamente")
         ' Opens the export folder in the shell, not the file itself.
-        Process.Start("C:\SeldaDor")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & "\SeldaDor".Replace("\", "/") & """") Else Process.Start("\SeldaDor")
     End Sub
 
     ''' <summary>
@@ -685,10 +685,10 @@ Public Class BitacoraVentasBalance
             SaleOrderDetailForm.SupplierNameTxt.Text = DataGridView1.CurrentRow.Cells("supplier_name").Value
             SaleOrderDetailForm.QuantityTxt.Text = DataGridView1.CurrentRow.Cells("quantity").Value
             SaleOrderDetailForm.SupplierIdTxt.Text = DataGridView1.CurrentRow.Cells("supplier_id").Value
-            If IsDBNull(DataGridView1.CurrentRow.Cells("cost_tax_exc").Value) Then
+            If IsDBNull(CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("cost_tax_exc")) Then
                 SaleOrderDetailForm.CostTaxExcTxt.Text = 0
             Else
-                SaleOrderDetailForm.CostTaxExcTxt.Text = DataGridView1.CurrentRow.Cells("cost_tax_exc").Value
+                SaleOrderDetailForm.CostTaxExcTxt.Text = CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView)("cost_tax_exc")
             End If
             If IsDBNull(DataGridView1.CurrentRow.Cells("reference_order_number").Value) Then
                 SaleOrderDetailForm.ReferenceOrderTxt.Text = ""

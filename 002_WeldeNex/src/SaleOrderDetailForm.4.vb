@@ -388,7 +388,7 @@ Partial Class SaleOrderDetailForm
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles BtnCloseForm.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub SaleOrderDetailForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
@@ -431,7 +431,7 @@ Partial Class SaleOrderDetailForm
 
                 _InsertUpdateData(oSqlBitacora)
 
-                BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
+                If BitacoraVentasCS.Visible Then BitacoraVentasCS._SearchWarehouseDeliveryOrderList()
                 MsgBox("El cambio se realizo correctamente", MsgBoxStyle.Information, "Aviso")
 
                 ' ProductIdTXT still holds the SKU from before the update because the form is not
@@ -440,7 +440,7 @@ Partial Class SaleOrderDetailForm
                 _loadComments()
                 ' The form closes after a successful change. On a failed existence check it stays
                 ' open so the user can try again.
-                Me.Dispose()
+                Me.Close()
             Else
                 MsgBox("Este SKU: " & NewProductId & " no existe o es incorrecto, favor de verificarlo", MsgBoxStyle.Information, "Aviso")
             End If
