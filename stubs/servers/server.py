@@ -91,10 +91,6 @@ class Handler(BaseHTTPRequestHandler):
         for k, v in (rheaders or {}).items():
             self.send_header(k, v)
         self.send_header("Content-Length", str(len(rbody)))
-        # One request per connection: the program leaves responses unclosed, so no connection
-        # would be reused anyway.
-        self.send_header("Connection", "close")
-        self.close_connection = True
         self.end_headers()
         if self.command != "HEAD":
             self.wfile.write(rbody)
