@@ -48,7 +48,7 @@ namespace MerchantBLLWPF.Formas
                 // file still lets the batch list load, just without the image.
                 try
                 {
-                    var dirPath = Properties.Settings.Default.ExportRoot + @"\excel.png";
+                    var dirPath = @"C:\MerchantExportCOL\excel.png";
                     Properties.Resources.Excel_16.Save(dirPath, System.Drawing.Imaging.ImageFormat.Png);
                     imgExportar.Source = new System.Windows.Media.Imaging.BitmapImage(new Uri(dirPath));
                 }

@@ -31,9 +31,9 @@ namespace MerchantBLLWPF.Formas
             // The embedded icons are written to fixed paths on disk and then loaded from those
             // paths by URI, so the folder must exist and be writable. If saving fails, the catch
             // skips everything after it, including filling the lists and setting the dates.
-            var rutaBuscar = Properties.Settings.Default.ExportRoot + @"\search.png";
-            var rutaAplicar = Properties.Settings.Default.ExportRoot + @"\OK.png";
-            var rutaExportar = Properties.Settings.Default.ExportRoot + @"\excel.png";
+            var rutaBuscar = @"C:\MerchantExportCOL\search.png";
+            var rutaAplicar = @"C:\MerchantExportCOL\OK.png";
+            var rutaExportar = @"C:\MerchantExportCOL\excel.png";
             cmbReembolso[] opcionesComboProveedor = null;
             cmbReembolso[] opcionesComboCliente = null;
             cmbReembolso[] opcionesComboEstado = null;
@@ -278,7 +278,7 @@ namespace MerchantBLLWPF.Formas
                             throw new Exception($"El reembolso {numeroReembolso} no tiene ningun comprobante adjuntado.");
 
                         //Si llegamos hasta aquí, descargamos y extraemos el comprobante, y lo abrimos
-                        var archivo = Properties.Settings.Default.ExportRoot + @"\Temp.pdf";
+                        var archivo = @"C:\MerchantExportCOL\Temp.pdf";
                         File.WriteAllBytes(archivo, (byte[])filaReembolso["Comprobante"]);
                         // Starting a process on the file path opens it with the program linked to
                         // .pdf on this machine.

@@ -36,11 +36,11 @@ namespace MerchantBLLWPF.Formas
             {
                 try
                 {
-                    string pathsearch = Properties.Settings.Default.ExportRoot + @"\search.png";
+                    string pathsearch = @"C:\MerchantExportCOL\search.png";
                     Properties.Resources.icons8_search_16.Save(pathsearch, ImageFormat.Png);
                     this.imgBuscar.Source =
                         new System.Windows.Media.Imaging.BitmapImage(new Uri(pathsearch));
-                    string pathok = Properties.Settings.Default.ExportRoot + @"\OK.png";
+                    string pathok = @"C:\MerchantExportCOL\OK.png";
                     Properties.Resources.icons8_ok_16.Save(pathok, ImageFormat.Png);
                     this.imgGuardar.Source =
                         new System.Windows.Media.Imaging.BitmapImage(new Uri(pathok));

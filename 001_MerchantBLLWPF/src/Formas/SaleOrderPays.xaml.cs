@@ -48,13 +48,13 @@ namespace MerchantBLLWPF.Formas
             {
                 try
                 {
-                    var dirPath = Properties.Settings.Default.ExportRoot + @"\ok.png";
+                    var dirPath = @"C:\MerchantExportCOL\ok.png";
                     Properties.Resources.icons8_ok_16.Save(dirPath, System.Drawing.Imaging.ImageFormat.Png);
                     imgGuardar.Source = new System.Windows.Media.Imaging.BitmapImage(new Uri(dirPath));
-                    dirPath = Properties.Settings.Default.ExportRoot + @"\plus.png";
+                    dirPath = @"C:\MerchantExportCOL\plus.png";
                     Properties.Resources.icons8_plus_16.Save(dirPath, System.Drawing.Imaging.ImageFormat.Png);
                     imgAgregar.Source = new System.Windows.Media.Imaging.BitmapImage(new Uri(dirPath));
-                    dirPath = Properties.Settings.Default.ExportRoot + @"\minus.png";
+                    dirPath = @"C:\MerchantExportCOL\minus.png";
                     Properties.Resources.icons8_minus_16.Save(dirPath, System.Drawing.Imaging.ImageFormat.Png);
                     imgEliminar.Source = new System.Windows.Media.Imaging.BitmapImage(new Uri(dirPath));
                 }
