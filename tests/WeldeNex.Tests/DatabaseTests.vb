@@ -53,33 +53,41 @@ Public Class DatabaseTests
 
     ''' <summary>Removes what an earlier run of these tests left, so each test starts from its own rows.</summary>
     Private Shared Sub Clean()
-        Dim products = "(" & Finished & "," & Frame & "," & Wheel & ")"
-        Db.Exec("DELETE FROM stock_move WHERE product_id IN " & products)
-        Db.Exec("DELETE FROM product_location WHERE product_id IN " & products & " OR location_id BETWEEN 9400 AND 9499")
-        Db.Exec("DELETE FROM product_avg_cost WHERE product_id IN " & products)
-        Db.Exec("DELETE FROM purchase_order_detail WHERE product_id IN " & products)
+        Db.Exec("DELETE FROM stock_move WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM product_location WHERE product_id IN (@p0,@p1,@p2) OR location_id BETWEEN 9400 AND 9499", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM product_avg_cost WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM purchase_order_detail WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
         Db.Exec("DELETE FROM purchase_order_header WHERE reference LIKE 'T94%'")
-        Db.Exec("DELETE FROM sale_order_tracking WHERE sale_order_id IN (SELECT sale_order_id FROM sale_order_detail WHERE product_id IN " & products & ")")
-        Db.Exec("DELETE FROM sale_order_header WHERE sale_order_id IN (SELECT sale_order_id FROM sale_order_detail WHERE product_id IN " & products & ")")
-        Db.Exec("DELETE FROM sale_order_detail WHERE product_id IN " & products)
-        Db.Exec("DELETE FROM manufacture_daily_costs WHERE production_id IN (SELECT p.row_id FROM manufacture_daily_production AS p JOIN manufacture_order_header AS h ON h.manufacture_order_id = p.manufacture_order_id WHERE h.product_id = " & Finished & ")")
-        Db.Exec("DELETE FROM manufacture_daily_production WHERE manufacture_order_id IN (SELECT manufacture_order_id FROM manufacture_order_header WHERE product_id = " & Finished & ")")
-        Db.Exec("DELETE FROM manufacture_order_detail WHERE manufacture_order_id IN (SELECT manufacture_order_id FROM manufacture_order_header WHERE product_id = " & Finished & ")")
-        Db.Exec("DELETE FROM manufacture_order_header WHERE product_id = " & Finished)
-        Db.Exec("DELETE FROM manufacture_monthly_costs WHERE product_id = " & Finished)
+        Db.Exec("DELETE FROM sale_order_tracking WHERE sale_order_id IN (SELECT sale_order_id FROM sale_order_detail WHERE product_id IN (@p0,@p1,@p2))", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM sale_order_header WHERE sale_order_id IN (SELECT sale_order_id FROM sale_order_detail WHERE product_id IN (@p0,@p1,@p2))", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM sale_order_detail WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
+        Db.Exec("DELETE FROM manufacture_daily_costs WHERE production_id IN (SELECT p.row_id FROM manufacture_daily_production AS p JOIN manufacture_order_header AS h ON h.manufacture_order_id = p.manufacture_order_id WHERE h.product_id = @p0)", Finished)
+        Db.Exec("DELETE FROM manufacture_daily_production WHERE manufacture_order_id IN (SELECT manufacture_order_id FROM manufacture_order_header WHERE product_id = @p0)", Finished)
+        Db.Exec("DELETE FROM manufacture_order_detail WHERE manufacture_order_id IN (SELECT manufacture_order_id FROM manufacture_order_header WHERE product_id = @p0)", Finished)
+        Db.Exec("DELETE FROM manufacture_order_header WHERE product_id = @p0", Finished)
+        Db.Exec("DELETE FROM manufacture_monthly_costs WHERE product_id = @p0", Finished)
         Db.Exec("DELETE FROM manufacture_global_costs WHERE notes = 'T94'")
-        Db.Exec("DELETE FROM manufacture_batch_output_plan WHERE product_id = " & Finished)
+        Db.Exec("DELETE FROM manufacture_batch_output_plan WHERE product_id = @p0", Finished)
         Db.Exec("DELETE FROM manufacture_receipt_purchase_orders WHERE batch_id IN (SELECT batch_id FROM manufacture_receipt_batch WHERE batch_code = 'T94')")
         Db.Exec("DELETE FROM manufacture_receipt_batch WHERE batch_code = 'T94'")
-        Db.Exec("DELETE FROM bom WHERE product_id = " & Finished)
-        Db.Exec("DELETE FROM return_detail WHERE product_id IN " & products)
+        Db.Exec("DELETE FROM bom WHERE product_id = @p0", Finished)
+        Db.Exec("DELETE FROM return_detail WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
         Db.Exec("DELETE FROM return_manifest WHERE batch = 'T94'")
         Db.Exec("DELETE FROM location WHERE location_id BETWEEN 9400 AND 9499")
-        Db.Exec("DELETE FROM product WHERE product_id IN " & products)
+        Db.Exec("DELETE FROM product WHERE product_id IN (@p0,@p1,@p2)", Finished, Frame, Wheel)
         Db.Exec("INSERT INTO product (product_id, product_name, seller_sku, supplier_id, active, inventory_qty, cost_tax_exc, date_add) VALUES " &
                 "(@p0, 'Bicicleta T94', 'T94-BICI', 1, 1, 0, 100, NOW()), (@p1, 'Cuadro T94', 'T94-CUADRO', 1, 1, 0, 40, NOW()), " &
                 "(@p2, 'Rueda T94', 'T94-RUEDA', 1, 1, 0, 10, NOW())", Finished, Frame, Wheel)
     End Sub
+
+    ''' <summary>A command for the program's ModelMain with @p0, @p1 … bound to args.</summary>
+    Private Shared Function Command(sql As String, ParamArray args() As Object) As MySqlCommand
+        Dim cmd As New MySqlCommand(sql)
+        For i = 0 To args.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, args(i))
+        Next
+        Return cmd
+    End Function
 
     Private Shared Function Qty(productId As Integer, locationId As Integer) As Decimal
         Return CDec(Db.Scalar("SELECT IFNULL(SUM(quantity), 0) FROM product_location WHERE product_id = @p0 AND location_id = @p1", productId, locationId))
@@ -287,7 +295,7 @@ Public Class DatabaseTests
         Db.Exec("INSERT INTO manufacture_order_detail (manufacture_order_id, ckd_id, ckd_unit_quantity, date_created) VALUES (@p0, @p1, 1, NOW()), (@p0, @p2, 2, NOW())", mo, Frame, Wheel)
 
         ' MOCreate: the parts of the whole order go to production.
-        Assert.True(ModelMain._InsertUpdateData(New MySqlCommand("CALL SP_MO_TransferProduction(" & mo & ");")))
+        Assert.True(ModelMain._InsertUpdateData(Command("CALL SP_MO_TransferProduction(@p0);", mo)))
         Assert.Equal(5D, Qty(Frame, 4196))
         Assert.Equal(5D, Qty(Frame, 4589))
         Assert.Equal(10D, Qty(Wheel, 4196))
@@ -301,16 +309,16 @@ Public Class DatabaseTests
         Db.Exec("INSERT INTO manufacture_global_costs (parameter_name, `value`, effective_date, notes, created_at, user_id) VALUES ('Costo por Hora', 50, '2000-01-01', 'T94', NOW(), 0)")
         Db.Exec("INSERT INTO manufacture_monthly_costs (product_id, period, warehouse_cost, indirect_cost, shipping_cost, created_at, user_id) VALUES (@p0, DATE_FORMAT(CURDATE(), '%Y%m'), 1, 2, 3, NOW(), 0)", Finished)
         Dim day = CInt(Db.Exec("INSERT INTO manufacture_daily_production (manufacture_order_id, production_date, produced_quantity, operators_count, hours_invested, date_created, user_id) VALUES (@p0, CURDATE(), 3, 2, 4, NOW(), 0)", mo))
-        Assert.True(ModelMain._InsertUpdateData(New MySqlCommand("CALL SP_MO_TransformProduction(" & day & ");")))
+        Assert.True(ModelMain._InsertUpdateData(Command("CALL SP_MO_TransformProduction(@p0);", day)))
         Assert.Equal(2D, Qty(Frame, 4589))       ' 5 - 3 x 1
         Assert.Equal(4D, Qty(Wheel, 4589))       ' 10 - 3 x 2
         Assert.Equal(3D, Qty(Finished, 4197))
-        Assert.True(ModelMain._InsertUpdateData(New MySqlCommand("CALL SP_MO_StatusChange(" & mo & ");")))
+        Assert.True(ModelMain._InsertUpdateData(Command("CALL SP_MO_StatusChange(@p0);", mo)))
         Dim h = Db.Table("SELECT manufacture_order_status_id, actual_start, actual_end FROM manufacture_order_header WHERE manufacture_order_id = @p0", mo).Rows(0)
         Assert.Equal(2, CInt(h("manufacture_order_status_id")))
         Assert.False(IsDBNull(h("actual_start")))
         Assert.True(IsDBNull(h("actual_end")))
-        Assert.True(ModelMain._InsertUpdateData(New MySqlCommand("CALL SP_MO_Daily_Production_Costs(" & day & ");")))
+        Assert.True(ModelMain._InsertUpdateData(Command("CALL SP_MO_Daily_Production_Costs(@p0);", day)))
         Dim c = Db.Table("SELECT * FROM manufacture_daily_costs WHERE production_id = @p0", day).Rows(0)
         Assert.Equal(50D, CDec(c("hourly_cost")))
         Assert.Equal(400D, CDec(c("total_labor_cost")))
@@ -363,7 +371,7 @@ Public Class DatabaseTests
         Db.Exec("INSERT INTO product_location (location_id, product_id, quantity, date_creation) VALUES (4196, @p0, 1, NOW())", Frame)
 
         ' MOBatchReceiptReport: one row per CKD, req_<sku>, po_<reference>_<order>, totals and difference.
-        Dim report = ModelMain._GetDataSet(New MySqlCommand("CALL SP_MO_plan_receipt_bom_and_po(" & batch & ");"), "ds_dataresult").Tables(0)
+        Dim report = ModelMain._GetDataSet(Command("CALL SP_MO_plan_receipt_bom_and_po(@p0);", batch), "ds_dataresult").Tables(0)
         Assert.Equal(2, report.Rows.Count)
         Dim frameRow = report.Select("ckd_id = " & Frame)(0)
         Assert.Equal(8D, CDec(frameRow("req_T94-BICI")))
@@ -376,7 +384,7 @@ Public Class DatabaseTests
         Assert.Equal(4D, CDec(wheelRow("diferencia")))
 
         ' MOBatchReceiptMissingCkds: per CKD what the orders and the parts stock allow.
-        Dim ckds = ModelMain._GetDataSet(New MySqlCommand("CALL calcular_fabricables(" & Finished & "," & batch & ");"), "ds_dataresult").Tables(0)
+        Dim ckds = ModelMain._GetDataSet(Command("CALL calcular_fabricables(@p0, @p1);", Finished, batch), "ds_dataresult").Tables(0)
         Dim f = ckds.Select("ckd_id = " & Frame)(0)
         Assert.Equal("T94-CUADRO", CStr(f("seller_sku_ckd")))
         Assert.Equal(1D, CDec(f("requerido")))
