@@ -78,7 +78,10 @@ INSERT INTO customer (customer_id, customer_address1, customer_address2, custome
  (1,'Blvd. Toluca 53','Zona Industrial','Toluca','MX-Lormelix','7220000001','LOR010101AAA',1,1),
  (2,'Av. Central 100','Col. Centro','Ciudad de Mexico','Publico en General','5550000100','XAXX010101000',1,1),
  (23,'Av. Linio 23','Col. Juarez','Ciudad de Mexico','Linio Mexico','5550000023','LME120101AAA',1,1),
- (27,'Av. Mercado Libre 27','Col. Napoles','Ciudad de Mexico','Mercado Libre','5550000027','MLM990101AAA',1,1);
+ (27,'Av. Mercado Libre 27','Col. Napoles','Ciudad de Mexico','Mercado Libre','5550000027','MLM990101AAA',1,1),
+ (53,'Av. Amazon 53','Col. Granada','Ciudad de Mexico','Amazon','5550000053','ASE121201AAA',1,1),
+ (81,'Av. Walmart 81','Col. Polanco','Ciudad de Mexico','Walmart','5550000081','NWM970101AAA',1,1),
+ (96,'Av. Elektra 96','Col. Ajusco','Ciudad de Mexico','Elektra','5550000096','NEL950101AAA',1,1);
 ALTER TABLE customer AUTO_INCREMENT = 100;
 
 INSERT INTO company (company_id, company_name) VALUES (1,'WeldeNex'),(2,'Ralvenor');

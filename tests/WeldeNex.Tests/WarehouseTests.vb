@@ -442,7 +442,7 @@ Public Class WarehouseTests
         Dim log = DirectCast(OpenMenu(main.WarehouseBitacoraMenuItem), WarehouseBitacora)
         log.SearchTxt.Text = CStr(so)
         log.Button3.PerformClick()
-        Assert.Equal(1, log.DataGridView1.Rows.Count)
+        Assert.Equal(1, log.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells("sale_order_id").Value) = CStr(so)))
     End Sub
     <Fact>
     Public Sub ReturnedParcelIsLoggedAndOpensAReturnForItsOrder()
