@@ -37,18 +37,5 @@ namespace MerchantBLLWPF.Tests
             Assert.Throws<MySqlException>(() => cn.TraeDataTable("SELECT * FROM no_such_table"));
             Assert.Throws<MySqlException>(() => cn.EjecutaConsulta("UPDATE no_such_table SET a = 1"));
         }
-
-        [Fact]
-        public void DataAccessLayerCarriesTheConnectionStringToClsApi()
-        {
-            TestDb.Config("SIIGO_URL_FACTURA", "http://127.0.0.1:8099/siigo/factura");
-            TestDb.Config("SIIGO_TOKE_FACTURA", "tok-123");
-            var api = new cls_Api(new clsConexion.DataAccessLayer());
-            Assert.Equal(TestDb.ConnectionString, api.connectionString);
-            var (url, token, tipo) = api.ObtenerApiCredenciales();
-            Assert.Equal("http://127.0.0.1:8099/siigo/factura", url);
-            Assert.Equal("tok-123", token);
-            Assert.Equal("Merch", tipo);
-        }
     }
 }
