@@ -1,21 +1,15 @@
 ''' <summary>
-''' Lists the warranty (shipment_type 3) labels of the order in SaleOrderIdLbl, newest first, with the user who created
-''' each one. The caller sets SaleOrderIdLbl and ProductIdLbl on the default instance before
-''' ShowDialog; the form disposes itself on closing so the next call opens a fresh one.
+''' The warranty (shipment_type 3) labels of the order in SaleOrderIdLbl: ShippmentList's list and layout. The caller
+''' sets SaleOrderIdLbl and ProductIdLbl on the default instance before ShowDialog.
 ''' </summary>
 Public Class ShipmentWarranty
+    Inherits ShippmentList
 
-    Private Sub ShipmentWarranty_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim sqlComm As New MySql.Data.MySqlClient.MySqlCommand
-        sqlComm.CommandText = "SELECT a.carrier_name AS Paqueteria, a.service_type AS Servicio, a.tracking_number AS NoGuia, a.shipment_cost AS Costo, a.date_created AS Fecha, c.user_fullname AS Usuario " &
-            " FROM shipping_label_info AS a INNER JOIN `user` AS c ON a.user_id = c.user_id " &
-            " WHERE a.sale_order_id = @sale_order_id AND a.shipment_type = 3 ORDER BY a.date_created DESC"
-        sqlComm.Parameters.AddWithValue("@sale_order_id", SaleOrderIdLbl.Text)
-        DataGridView1.DataSource = _GetDataSet(sqlComm, "ds_shippment_list").Tables(0)
-    End Sub
-
-    Private Sub ShipmentWarranty_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
-        Me.Dispose()
+    Public Sub New()
+        MyBase.New()
+        ShipmentType = 3
+        Me.Name = "ShipmentWarranty"
+        Me.Text = "Guias de Garantia"
     End Sub
 
 End Class
