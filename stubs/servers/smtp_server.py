@@ -2,8 +2,10 @@
 """Stand-in SMTP server for the mail the WeldeNex program sends (ModelPurchase._sendEmail, which
 talks to smtp.zoho.com).
 
-Speaks plain SMTP (EHLO/HELO, AUTH LOGIN and PLAIN, MAIL, RCPT, DATA, RSET, NOOP, QUIT) on
-127.0.0.1:$STUB_SMTP_PORT (default 8025). Users and passwords come from data/smtp.json: a wrong
+Speaks SMTP (EHLO/HELO, AUTH LOGIN and PLAIN, MAIL, RCPT, DATA, RSET, NOOP, QUIT) on
+127.0.0.1:$STUB_SMTP_PORT (default 8025), and STARTTLS (for the library's clsSendMail, which always
+asks for SSL) when $STUB_SMTP_CERT names a PEM file with a certificate and its key (start.sh makes a
+self-signed one). Users and passwords come from data/smtp.json: a wrong
 password gets 535, mail without signing in 530, and a signed-in user sending as someone else 553
 (as Zoho does). Each accepted message is written to $WELDENEX_MAIL_DIR (default /tmp/weldenex-mail)
 as <time>-<n>.eml, with X-Envelope-From / X-Envelope-To lines before the message as received.
@@ -14,10 +16,12 @@ import json
 import os
 import re
 import socketserver
+import ssl
 import time
 
 HERE = os.path.dirname(os.path.abspath(__file__))
 MAIL_DIR = os.environ.get("WELDENEX_MAIL_DIR", "/tmp/weldenex-mail")
+CERT = os.environ.get("STUB_SMTP_CERT", "")
 _seq = itertools.count(1)
 
 
@@ -55,11 +59,24 @@ class Session(socketserver.StreamRequestHandler):
                 cmd = cmd.upper()
                 if cmd == "EHLO":
                     self.reply("250-127.0.0.1 Hello " + arg)
+                    if CERT and not isinstance(self.connection, ssl.SSLSocket):
+                        self.reply("250-STARTTLS")
                     self.reply("250-AUTH LOGIN PLAIN")
                     self.reply("250-8BITMIME")
                     self.reply("250 SIZE 10485760")
                 elif cmd == "HELO":
                     self.reply("250 127.0.0.1 Hello " + arg)
+                elif cmd == "STARTTLS" and CERT:
+                    self.reply("220 Ready to start TLS")
+                    ctx = ssl.SSLContext(ssl.PROTOCOL_TLS_SERVER)
+                    ctx.load_cert_chain(CERT)
+                    # Mono's SmtpClient offers TLS 1.0 only.
+                    ctx.minimum_version = ssl.TLSVersion.TLSv1
+                    ctx.set_ciphers("DEFAULT:@SECLEVEL=0")
+                    self.connection = ctx.wrap_socket(self.connection, server_side=True)
+                    self.rfile = self.connection.makefile("rb")
+                    self.wfile = self.connection.makefile("wb")
+                    user, sender, rcpts = None, None, []
                 elif cmd == "AUTH":
                     mech, _, initial = arg.partition(" ")
                     mech = mech.upper()

@@ -9,8 +9,15 @@ cd "$(dirname "$0")" || exit 1
 STUB_PORT=${STUB_PORT:-8099}
 STUB_SMTP_PORT=${STUB_SMTP_PORT:-8025}
 STUB_LOG_DIR=${STUB_LOG_DIR:-/tmp/weldenex-stubs}
-export STUB_PORT STUB_SMTP_PORT STUB_LOG_DIR
+STUB_SMTP_CERT=${STUB_SMTP_CERT:-$STUB_LOG_DIR/smtp.pem}
+export STUB_PORT STUB_SMTP_PORT STUB_LOG_DIR STUB_SMTP_CERT
 mkdir -p "$STUB_LOG_DIR"
+# The SMTP stand-in's STARTTLS certificate: self-signed for 127.0.0.1, made once.
+if [ ! -f "$STUB_SMTP_CERT" ]; then
+    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=127.0.0.1" \
+        -keyout "$STUB_SMTP_CERT.key" -out "$STUB_SMTP_CERT.crt" 2>/dev/null &&
+        cat "$STUB_SMTP_CERT.key" "$STUB_SMTP_CERT.crt" >"$STUB_SMTP_CERT"
+fi
 
 if [ "$1" = "--restart" ]; then
     for f in "$STUB_LOG_DIR"/http.pid "$STUB_LOG_DIR"/smtp.pid; do

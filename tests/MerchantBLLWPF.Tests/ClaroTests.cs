@@ -1,3 +1,4 @@
+using System.Linq;
 using System;
 using System.IO;
 using MerchantBLLWPF.Modelos;
@@ -38,6 +39,24 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal("error", (string)claro.GetLabel("CSREF-2", 80, "8502").Datos["estatus"]);
             // No order row at all: the method gives null.
             Assert.Null(claro.GetOrder("CSREF-NONE"));
+        }
+
+        [Fact]
+        public void EachClaroLayoutGivesItsLabelSizeAndPages()
+        {
+            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
+            var claro = new mdlClaro();
+            var disenos = new (string nombre, Func<string, string, string> hacer)[]
+            {
+                ("Claro", claro.ManipulatePdf), ("FedexClaro", claro.ManipulatePdfFedexClaro), ("ShopeeEstafeta", claro.ManipulatePdfShopeeEstafeta),
+                ("ShopeeExpress", claro.ManipulatePdfShopeeExpress), ("Sears", claro.ManipulatePdfSears), ("PaqueteExpress", claro.ManipulatePdfPaqueteExpress),
+            };
+            // 10 x 20 cm pages (283 x 567 points) with every page; PaqueteExpress lies the third page only, across.
+            Assert.Equal(new[]
+            {
+                "Claro 283x567 3", "FedexClaro 283x567 3", "ShopeeEstafeta 283x567 3", "ShopeeExpress 283x567 3", "Sears 283x567 3",
+                "PaqueteExpress 567x283 1",
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8210")).ToList());
         }
     }
 }

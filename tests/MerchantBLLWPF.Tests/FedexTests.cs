@@ -45,6 +45,8 @@ namespace MerchantBLLWPF.Tests
 
             Assert.True(fx.CreaCartaPorte(Origen(), Destino("06000"), Producto(), "8201", "REF-8201", pieza.TrackingIds[0].TrackingNumber));
             Assert.False(fx.CreaCartaPorte(Origen(), Destino("06000"), Producto(), "8201", "REF-8201", "000000000000"));
+            // The return: the customer sends back to the warehouse.
+            Assert.True(fx.CreaCartaPorteReturn(Origen(), Destino("06000"), Producto(), "8201", "REF-8201", pieza.TrackingIds[0].TrackingNumber));
         }
 
         [Fact]

@@ -1,6 +1,8 @@
 using System;
 using System.Data;
 using System.IO;
+using System.Linq;
+using System.Net;
 using ClosedXML.Excel;
 using MerchantBLLWPF.Modelos;
 using MerchantUltimateCOL.Utils;
@@ -49,6 +51,37 @@ namespace MerchantBLLWPF.Tests
             TestDb.Exec("INSERT INTO `user` (user_id, user_email) VALUES (8901, 'u@example.mx')");
             // No label file for the order, and no server: the send fails and gives false.
             Assert.False(new clsSendMail().Sendmail("Hola", "8901", "8901", "T1"));
+        }
+
+        [Fact]
+        public void SendmailMailsTheOrdersLabelOverTls()
+        {
+            TestDb.Config("NOTIFICACIONES-APPS-HOST", "127.0.0.1");
+            TestDb.Config("NOTIFICACIONES-APPS-PUERTO", Environment.GetEnvironmentVariable("STUB_SMTP_PORT") ?? "8025");
+            TestDb.Config("NOTIFICACIONES-MERCHANT-EMAIL", "etiquetas@example.mx");
+            TestDb.Config("NOTIFICACIONES-MERCHANT-PASS", "etiquetas-pass");
+            TestDb.Config("NOTIFICACIONES-MAILS-COLOMBIA", "a@example.mx|b@example.mx");
+            TestDb.Exec("REPLACE INTO `user` (user_id, user_email) VALUES (8901, 'u@example.mx')");
+            File.WriteAllText(Path.Combine(MerchantBLLWPF.Properties.Settings.Default.ExportRoot, "guias", "8902.pdf"), "%PDF-1.4 etiqueta");
+            string buzon = Environment.GetEnvironmentVariable("WELDENEX_MAIL_DIR") ?? "/tmp/weldenex-mail";
+            var antes = Directory.Exists(buzon) ? Directory.GetFiles(buzon) : new string[0];
+            // The caller trusts the stand-in's self-signed certificate.
+            ServicePointManager.ServerCertificateValidationCallback = (s, c, ch, e) => c.Subject == "CN=127.0.0.1";
+            try
+            {
+                Assert.True(new clsSendMail().Sendmail("Guias adjuntas", "8901", "8902", "T1"));
+                string correo = File.ReadAllText(Directory.GetFiles(buzon).Except(antes).Single());
+                Assert.Contains("X-Envelope-To: a@example.mx, b@example.mx", correo);
+                Assert.Contains("Pedido: 8902", correo);
+                Assert.Contains("8902.pdf", correo);
+                // A refused password gives false.
+                TestDb.Config("NOTIFICACIONES-MERCHANT-PASS", "otra");
+                Assert.False(new clsSendMail().Sendmail("Guias adjuntas", "8901", "8902", "T1"));
+            }
+            finally
+            {
+                ServicePointManager.ServerCertificateValidationCallback = null;
+            }
         }
 
         [Fact]

@@ -1,3 +1,4 @@
+using System.Linq;
 using System;
 using MerchantBLLWPF.Modelos;
 using Xunit;
@@ -44,6 +45,26 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal(new[] { "MESA-01", "BANCO-01" }, pedido.SuccessResponse.Body.OrderItems.OrderItem.ConvertAll(i => i.Sku));
             // Ready to ship before packing is refused: no success part.
             Assert.Null(linio.SetStatusToReadyToShip("208800102", "6600102").SuccessResponseReadyToShip);
+        }
+
+        [Fact]
+        public void EachLinioLayoutGivesItsLabelSizeAndPages()
+        {
+            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
+            var linio = new mdlLinio();
+            var disenos = new (string nombre, Func<string, string, string> hacer)[]
+            {
+                ("Linio", linio.ManipulatePdf), ("ServiEntrega", linio.ManipulateServiEntregaPdf), ("Deprisa", linio.ManipulateDeprisaPdf),
+                ("RedPack", linio.ManipulatePdfRedPack), ("ClubPremier", linio.ManipulatePdfClubPremier), ("99minutos", linio.ManipulateLinio99minutos),
+                ("Pickit", linio.ManipulateLinioPickit), ("FlechaAmarilla", linio.ManipulatePdfFlechaAmarilla), ("PdfLinio", linio.ManipulatePdfLinio),
+            };
+            // 10 x 20 cm pages (283 x 567 points) without the closing page; ServiEntrega and Deprisa keep the first page
+            // only, ManipulatePdfLinio every page.
+            Assert.Equal(new[]
+            {
+                "Linio 283x567 2", "ServiEntrega 283x567 1", "Deprisa 283x567 1", "RedPack 283x567 2", "ClubPremier 283x567 2",
+                "99minutos 283x567 2", "Pickit 283x567 2", "FlechaAmarilla 283x567 2", "PdfLinio 283x567 3",
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8310")).ToList());
         }
     }
 }

@@ -63,6 +63,9 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal("41000000001", TestDb.Scalar("SELECT shipping_id_number FROM sale_order_header WHERE sale_order_id = 8106"));
             // An order that is not in the database changes nothing.
             Assert.Equal(0, ml.ActualizaEstatus(ml.GetOrder("2000001234567891"), ml.GetShipmentInfo(41000000002)));
+            // The second order model: the stored tracking number stays, and the sale order type becomes 0.
+            Assert.Equal(1, ml.ActualizaEstatus2(ml.GetOrder2("2000001234567890"), ml.GetShipmentInfo(41000000001)));
+            Assert.Equal(0L, Convert.ToInt64(TestDb.Scalar("SELECT sale_order_type_id FROM sale_order_header WHERE sale_order_id = 8106")));
         }
 
         [Fact]
@@ -99,6 +102,33 @@ namespace MerchantBLLWPF.Tests
             Assert.False(string.IsNullOrEmpty(msg.id));
             Assert.Equal("available", msg.status);
             Assert.Contains("TME1_2000001234567893", (string)TestDb.Scalar("SELECT request_str FROM pcg_request WHERE sale_order_id = '8103' AND source = 'Mensaje ML'"));
+        }
+
+        [Fact]
+        public void TheOtherTrackingVersionsReachTheShipment()
+        {
+            var ml = Conectado();
+            TestDb.Exec("DELETE FROM m_meliorder WHERE meli_oid = '2000001234567894'; DELETE FROM pcg_request WHERE sale_order_id = '8107'");
+            TestDb.Exec("INSERT INTO m_meliorder (meli_oid, buyer_id) VALUES ('2000001234567894', 77005)");
+            // Two PUTs: the tracking number alone, then the shipped status.
+            Assert.Contains("\"status\": \"shipped\"", ml.MeliUpdOrderTrackingNew(8107, "2000001234567894", "41000000005", "555", "FDX"));
+            Assert.Equal("555", ml.GetShipmentInfo(41000000005).TrackingNumber);
+            ml.MeliUpdOrderTracking_1_5(8107, "2000001234567894", "41000000005", "556", "FDX");
+            Assert.Equal("556", ml.GetShipmentInfo(41000000005).TrackingNumber);
+            Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8107' AND source = 'ML_1_5'")));
+            // A seller notification with the carrier's tracking address.
+            Assert.Contains("\"status\": \"received\"", ml.MeliUpdOrderTracking_1_5_New(8107, "2000001234567894", "41000000005", "557", "FEDEX"));
+            Assert.Equal(2L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8107' AND source = 'ML_1_5'")));
+        }
+
+        [Fact]
+        public void MovesAnOrderToAShipmentOfItsOwn()
+        {
+            var ml = Conectado();
+            Assert.Contains("\"orders\": [{\"id\": \"2000001234567895\"}]", ml.MeliSplitOrder(8108, "2000001234567895", "41000000006", "OTHER"));
+            Assert.Equal("cancelled", ml.GetShipmentInfo(41000000006).Status);
+            // The refusal comes back as the answer's body.
+            Assert.Contains("cannot be split", ml.MeliSplitOrder(8108, "2000001234567895", "41000000006", "OTHER"));
         }
 
         [Fact]
@@ -140,6 +170,54 @@ namespace MerchantBLLWPF.Tests
                 Assert.Contains("Cliente Uno", d.GetPage(1).Text);
                 Assert.Contains("Cliente Tres", d.GetPage(2).Text);
             }
+        }
+
+        [Fact]
+        public void EachCarrierLayoutGivesItsLabelSizeAndPages()
+        {
+            // A three-page letter label, as the carriers send them, laid out again and again for the same order.
+            string origen = Convert.ToBase64String(PdfTests.Etiqueta(PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
+            var ml = new mdlMercadoLibre();
+            var disenos = new (string nombre, Func<string, string, string> hacer)[]
+            {
+                ("Carta", ml.ManipulatePdf),
+                ("Coordinadora", ml.ManipulateCoordinadoraPdf),
+                ("CoordinadoraV2", (b, n) => ml.ManipulateCoordinadoraV2Pdf(b, n, 1)),
+                ("CoordinadoraExito", (b, n) => ml.ManipulateCoordinadoraExitoPdf(b, n, 4)),
+                ("Envia", ml.ManipulateEnviaPdf),
+                ("EnviaEstandar", ml.ManipulateEnviaEstandarPdf),
+                ("Falabella", ml.ManipulateFalabellaPdf),
+                ("MensajerosUrbanos", ml.ManipulateMensajerosUrbanosPdf),
+                ("Deprisa", ml.ManipulateDeprisaPdf),
+                ("TCC", ml.ManipulateTCCPdf),
+                ("ServiEntrega", ml.ManipulateServiEntregaPdf),
+                ("ServiEntregaV2", ml.ManipulateServiEntregaV2Pdf),
+                ("Sams", ml.Manipulate_SamsPdf),
+                ("RedPack", ml.ManipulatePdfRedPack),
+                ("PaqueteExpress", ml.ManipulatePdfPaqueteExpress),
+                ("PaqueteExpress2", ml.ManipulatePdfPaqueteExpress2),
+                ("DHL", ml.ManipulatePdfDHL),
+                ("MEL", ml.ManipulatePdfMEL),
+                ("Estafeta", ml.ManipulatePdfEstafeta),
+                ("Estafeta2", ml.ManipulatePdfEstafeta2),
+                ("Estafeta3Renvilor", ml.ManipulatePdfEstafeta3Renvilor),
+                ("IENVIOS", ml.ManipulatePdfIENVIOS),
+                ("99Min", ml.ManipulatePdf99Min),
+                ("99MinShopee", ml.ManipulatePdf99MinShopee),
+            };
+            var hechos = disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8110")).ToList();
+            // Page size in points (10 cm = 283, 15 cm = 425, 20 cm = 567) and the pages kept: the layouts that drop the
+            // marketplace's closing page keep two, ServiEntrega the first only, PaqueteExpress2 the third only, and
+            // CoordinadoraExito one copy per piece.
+            Assert.Equal(new[]
+            {
+                "Carta 693x536 3", "Coordinadora 283x425 3", "CoordinadoraV2 283x425 3", "CoordinadoraExito 283x567 4",
+                "Envia 283x425 3", "EnviaEstandar 283x567 2", "Falabella 283x425 3", "MensajerosUrbanos 283x567 2",
+                "Deprisa 283x425 3", "TCC 283x425 3", "ServiEntrega 283x425 1", "ServiEntregaV2 283x425 1", "Sams 283x567 3",
+                "RedPack 283x567 3", "PaqueteExpress 612x383 3", "PaqueteExpress2 567x283 1", "DHL 283x567 2", "MEL 283x425 2",
+                "Estafeta 283x567 3", "Estafeta2 283x567 3", "Estafeta3Renvilor 283x567 3", "IENVIOS 283x567 3",
+                "99Min 283x567 3", "99MinShopee 283x567 3",
+            }, hechos);
         }
     }
 }

@@ -1,5 +1,7 @@
+using System.Linq;
 using System;
 using System.IO;
+using System.Text;
 using MerchantBLLWPF.Modelos;
 using Xunit;
 
@@ -52,7 +54,59 @@ namespace MerchantBLLWPF.Tests
             Assert.Contains("Paquete 2 de 2", PdfTests.Texto(pdf));
             Assert.True(lp.ConfirmShippingLP("LP1000001", "8303"));
         }
-    
+
+        [Fact]
+        public void ConfirmsABigTicketTrackingAsLiverpoolsOwnCarrier()
+        {
+            var lp = new mdlLiverpool();
+            Assert.True(lp.ConfirmShippingGuiasPropias("LP1000004", null, "BT-0004", "BigTicket", "8307"));
+            // The label the marketplace then gives names Liverpool as the carrier.
+            string texto = PdfTests.Texto(Convert.FromBase64String(lp.GetLabel("LP1000004", "8307", "DHL")));
+            Assert.Contains("Liverpool", texto);
+            Assert.Contains("Guia: BT-0004", texto);
+        }
+
+        [Fact]
+        public void ReadsTheStoredLiverpoolLabel()
+        {
+            TestDb.Exec("DELETE FROM sale_order_tracking_number WHERE sale_order_id = 8308");
+            var lp = new mdlLiverpool();
+            Assert.Null(lp.GetLabelPDFLP("8308"));
+            TestDb.Exec("INSERT INTO sale_order_tracking_number (sale_order_id, tracking_number, tracking_base64, label_type, date_created) VALUES (8308, 'LPG-8308', 'QkFTRTY0', 1, NOW())");
+            Assert.Equal("QkFTRTY0", lp.GetLabelPDFLP("8308"));
+        }
+
+        [Fact]
+        public void DownloadsLiverpoolZplLabels()
+        {
+            var lp = new mdlLiverpool();
+            bool esPdf = true;
+            // Two printer labels: each comes back in base64, each followed by "|".
+            string[] partes = lp.GetLabelZPL("LP1000002", "8305", "Fedex", ref esPdf).Split('|');
+            Assert.False(esPdf);
+            Assert.Equal(3, partes.Length);
+            Assert.Equal("", partes[2]);
+            string zpl = Encoding.UTF8.GetString(Convert.FromBase64String(partes[1]));
+            Assert.StartsWith("^XA", zpl);
+            Assert.Contains("Paquete 2 de 2", zpl);
+            // DHL takes the first label only, returned as is.
+            esPdf = true;
+            Assert.Contains("Paquete 1 de 2", Encoding.UTF8.GetString(Convert.FromBase64String(lp.GetLabelZPL("LP1000002", "8305", "DHL", ref esPdf))));
+            Assert.False(esPdf);
+            // An order without labels answers with an error, not a zip: "0".
+            Assert.Equal("0", lp.GetLabelZPL("LP9999999", "8305", "Fedex", ref esPdf));
+        }
+
+        [Fact]
+        public void CreatesABigTicketLabelThatIsAPdf()
+        {
+            bool esPdf = false;
+            var pdf = Convert.FromBase64String(new mdlLiverpool().CreateLabelZPLBigTicket("LP1000003", "8306", "DHL", ref esPdf));
+            Assert.True(esPdf);
+            Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(TestDb.Guias(), "8306.pdf")));
+            Assert.Contains("Guia: JD0140000003", PdfTests.Texto(pdf));
+        }
+
         [Fact]
         public void RegistersAnOwnLabelWithLiverpoolLogistics()
         {
@@ -73,6 +127,29 @@ namespace MerchantBLLWPF.Tests
             // The same guide twice: the refusal is recorded as a comment only.
             Assert.Equal("ERR", lp.ConfirmacionShippingLavelLP("8304", "794600000042", etiqueta, "LP10000042-A", "83", "1", "8304", "FedEx", "LPN-1", "1").TipoRespuesta);
             Assert.Equal(2L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM sale_order_comments WHERE sale_order_id = 8304")));
+        }
+
+        [Fact]
+        public void EachLiverpoolLayoutGivesItsLabelSizeAndPages()
+        {
+            TestDb.Exec("DELETE FROM sale_order_header WHERE sale_order_id = 8310");
+            TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, customer_id, comments) VALUES (8310, 106, 'Click & Collect in Liverpool Store')");
+            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
+            var lp = new mdlLiverpool();
+            var disenos = new (string nombre, Func<string, string, string> hacer)[]
+            {
+                ("Liverpool", lp.ManipulatePdf), ("DHL", lp.ManipulatePdfDHL), ("Fedex", lp.ManipulatePdfFedex), ("Ienvios", lp.ManipulatePdfIenvios),
+                ("Redpack", lp.ManipulatePdfRedpack), ("99Min", lp.ManipulatePdf99Min), ("FedexCoppel", lp.ManipulatePdfFedexCoppel),
+                ("FedexCoppelNew", lp.ManipulatePdfFedexCoppelNew), ("PaqueteExpress", lp.ManipulatePdfPaqueteExpress),
+            };
+            // 10 x 20 cm pages (283 x 567 points): Liverpool and DHL drop the closing page and add the store pick-up note
+            // the order's comments ask for; the letter FedEx label for Coppel stays letter; PaqueteExpress lies the third
+            // page only, across.
+            Assert.Equal(new[]
+            {
+                "Liverpool 283x567 3", "DHL 283x567 3", "Fedex 283x567 3", "Ienvios 283x567 3", "Redpack 283x567 3",
+                "99Min 283x567 3", "FedexCoppel 612x792 3", "FedexCoppelNew 283x567 3", "PaqueteExpress 567x283 1",
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8310")).ToList());
         }
     }
 }

@@ -28,6 +28,18 @@ namespace MerchantBLLWPF.Tests
             }
         }
 
+        /// <summary>Runs a label layout on a label for an order and tells "name WxH pages" of what it wrote (sizes in
+        /// points), or "name 0" when it failed; what it returns must be the file it wrote.</summary>
+        public static string Hojas(string nombre, Func<string, string, string> hacer, string origen, string pedido)
+        {
+            string r = hacer(origen, pedido);
+            if (r == "0") return nombre + " 0";
+            var pdf = Convert.FromBase64String(r);
+            Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(TestDb.Guias(), pedido + ".pdf")));
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(pdf))
+                return string.Format("{0} {1}x{2} {3}", nombre, Math.Round(d.GetPage(1).Width), Math.Round(d.GetPage(1).Height), d.NumberOfPages);
+        }
+
         public static string Texto(byte[] pdf)
         {
             using (var d = UglyToad.PdfPig.PdfDocument.Open(pdf))
@@ -102,6 +114,65 @@ namespace MerchantBLLWPF.Tests
                 TestDb.Scalar("SELECT MIN(tracking_number) FROM sale_order_tracking_number WHERE sale_order_id = 7010"),
                 TestDb.Scalar("SELECT MAX(tracking_number) FROM sale_order_tracking_number WHERE sale_order_id = 7010") });
             Assert.Equal(2L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM shipping_label_info WHERE sale_order_id = 7010")));
+        }
+
+        [Fact]
+        public void Base64ConvertStampsInMemory()
+        {
+            var label = Etiqueta(new Rectangle(288, 432), "DHL\nGUIA 5566");
+            File.Delete(Path.Combine(TestDb.Guias(), "7021.pdf"));
+            var texto = Texto(Convert.FromBase64String(new clsPDF().Base64Convert(Convert.ToBase64String(label), "7021", "P-21", "SKU-21", 3, "DHL", 1, "REF-21")));
+            foreach (var t in new[] { "GUIA 5566", "SO: 7021", "Reference: REF-21", "SKU: P-21", "SKU-21", "QTY: 3" }) Assert.Contains(t, texto);
+            Assert.False(File.Exists(Path.Combine(TestDb.Guias(), "7021.pdf")));
+        }
+
+        [Fact]
+        public void Base64ConverterZplAddsTheOrderAfterTheSenderLine()
+        {
+            const string zpl = "^XA\n^FO478,262^AdN,0,0^FWN^FH^FDBILL SENDER^FS\n^FO40,40^FDGuia 1^FS\n^XZ\n";
+            string b64 = Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(zpl));
+            var pdf = new clsPDF();
+            // One label comes back as ZPL text; stamping its own output again adds nothing twice.
+            string una = pdf.Base64ConverterZPL(b64, "7022", "P-22", "SKU-22", 2, "FEDEX", 1, "REF-22");
+            Assert.Contains("^FDBILL SENDER^FS\n^FO360,882^AdN,0,0^FWN^FH^FDSO:7022^FS\n^FO360,902^AdN,0,0^FWN^FH^FDREFERENCE:REF-22^FS", una);
+            Assert.Contains("^FDQTY:2^FS", una);
+            string otra = pdf.Base64ConverterZPL(Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(una)), "7022", "P-22", "SKU-22", 2, "FEDEX", 1, "REF-22");
+            Assert.Equal(una, otra);
+            // Several labels, as GetLabelZPL gives them: each is stamped, each followed by "|".
+            var varias = pdf.Base64ConverterZPL(b64 + "|" + b64 + "|", "7022", "P-22", "SKU-22", 2, "FEDEX", 1, "REF-22").Split('|');
+            Assert.Equal(3, varias.Length);
+            Assert.Contains("^FDSO:7022^FS", varias[1]);
+            string archivo = Path.Combine(TestDb.Guias(), "7022.zpl");
+            Assert.True(pdf.CreateFileZPL(varias[0], archivo));
+            Assert.Equal(varias[0] + Environment.NewLine, File.ReadAllText(archivo));
+        }
+
+        [Fact]
+        public void ConvertsALabelIntoImagesOnly()
+        {
+            var label = Convert.ToBase64String(Etiqueta(PageSize.Letter, "GUIA 7023", "GUIA 7024"));
+            var pdf = new clsPDF();
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(pdf.ConviertePDFEditable(label))))
+            {
+                Assert.Equal(2, d.NumberOfPages);
+                Assert.All(d.GetPages(), p => { Assert.Empty(p.GetWords()); Assert.NotEmpty(p.GetImages()); });
+            }
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(pdf.ConviertePDFEditableShopee(label))))
+            {
+                Assert.Equal(2, d.NumberOfPages);
+                Assert.Empty(d.GetPage(1).GetWords());
+            }
+            Assert.Equal("0", pdf.ConviertePDFEditable(Convert.ToBase64String(new byte[] { 1, 2, 3 })));
+        }
+
+        [Fact]
+        public void AgregaImagenPutsTheLogoOnEveryPage()
+        {
+            var label = Etiqueta(new Rectangle(288, 432), "RAPPI\nGUIA 7025", "RAPPI\nGUIA 7026");
+            var salida = Convert.FromBase64String(new clsPDF().AgregaImagen(Convert.ToBase64String(label), "7025", "P", "S", "1", "Rappi", "1"));
+            Assert.Equal(salida, File.ReadAllBytes(Path.Combine(TestDb.Guias(), "7025.pdf")));
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(salida))
+                Assert.All(d.GetPages(), p => { Assert.Contains("RAPPI", p.Text); Assert.NotEmpty(p.GetImages()); });
         }
     }
 }

@@ -81,5 +81,31 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal(1, Convert.ToInt32(TestDb.Scalar("SELECT verified FROM m_invoice_detail")));
             Assert.False(clsRulesBilling.ReglaDetailGeneralInsert("INSERT INTO no_such_table VALUES (1)"));
         }
+
+        [Fact]
+        public void ReglasMermaTakesTheNextChannelSeries()
+        {
+            TestDb.Exec("DELETE FROM m_invoice_header; DELETE FROM invoice_header");
+            NuevaFactura("702-7654321-7654321", "2024-03-05 10:00:00");
+            Assert.True(clsRulesBilling.ReglasMerma("SELECT * FROM m_invoice_header WHERE verified = 0"));
+            Assert.Equal(5, Convert.ToInt32(TestDb.Scalar("SELECT chanel_serie_id FROM invoice_header WHERE concept = '702-7654321-7654321'")));
+        }
+
+        [Fact]
+        public void ReglaDetailGeneralTransCopiesAllRowsOrNone()
+        {
+            TestDb.Exec("DELETE FROM m_invoice_detail; DELETE FROM invoice_detail");
+            TestDb.Exec("INSERT INTO m_invoice_detail (amount, code_supplier_service, date_document, description, invoice_id, numberid, price_unitary, quantity, reference_order_number, sale_order_id, subtotal, total_price_tax_inc, unit, verified) " +
+                        "VALUES (100, '01010101', '2024-02-02', 'Mesa', 56, 'SKU-2', 100, 1, 'REF-10', 901, 100, 116, 'H87', 0), (50, '01010101', NULL, 'Vaso', 57, 'SKU-3', 50, 1, 'REF-10', 901, 50, 58, 'H87', 0)");
+            const string consulta = "SELECT d.*, 0 AS ES_ENVIO FROM m_invoice_detail d WHERE verified = 0 ORDER BY invoice_id";
+            // The second row has no date: the first row's copy is undone too.
+            Assert.False(clsRulesBilling.ReglaDetailGeneral_Trans(consulta));
+            Assert.Equal(0L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM invoice_detail")));
+            Assert.Equal(0L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM m_invoice_detail WHERE verified = 1")));
+            TestDb.Exec("DELETE FROM m_invoice_detail WHERE invoice_id = 57");
+            Assert.True(clsRulesBilling.ReglaDetailGeneral_Trans(consulta));
+            Assert.Equal("Mesa", TestDb.Scalar("SELECT description FROM invoice_detail WHERE invoice_id = 56"));
+            Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM m_invoice_detail WHERE verified = 1")));
+        }
     }
 }

@@ -41,8 +41,8 @@ namespace MerchantBLLWPF.Modelos
 
                 // The stamper overwrites the file just written. This works because the reader was
                 // built from the in-memory bytes, not from that file.
-                PdfStamper stamper = new PdfStamper(reader,
-                    new FileStream(Path.Combine(filePath_nuevo, FileName), FileMode.Create));
+                FileStream salida = new FileStream(Path.Combine(filePath_nuevo, FileName), FileMode.Create);
+                PdfStamper stamper = new PdfStamper(reader, salida);
 
                 // create the fonts
                 BaseFont baseFont = BaseFont.CreateFont(BaseFont.HELVETICA, BaseFont.CP1252, false);
@@ -306,6 +306,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 stamper.Close();
+                salida.Close();
                 reader.Close();
 
                 // The result is read back from the file the stamper wrote. That is why the stamper
@@ -865,12 +866,14 @@ namespace MerchantBLLWPF.Modelos
                 {
                     string path = Path.Combine(filePath_nuevo, sale_order_id + "_" + i + ".pdf");
                     Document document = new Document(reader.GetPageSize(i));
-                    PdfCopy writer = new PdfCopy(document, new FileStream(path, FileMode.Create));
+                    FileStream salida = new FileStream(path, FileMode.Create);
+                    PdfCopy writer = new PdfCopy(document, salida);
                     document.Open();
 
                     PdfImportedPage page = writer.GetImportedPage(reader, i);
                     writer.AddPage(page);
                     document.Close();
+                    salida.Close();
 
                     writer.Close();
 
@@ -1020,8 +1023,8 @@ namespace MerchantBLLWPF.Modelos
                 // reader will be used to read the existing pdf
                 PdfReader reader = new PdfReader(Convert.FromBase64String(string_b64));
 
-                PdfStamper stamper = new PdfStamper(reader,
-                    new FileStream(Path.Combine(filePath_nuevo, FileName), FileMode.Create));
+                FileStream salida = new FileStream(Path.Combine(filePath_nuevo, FileName), FileMode.Create);
+                PdfStamper stamper = new PdfStamper(reader, salida);
 
                 // create the fonts
                 BaseFont baseFont = BaseFont.CreateFont(BaseFont.HELVETICA, BaseFont.CP1252, false);
@@ -1043,6 +1046,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 stamper.Close();
+                salida.Close();
                 reader.Close();
 
                 string base64 = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(filePath_nuevo, FileName)));

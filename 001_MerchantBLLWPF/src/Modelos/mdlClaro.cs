@@ -188,7 +188,8 @@ namespace MerchantBLLWPF.Modelos
                 document.AddSubject("Guia pedido " + sale_order_id);
                 document.AddTitle("Guia pedido " + sale_order_id);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -215,6 +216,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 
 
@@ -246,7 +248,8 @@ namespace MerchantBLLWPF.Modelos
                 document.AddSubject("Guia pedido " + sale_order_id);
                 document.AddTitle("Guia pedido " + sale_order_id);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -272,6 +275,7 @@ namespace MerchantBLLWPF.Modelos
                     document.Add(instance);
                 }
                 document.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(dest));
             }
@@ -302,7 +306,8 @@ namespace MerchantBLLWPF.Modelos
                 document.AddSubject("Guia pedido " + sale_order_id);
                 document.AddTitle("Guia pedido " + sale_order_id);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -322,6 +327,7 @@ namespace MerchantBLLWPF.Modelos
                     document.Add(instance);
                 }
                 document.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(dest));
             }
@@ -351,7 +357,8 @@ namespace MerchantBLLWPF.Modelos
                 document.AddSubject("Guia pedido " + sale_order_id);
                 document.AddTitle("Guia pedido " + sale_order_id);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -371,6 +378,7 @@ namespace MerchantBLLWPF.Modelos
                     document.Add(instance);
                 }
                 document.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(dest));
             }
@@ -403,7 +411,8 @@ namespace MerchantBLLWPF.Modelos
                 document.AddSubject("Guia pedido " + sale_order_id);
                 document.AddTitle("Guia pedido " + sale_order_id);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -422,6 +431,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
 
 
@@ -452,7 +462,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(pageSize.Rotate(), 0, 0, 0, 0);
 
-                PdfWriter writer = PdfWriter.GetInstance(document, new FileStream(dest, FileMode.Create));
+                FileStream salida = new FileStream(dest, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(document, salida);
                 writer.StrictImageSequence = true;
 
                 document.Open();
@@ -476,6 +487,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
 
 

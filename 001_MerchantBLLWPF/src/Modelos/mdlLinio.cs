@@ -325,8 +325,8 @@ namespace MerchantBLLWPF.Modelos
                 // corner.
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -368,6 +368,7 @@ namespace MerchantBLLWPF.Modelos
                 // Close flushes and closes the file stream. The file must not be read back before
                 // this call.
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -403,8 +404,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -442,6 +443,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -478,8 +480,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -553,6 +555,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -589,8 +592,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -626,6 +629,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -662,8 +666,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -697,6 +701,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -733,8 +738,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -768,6 +773,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -804,8 +810,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -839,6 +845,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -875,8 +882,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -912,6 +919,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);
@@ -947,8 +955,8 @@ namespace MerchantBLLWPF.Modelos
 
                 Document document = new Document(sizeDestino, 0f, 0f, 0f, 0f);
 
-                PdfWriter PDFwriter = PdfWriter.GetInstance(document,
-                    new FileStream(dest, System.IO.FileMode.Create));
+                FileStream salida = new FileStream(dest, System.IO.FileMode.Create);
+                PdfWriter PDFwriter = PdfWriter.GetInstance(document, salida);
                 PDFwriter.StrictImageSequence = true;
 
                 document.Open();
@@ -982,6 +990,7 @@ namespace MerchantBLLWPF.Modelos
                 }
 
                 document.Close();
+                salida.Close();
 
                 var PdfBytes = File.ReadAllBytes(dest);
                 return Convert.ToBase64String(PdfBytes);

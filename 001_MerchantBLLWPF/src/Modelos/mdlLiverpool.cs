@@ -445,7 +445,8 @@ namespace MerchantBLLWPF.Modelos
             Document docSalida = new Document(psSalida, 0, 0, 0, 0);
 
             //Escribir documento
-            PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
             wSalida.StrictImageSequence = true;
             //Abrir el Documento
             docSalida.Open();
@@ -522,6 +523,7 @@ namespace MerchantBLLWPF.Modelos
 
             // The file is complete only after Close, so the base64 read must stay after this line.
             docSalida.Close();
+            salida.Close();
 
             //Enviar como base 64
             return Convert.ToBase64String(File.ReadAllBytes(RutaBase));
@@ -900,7 +902,8 @@ namespace MerchantBLLWPF.Modelos
             Document docSalida = new Document(psSalida, 0, 0, 0, 0);
 
             //Escribir documento
-            PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
             wSalida.StrictImageSequence = true;
             //Abrir el Documento
             docSalida.Open();
@@ -992,6 +995,7 @@ namespace MerchantBLLWPF.Modelos
 
 
             docSalida.Close();
+            salida.Close();
 
             //Enviar como base 64
             return Convert.ToBase64String(File.ReadAllBytes(RutaBase));
@@ -1184,7 +1188,8 @@ namespace MerchantBLLWPF.Modelos
             // GetBuffer can include unused capacity past the written PDF. The reader is given the
             // whole array.
             PdfReader reader = new PdfReader(documentStream.GetBuffer());
-            PdfStamper stamper = new PdfStamper(reader, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfStamper stamper = new PdfStamper(reader, salida);
 
             var ArialFont = BaseFont.CreateFont("Helvetica", "Cp1252", false);
 
@@ -1209,6 +1214,7 @@ namespace MerchantBLLWPF.Modelos
             // The stamper must close before the reader and before the file is read back, or the
             // file on disk is incomplete.
             stamper.Close();
+            salida.Close();
             reader.Close();
 
             //Enviar como base 64
@@ -1258,7 +1264,8 @@ namespace MerchantBLLWPF.Modelos
 
 
             PdfReader reader = new PdfReader(documentStream.GetBuffer());
-            PdfStamper stamper = new PdfStamper(reader, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfStamper stamper = new PdfStamper(reader, salida);
 
             var ArialFont = BaseFont.CreateFont("Helvetica", "Cp1252", false);
 
@@ -1278,6 +1285,7 @@ namespace MerchantBLLWPF.Modelos
             }
 
             stamper.Close();
+            salida.Close();
             reader.Close();
 
             //Enviar como base 64
@@ -1327,7 +1335,8 @@ namespace MerchantBLLWPF.Modelos
 
 
             PdfReader reader = new PdfReader(documentStream.GetBuffer());
-            PdfStamper stamper = new PdfStamper(reader, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfStamper stamper = new PdfStamper(reader, salida);
 
             var ArialFont = BaseFont.CreateFont("Helvetica", "Cp1252", false);
 
@@ -1347,6 +1356,7 @@ namespace MerchantBLLWPF.Modelos
             }
 
             stamper.Close();
+            salida.Close();
             reader.Close();
 
             //Enviar como base 64
@@ -1398,7 +1408,8 @@ namespace MerchantBLLWPF.Modelos
 
 
             PdfReader reader = new PdfReader(documentStream.GetBuffer());
-            PdfStamper stamper = new PdfStamper(reader, new FileStream(RutaBase, FileMode.Create));
+            FileStream salida = new FileStream(RutaBase, FileMode.Create);
+            PdfStamper stamper = new PdfStamper(reader, salida);
 
             var ArialFont = BaseFont.CreateFont("Helvetica", "Cp1252", false);
 
@@ -1412,6 +1423,7 @@ namespace MerchantBLLWPF.Modelos
             }
 
             stamper.Close();
+            salida.Close();
             reader.Close();
 
             //Enviar como base 64
@@ -1457,7 +1469,8 @@ namespace MerchantBLLWPF.Modelos
                 Document docSalida = new Document(psSalida, 0, 0, 0, 0);
 
                 //Escribir documento
-                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+                FileStream salida = new FileStream(RutaBase, FileMode.Create);
+                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
                 wSalida.StrictImageSequence = true;
                 //Abrir el Documento
                 docSalida.Open();
@@ -1487,6 +1500,7 @@ namespace MerchantBLLWPF.Modelos
                     docSalida.Add(physicalPart);
                 }
                 docSalida.Close();
+                salida.Close();
             }
             else
             {
@@ -1503,7 +1517,8 @@ namespace MerchantBLLWPF.Modelos
                 Document docSalida = new Document(psSalida, 0, 0, 0, 0);
 
                 //Escribir documento
-                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+                FileStream salida = new FileStream(RutaBase, FileMode.Create);
+                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
                 wSalida.StrictImageSequence = true;
                 //Abrir el Documento
                 docSalida.Open();
@@ -1533,6 +1548,7 @@ namespace MerchantBLLWPF.Modelos
                     docSalida.Add(physicalPart);
                 }
                 docSalida.Close();
+                salida.Close();
             }
 
 
@@ -1792,7 +1808,8 @@ new MySqlParameter("@sale_order_id", sale_order_id)
                 Document docSalida = new Document(psSalida, 0, 0, 0, 0);
 
                 //Escribir documento
-                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+                FileStream salida = new FileStream(RutaBase, FileMode.Create);
+                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
                 wSalida.StrictImageSequence = true;
                 //Abrir el Documento
                 docSalida.Open();
@@ -1812,6 +1829,7 @@ new MySqlParameter("@sale_order_id", sale_order_id)
                     docSalida.Add(physicalPart);
                 }
                 docSalida.Close();
+                salida.Close();
             }
 
 
@@ -1852,7 +1870,8 @@ new MySqlParameter("@sale_order_id", sale_order_id)
                 Document docSalida = new Document(psSalida.Rotate(), 0, 0, 0, 0);
 
                 //Escribir documento
-                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, new FileStream(RutaBase, FileMode.Create));
+                FileStream salida = new FileStream(RutaBase, FileMode.Create);
+                PdfWriter wSalida = PdfWriter.GetInstance(docSalida, salida);
                 wSalida.StrictImageSequence = true;
                 //Abrir el Documento
                 docSalida.Open();
@@ -1876,6 +1895,7 @@ new MySqlParameter("@sale_order_id", sale_order_id)
                     }
                 }
                 docSalida.Close();
+                salida.Close();
 
                 //Enviar como base 64
                 return Convert.ToBase64String(File.ReadAllBytes(RutaBase));

@@ -360,7 +360,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize.Rotate(), 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 // StrictImageSequence keeps each added image in call order instead of letting
                 // iText move it to fit text flow.
                 writer.StrictImageSequence = true;
@@ -380,6 +381,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -411,7 +413,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -440,6 +443,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -472,7 +476,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -491,6 +496,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -523,7 +529,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -547,6 +554,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -579,7 +587,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -604,6 +613,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -635,7 +645,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -653,6 +664,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -685,7 +697,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -702,6 +715,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -734,7 +748,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -751,6 +766,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -783,7 +799,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -806,6 +823,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -838,7 +856,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -862,6 +881,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1051,7 +1071,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -1097,6 +1118,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     }
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1128,7 +1150,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -1172,6 +1195,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     }
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1202,7 +1226,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
                 writer.StrictImageSequence = true;
 
                 Doc.Open();
@@ -1262,6 +1287,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 }
 
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1293,7 +1319,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -1312,6 +1339,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1344,7 +1372,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -1369,6 +1398,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1478,7 +1508,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -1496,6 +1527,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1527,7 +1559,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -1545,6 +1578,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -1576,7 +1610,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -1594,6 +1629,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2195,7 +2231,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2213,6 +2250,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2251,7 +2289,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2269,6 +2308,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2301,7 +2341,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2318,6 +2359,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2348,7 +2390,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2366,6 +2409,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2398,7 +2442,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize.Rotate(), 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2420,6 +2465,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     }
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }
@@ -2451,7 +2497,8 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                 float scaleX = targetWidth / sourceWidth;
 
                 Document Doc = new Document(targetSize, 0, 0, 0, 0);
-                PdfWriter writer = PdfWriter.GetInstance(Doc, new FileStream(Path, FileMode.Create));
+                FileStream salida = new FileStream(Path, FileMode.Create);
+                PdfWriter writer = PdfWriter.GetInstance(Doc, salida);
 
                 writer.StrictImageSequence = true;
 
@@ -2469,6 +2516,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     Doc.Add(instance);
                 }
                 Doc.Close();
+                salida.Close();
 
                 return Convert.ToBase64String(File.ReadAllBytes(Path));
             }

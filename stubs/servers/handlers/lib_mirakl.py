@@ -9,8 +9,9 @@ Data: data/lib_mirakl.json: per marketplace the API key it accepts (the Authoriz
   GET /<mkp>/api/orders/documents/download?order_ids=&document_codes=<label code>
                                                  OR73: a zip holding one label PDF per package of each order (drawn from
                                                  the order's carrier, tracking number and address); the label code is the
-                                                 marketplace's (Guia for Liverpool, SHIPPING_LABEL for Coppel); 404 when
-                                                 no order has a tracking number
+                                                 marketplace's (Guia for Liverpool, SHIPPING_LABEL for Coppel); an order
+                                                 with "label_format": "ZPL" gets ZPL text under the same .pdf names; 404
+                                                 when no order has a tracking number
 Errors follow Mirakl's shape {"status","message"}: 401 for an unknown key, 404 for an unknown order, 400 for a state
 the order is not in. Changes are kept while the server runs.
 """
@@ -68,11 +69,16 @@ def handle(method, path, query, headers, body):
                     addr = o["customer"]["shipping_address"]
                     packages = int(o.get("packages", 1))
                     for n in range(1, packages + 1):
-                        z.writestr("%s/%s-%s-%d.pdf" % (i, i, mkp["label_code"], n), pdf_label([[
-                            "%s  %s" % (o.get("shipping_company") or "", o.get("shipping_type_code") or ""),
-                            "Guia: %s" % o["shipping_tracking"], "Pedido: %s  Paquete %d de %d" % (i, n, packages),
-                            "%s %s" % (addr["firstname"], addr["lastname"]), addr["street_1"],
-                            "CP %s %s" % (addr["zip_code"], addr["city"])]]))
+                        lines = ["%s  %s" % (o.get("shipping_company") or "", o.get("shipping_type_code") or ""),
+                                 "Guia: %s" % o["shipping_tracking"], "Pedido: %s  Paquete %d de %d" % (i, n, packages),
+                                 "%s %s" % (addr["firstname"], addr["lastname"]), addr["street_1"],
+                                 "CP %s %s" % (addr["zip_code"], addr["city"])]
+                        if o.get("label_format") == "ZPL":
+                            label = ("^XA\n" + "".join("^FO40,%d^A0N,30,30^FD%s^FS\n" % (40 + 40 * k, l)
+                                                        for k, l in enumerate(lines)) + "^XZ\n").encode("utf-8")
+                        else:
+                            label = pdf_label([lines])
+                        z.writestr("%s/%s-%s-%d.pdf" % (i, i, mkp["label_code"], n), label)
                         count += 1
             if count == 0:
                 return _err(404, "No document found for orders %s" % ",".join(ids))
