@@ -365,8 +365,8 @@ namespace MerchantBLLWPF.Modelos
                     }
                 }
 
-                // Close flushes and closes the file stream. The file must not be read back before
-                // this call.
+                // Close flushes the document and salida.Close() closes the file. The file must not be
+                // read back before these calls.
                 document.Close();
                 salida.Close();
 
