@@ -44,7 +44,6 @@ namespace MerchantBLLWPF.Tests
         [Fact]
         public void EachClaroLayoutGivesItsLabelSizeAndPages()
         {
-            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
             var claro = new mdlClaro();
             var disenos = new (string nombre, Func<string, string, string> hacer)[]
             {
@@ -56,7 +55,7 @@ namespace MerchantBLLWPF.Tests
             {
                 "Claro 283x567 3", "FedexClaro 283x567 3", "ShopeeEstafeta 283x567 3", "ShopeeExpress 283x567 3", "Sears 283x567 3",
                 "PaqueteExpress 567x283 1",
-            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8210")).ToList());
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, "8210")).ToList());
         }
     }
 }

@@ -50,7 +50,6 @@ namespace MerchantBLLWPF.Tests
         [Fact]
         public void EachLinioLayoutGivesItsLabelSizeAndPages()
         {
-            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
             var linio = new mdlLinio();
             var disenos = new (string nombre, Func<string, string, string> hacer)[]
             {
@@ -64,7 +63,7 @@ namespace MerchantBLLWPF.Tests
             {
                 "Linio 283x567 2", "ServiEntrega 283x567 1", "Deprisa 283x567 1", "RedPack 283x567 2", "ClubPremier 283x567 2",
                 "99minutos 283x567 2", "Pickit 283x567 2", "FlechaAmarilla 283x567 2", "PdfLinio 283x567 3",
-            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8310")).ToList());
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, "8310")).ToList());
         }
     }
 }

@@ -175,8 +175,7 @@ namespace MerchantBLLWPF.Tests
         [Fact]
         public void EachCarrierLayoutGivesItsLabelSizeAndPages()
         {
-            // A three-page letter label, as the carriers send them, laid out again and again for the same order.
-            string origen = Convert.ToBase64String(PdfTests.Etiqueta(PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
+            // Laid out again and again for the same order.
             var ml = new mdlMercadoLibre();
             var disenos = new (string nombre, Func<string, string, string> hacer)[]
             {
@@ -205,7 +204,7 @@ namespace MerchantBLLWPF.Tests
                 ("99Min", ml.ManipulatePdf99Min),
                 ("99MinShopee", ml.ManipulatePdf99MinShopee),
             };
-            var hechos = disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8110")).ToList();
+            var hechos = disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, "8110")).ToList();
             // Page size in points (10 cm = 283, 15 cm = 425, 20 cm = 567) and the pages kept: the layouts that drop the
             // marketplace's closing page keep two, ServiEntrega the first only, PaqueteExpress2 the third only, and
             // CoordinadoraExito one copy per piece.

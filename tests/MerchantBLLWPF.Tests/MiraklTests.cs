@@ -134,7 +134,6 @@ namespace MerchantBLLWPF.Tests
         {
             TestDb.Exec("DELETE FROM sale_order_header WHERE sale_order_id = 8310");
             TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, customer_id, comments) VALUES (8310, 106, 'Click & Collect in Liverpool Store')");
-            string origen = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3"));
             var lp = new mdlLiverpool();
             var disenos = new (string nombre, Func<string, string, string> hacer)[]
             {
@@ -149,7 +148,7 @@ namespace MerchantBLLWPF.Tests
             {
                 "Liverpool 283x567 3", "DHL 283x567 3", "Fedex 283x567 3", "Ienvios 283x567 3", "Redpack 283x567 3",
                 "99Min 283x567 3", "FedexCoppel 612x792 3", "FedexCoppelNew 283x567 3", "PaqueteExpress 567x283 1",
-            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, origen, "8310")).ToList());
+            }, disenos.Select(d => PdfTests.Hojas(d.nombre, d.hacer, "8310")).ToList());
         }
     }
 }

@@ -28,11 +28,12 @@ namespace MerchantBLLWPF.Tests
             }
         }
 
-        /// <summary>Runs a label layout on a label for an order and tells "name WxH pages" of what it wrote (sizes in
-        /// points), or "name 0" when it failed; what it returns must be the file it wrote.</summary>
-        public static string Hojas(string nombre, Func<string, string, string> hacer, string origen, string pedido)
+        /// <summary>Runs a label layout on a three-page letter label (as the carriers send them) for an order and tells
+        /// "name WxH pages" of what it wrote (sizes in points), or "name 0" when it failed; what it returns must be the
+        /// file it wrote.</summary>
+        public static string Hojas(string nombre, Func<string, string, string> hacer, string pedido)
         {
-            string r = hacer(origen, pedido);
+            string r = hacer(Convert.ToBase64String(Etiqueta(PageSize.Letter, "Guia pagina 1", "Guia pagina 2", "Guia pagina 3")), pedido);
             if (r == "0") return nombre + " 0";
             var pdf = Convert.FromBase64String(r);
             Assert.Equal(pdf, File.ReadAllBytes(Path.Combine(TestDb.Guias(), pedido + ".pdf")));
