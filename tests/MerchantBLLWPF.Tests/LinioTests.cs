@@ -45,6 +45,8 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal(new[] { "MESA-01", "BANCO-01" }, pedido.SuccessResponse.Body.OrderItems.OrderItem.ConvertAll(i => i.Sku));
             // Ready to ship before packing is refused: no success part.
             Assert.Null(linio.SetStatusToReadyToShip("208800102", "6600102").SuccessResponseReadyToShip);
+            linio.SetStatusToPackedByMarketplace("208800102", "6600102");
+            Assert.Equal("208800102", linio.SetStatusToReadyToShip("208800102", "6600102").SuccessResponseReadyToShip.BodyReadyToShip.OrderItemsReadyToShip.OrderItemReadyToShip.PurchaseOrderNumberReadyToShip);
         }
 
         [Fact]

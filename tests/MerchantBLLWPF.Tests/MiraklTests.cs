@@ -14,6 +14,7 @@ namespace MerchantBLLWPF.Tests
         public void ReadsTheCoppelTrackingAndDownloadsItsLabel()
         {
             TestDb.Exec("DELETE FROM shipping_label_info WHERE sale_order_id = 8301");
+            TestDb.Exec("DELETE FROM pcg_request WHERE sale_order_id = '8301'");
             var lp = new mdlLiverpool();
             // A 14-character reference loses its last two characters, as the marketplace ids do.
             string referencia = "CP20000001-A01", carrier = "", pedido = "8301";
@@ -21,6 +22,8 @@ namespace MerchantBLLWPF.Tests
             Assert.Equal("CP20000001-A", referencia);
             Assert.Equal("FEDEX", carrier);
             Assert.Equal("EXP", TestDb.Scalar("SELECT service_type FROM shipping_label_info WHERE sale_order_id = 8301 AND tracking_number = '794611112222'"));
+            // The call and its answer are logged as text.
+            Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8301' AND request_str LIKE '%order_ids=CP20000001-A' AND response_str LIKE '%794611112222%'")));
 
             string b64 = lp.GetLabelCoppel("CP20000001-A", "8301");
             Assert.Equal(Convert.FromBase64String(b64), File.ReadAllBytes(Path.Combine(TestDb.Guias(), "8301.pdf")));

@@ -7,13 +7,14 @@ namespace MerchantBLLWPF.Tests
     public class RulesBillingTests
     {
         [Theory]
-        [InlineData("X702-1234567-1", "AMZ")]
+        [InlineData("702-1234567-1", "AMZ")]
         [InlineData("AJM-0001", "JM")]
         [InlineData("ZZ-69-2738-01", "CS")]
         [InlineData("PED-A-1-0001", "LV")]
         [InlineData("VTA EKT 00123", "EKT")]
         [InlineData("1234_1234567_9", "RSVM")]
-        [InlineData("1234567890_1234567", "ML")]
+        [InlineData("2147483648_1234567", "ML")]
+        [InlineData("123456789012_1234567", "WM")]
         [InlineData("ABCDEFGHI_1234567", "MZ")]
         [InlineData("12345678_A", "CP")]
         [InlineData("sin regla_x", "N.I.")]
@@ -28,8 +29,6 @@ namespace MerchantBLLWPF.Tests
         {
             Assert.Throws<ArgumentOutOfRangeException>(() => clsRulesBilling.ClienteFinal("AB"));
             Assert.Throws<IndexOutOfRangeException>(() => clsRulesBilling.Merma("ABCDEFGHI"));
-            // 2147483648 does not fit an Int32, so the ML rule does not match.
-            Assert.Equal("N.I.", clsRulesBilling.ClienteFinal("2147483648_1234567"));
         }
 
         private static long NuevaFactura(string concepto, string fecha)

@@ -17,15 +17,12 @@ namespace MerchantBLLWPF.Modelos
         {
             string Cliente = "N.I.";
 
-            // Substring(1, ...) below reads from the second character and throws
-            // ArgumentOutOfRangeException when the concept is shorter than 5 characters (4 for the
-            // "JM-" check), so short or empty concepts never reach the return.
+            // Substring below throws ArgumentOutOfRangeException when the concept is shorter than 4
+            // characters, so short or empty concepts never reach the return.
             if (Conepto.Contains("-69-2738")) Cliente = "CS";
             if (Conepto.Contains("-A-1") || Conepto.Contains("-A-2")) Cliente = "LV";
             if (Conepto.Contains("EKT")) Cliente = "EKT";
-            // Position 1, not 0: "X702-..." matches here, while the platform rules below test from
-            // position 0.
-            if (Conepto.Substring(1, 4) == "702-" || Conepto.Substring(1, 4) == "701-") Cliente = "AMZ";
+            if (Conepto.Substring(0, 4) == "702-" || Conepto.Substring(0, 4) == "701-") Cliente = "AMZ";
             if (Conepto.Substring(1, 3) == "JM-") Cliente = "JM";
 
             string[] ConceptoArray = Conepto.Split('_');
@@ -34,17 +31,14 @@ namespace MerchantBLLWPF.Modelos
             // throw IndexOutOfRangeException when the concept has no "_" at all.
             if (ConceptoArray.Length >= 3)
             {
-                // Int32.TryParse caps the number at 2147483647, so 10- and 12-digit prefixes above
-                // that fail to parse and never match ML or WM; for example "1234567890" parses but
-                // "2147483648" does not.
                 if (ConceptoArray[0].Length == 4 && Int32.TryParse(ConceptoArray[0], out isInt))
                     if ((ConceptoArray[1].Length == 7 || ConceptoArray[1].Length == 8) && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "RSVM";
             }
 
-            if (ConceptoArray[0].Length == 10 && Int32.TryParse(ConceptoArray[0], out isInt))
+            if (ConceptoArray[0].Length == 10 && Int64.TryParse(ConceptoArray[0], out _))
                 if (ConceptoArray[1].Length == 7 && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "ML";
 
-            if (ConceptoArray[0].Length == 12 && Int32.TryParse(ConceptoArray[0], out isInt))
+            if (ConceptoArray[0].Length == 12 && Int64.TryParse(ConceptoArray[0], out _))
                 if (ConceptoArray[1].Length == 7 && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "WM";
 
             if (ConceptoArray[0].Length == 9 && Regex.IsMatch(ConceptoArray[0], @"^[a-zA-Z]+$"))
@@ -68,7 +62,7 @@ namespace MerchantBLLWPF.Modelos
             if (Conepto.Contains("-69-2738")) Cliente = "CS";
             if (Conepto.Contains("-A-1") || Conepto.Contains("-A-2")) Cliente = "LV";
             if (Conepto.Contains("EKT")) Cliente = "EKT";
-            if (Conepto.Substring(1, 4) == "702-" || Conepto.Substring(1, 4) == "701-") Cliente = "AMZ";
+            if (Conepto.Substring(0, 4) == "702-" || Conepto.Substring(0, 4) == "701-") Cliente = "AMZ";
             if (Conepto.Substring(1, 3) == "JM-") Cliente = "JM";
 
             string[] ConceptoArray = Conepto.Split('_');
@@ -79,10 +73,10 @@ namespace MerchantBLLWPF.Modelos
                     if ((ConceptoArray[1].Length == 7 || ConceptoArray[1].Length == 8) && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "RSVM";
             }
 
-            if (ConceptoArray[0].Length == 10 && Int32.TryParse(ConceptoArray[0], out isInt))
+            if (ConceptoArray[0].Length == 10 && Int64.TryParse(ConceptoArray[0], out _))
                 if (ConceptoArray[1].Length == 7 && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "ML";
 
-            if (ConceptoArray[0].Length == 12 && Int32.TryParse(ConceptoArray[0], out isInt))
+            if (ConceptoArray[0].Length == 12 && Int64.TryParse(ConceptoArray[0], out _))
                 if (ConceptoArray[1].Length == 7 && Int32.TryParse(ConceptoArray[1], out isInt)) Cliente = "WM";
 
             if (ConceptoArray[0].Length == 9 && Regex.IsMatch(ConceptoArray[0], @"^[a-zA-Z]+$"))

@@ -437,7 +437,7 @@ namespace MerchantBLLWPF.Modelos
     public class BodyReadyToShipArray
     {
         [JsonProperty("OrderItems")]
-        public OrderItemsArray OrderItemsReadyToShip { get; set; }
+        public OrderItemsReadyToShipArray OrderItemsReadyToShip { get; set; }
     }
 
     public class OrderItemsReadyToShipArray

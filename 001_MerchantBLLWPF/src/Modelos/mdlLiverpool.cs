@@ -1105,8 +1105,8 @@ namespace MerchantBLLWPF.Modelos
 
                     conexion.EjecutaConsulta("INSERT INTO pcg_request (request_str, response_str, purchase_order_id, sale_order_id, date_created, source) VALUES (@request_str, @response_str, @purchase_order_id, @sale_order_id, @date_created, @source)",
                        new MySqlParameter[] {
-                       new MySqlParameter("@request_str", client.BaseUrl),
-                       new MySqlParameter("@response_str", items),
+                       new MySqlParameter("@request_str", client.BaseUrl.ToString()),
+                       new MySqlParameter("@response_str", JsonConvert.SerializeObject(items)),
                        new MySqlParameter("@purchase_order_id", reference_order_number),
                        new MySqlParameter("@sale_order_id", sale_order_id),
                        new MySqlParameter("@date_created", DateTime.Now),
