@@ -69,7 +69,7 @@ SELECT d.sale_order_detail_id, d.sale_order_id, h.reference_order_number, h.lini
        d.unit_cost_tax_exc, (d.quantity * d.unit_price_tax_inc) AS total_price_tax_inc,
        d.flag, d.combination, d.c1, d.c2, d.c3, d.c4, d.dof, d.tasa_interco,
        (SELECT COUNT(*) FROM sale_order_detail AS x WHERE x.sale_order_id = d.sale_order_id) AS count_items,
-       h.carrier_id, cr.carrier_name, h.shipment_provider, h.tracking_number, h.shipping_cost, h.shipping_cost AS shipping_amount,
+       h.carrier_id, COALESCE(NULLIF(h.shipment_provider, ''), cr.carrier_name) AS carrier_name, h.shipment_provider, h.tracking_number, h.shipping_cost, h.shipping_cost AS shipping_amount,
        h.shipping_status, h.shipping_status AS ml_shipping_status, h.shipping_substatus,
        h.shipping_recipient, h.shipping_id_number, h.shipping_address1, h.shipping_address2, h.shipping_city, h.shipping_zipcode,
        h.shipping_phone, h.shipping_state, h.shippinig_statecode, h.shipping_neighborhood, h.shipping_municipality, h.comments,

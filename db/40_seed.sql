@@ -61,8 +61,8 @@ INSERT INTO sale_order_type (sale_order_type_id, order_sale_name) VALUES
 INSERT INTO sale_order_payment_list (payment_id, payment_name) VALUES
  (1,'Mercado Pago'),(2,'Transferencia'),(3,'Tarjeta'),(4,'Efectivo'),(5,'Marketplace');
 INSERT INTO sale_cancel_reason (cancel_reason) VALUES ('Sin stock'),('Cancelado por cliente'),('Direccion incorrecta'),('Fraude');
-INSERT INTO sale_mediation_status (mediaton_status) VALUES ('Abierta'),('En revision'),('Cerrada a favor'),('Cerrada en contra');
-INSERT INTO sale_mkp_status (status_name) VALUES ('paid'),('shipped'),('delivered'),('cancelled'),('RECEIVED');
+INSERT INTO sale_mediation_status (mediaton_status) VALUES ('claim_opened'),('claim_closed'),('dispute_opened'),('dispute_closed'),('return_opened'),('return_closed');
+INSERT INTO sale_mkp_status (status_name) VALUES ('paid'),('ready_to_ship'),('pending'),('to_be_agreed'),('shipped'),('delivered'),('cancelled'),('RECEIVED');
 INSERT INTO comment_type (comment_type_id, comment_type) VALUES (1,'General'),(2,'Atencion a clientes'),(3,'Almacen'),(4,'Facturacion');
 INSERT INTO warranty_type (warranty_type_id, warranty_name) VALUES (1,'Cambio'),(2,'Reparacion'),(3,'Reembolso');
 
@@ -134,7 +134,7 @@ INSERT INTO return_merchandise_state (id, merchandise_state_name) VALUES
  (1,'Nuevo'),(2,'Abierto'),(3,'Danado'),(4,'Incompleto'),(5,'Reparable'),(6,'Para destruccion'),(7,'Posventa');
 
 INSERT INTO product_mkp_status (mkp, status_name) VALUES
- ('MLM','active'),('MLM','paused'),('MLM','closed'),('LINIO','active'),('LINIO','inactive');
+ ('ML','active'),('ML','paused'),('ML','closed'),('LINIO','active'),('LINIO','inactive');
 
 INSERT INTO m_statecode (state_2, state_name) VALUES
  ('AG','Aguascalientes'),('BC','Baja California'),('BS','Baja California Sur'),('CM','Campeche'),('CS','Chiapas'),('CH','Chihuahua'),

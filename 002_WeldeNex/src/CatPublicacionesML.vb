@@ -399,7 +399,7 @@ Partial Public Class CatPublicacionesML
         ElseIf e.ColumnIndex = 7 Then
             _url = DataGridView1.CurrentRow.Cells("permalink").Value
             ' Opens the permalink with the system's default handler for that URL.
-            Process.Start(_url)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", _url) Else Process.Start(_url)
         End If
 
 

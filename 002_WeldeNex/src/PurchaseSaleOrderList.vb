@@ -37,7 +37,7 @@ Public Class PurchaseSaleOrderList
             .SelectedIndex = 0
         End With
         'Tipo de Orden
-        _MysqlCommand.CommandText = "SELECT 1 AS 'sale_order_type_id', '--Todos--' AS 'order_sale_name' UNION SELECT sale_order_type_id,order_sale_name FROM sale_order_type ORDER BY 2;"
+        _MysqlCommand.CommandText = "SELECT 0 AS 'sale_order_type_id', '--Todos--' AS 'order_sale_name' UNION SELECT sale_order_type_id,order_sale_name FROM sale_order_type ORDER BY 2;"
         Dim ds_tipo_orden As DataSet = ModelMain._GetDataSet(_MysqlCommand, "ds_sale_order_type_list")
         With Me.OrderTypeCB
             .DataSource = ds_tipo_orden.Tables(0)

@@ -217,7 +217,7 @@ Public Class SaleOrderExtraction
     End Sub
     Private Sub TxtSearchSKU_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtSearchSKU.KeyDown
         If e.KeyCode = Keys.Return Then
-            Dim skuSearch As Integer = ModelMain._ScrapBetween(TxtSearchSellerSku.Text, "*", " -")
+            Dim skuSearch As Integer = ModelMain._ScrapBetween(TxtSearchSKU.Text, "", " *")
 
             For i As Integer = 0 To ds_product_location_selected.Tables(0).Rows.Count - 1
                 If skuSearch = ds_product_location_selected.Tables(0).Rows(i)("product_id").ToString() Then

@@ -256,9 +256,9 @@ Public Class SaleOrderFormFrm
                 Exit Sub
             End If
 
-            ' Validation runs before this skip, so a line with detail id 0 is never updated but
-            ' can still block the save.
+            ' A line added through the SKU boxes has no detail id yet: it is added to the order.
             If sale_order_detail_id = 0 Then
+                _addSaleOrderDetail(OrderSaleid, product_id, quantity, "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", statusid, unit_price_tax_inc, unit_price_wo_tax, "", "")
                 Continue For
             End If
             _updSaleOrderDetail(sale_order_detail_id, quantity, unit_price_tax_inc, unit_price_wo_tax, product_unit_cost_tax_inc, product_unit_cost_wo_tax, product_unit_utility_tax_inc)

@@ -2,7 +2,7 @@ Imports MySql.Data.MySqlClient
 Public Class SaleOrderListfrm
 
     ''' <summary>
-    ''' Fills the four filter lists. Each starts with a sentinel row, 0 or 1, added by UNION.
+    ''' Fills the four filter lists. Each starts with a sentinel row, 0, added by UNION.
     ''' </summary>
     Private Sub SaleOrderListfrm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim cmd As New MySqlCommand
@@ -52,7 +52,7 @@ Public Class SaleOrderListfrm
 
         'Building orderTypeCB
         Dim ds_order_sale_type As DataSet
-        cmd_cib.CommandText = "SELECT 1 AS 'sale_order_type_id', '--Todos--' AS 'order_sale_name' UNION SELECT sale_order_type_id,order_sale_name FROM sale_order_type ORDER BY 2;"
+        cmd_cib.CommandText = "SELECT 0 AS 'sale_order_type_id', '--Todos--' AS 'order_sale_name' UNION SELECT sale_order_type_id,order_sale_name FROM sale_order_type ORDER BY 2;"
         ds_order_sale_type = ModelMain._GetDataSet(cmd_cib, "ds_sale_order_type_list")
         With OrderTypeCB
             .DataSource = ds_order_sale_type.Tables(0)
@@ -108,8 +108,6 @@ Public Class SaleOrderListfrm
         If status_id <> 0 Then
             cmd.CommandText = cmd.CommandText & " AND (sale_order_status_id = " & status_id & ")"
         End If
-        ' With the type list built as above, type_st_id is only 0 if sale_order_type holds a 0 id,
-        ' so this condition normally applies.
         If type_st_id <> 0 Then
             cmd.CommandText = cmd.CommandText & " AND (sale_order_type_id = " & type_st_id & ")"
         End If

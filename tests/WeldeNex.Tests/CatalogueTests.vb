@@ -137,9 +137,14 @@ Public Class CatalogueTests
         Dim main = Start()
         Dim f = DirectCast(OpenMenu(main.CatPublicacionesMLMenuItem), CatPublicacionesML)
         f.SearchTxt.Text = sku
+        f.ChannelStatusLB.ClearSelected() : f.ChannelStatusLB.SelectedValue = "active"
+        Assert.Equal("active", CStr(f.ChannelStatusLB.SelectedValue))
         f.Button3.PerformClick()
         Assert.Equal(1, f.DataGridView1.Rows.Count)
         Assert.Equal("3", CStr(f.DataGridView1.Rows(0).Cells("qty_available").Value))
+        ' The link column hands the listing's address to the desktop's opener.
+        ReturnsTests.Opened()
+        DoubleClickCell(f, f.DataGridView1, "DataGridView1_CellDoubleClick_1", 0, 7)
         Dim cardName As String = Nothing
         Ui.Dialogs.Enqueue(Sub(d)
                                Dim card = DirectCast(d, ProductFormfrm)

@@ -406,7 +406,8 @@ Public Class PurchasingTests
     Public Sub PurchaseSaleOrderList_DropshippingUsesThePickedWarehouse()
         ' Every order of the program has a customer; orders other tests left without one would head the customer list.
         Db.Exec("UPDATE sale_order_header SET customer_id = 27 WHERE customer_id IS NULL")
-        Dim so = CInt(Db.Exec("INSERT INTO sale_order_header (reference_order_number, date_add, sale_order_type_id, sale_order_status_id, warehouse_id, customer_id) VALUES (@p0, NOW(), 1, 1, 28, 27)", "REF-" & tag))
+        ' An Extraccion order: the search keeps Tipo at "--Todos--".
+        Dim so = CInt(Db.Exec("INSERT INTO sale_order_header (reference_order_number, date_add, sale_order_type_id, sale_order_status_id, warehouse_id, customer_id) VALUES (@p0, NOW(), 4, 1, 28, 27)", "REF-" & tag))
         Db.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity, sale_order_status_id, unit_price_tax_inc) VALUES (@p0, @p1, 1, 1, 100)", so, productId)
         Dim psl = DirectCast(OpenMenu(main.PurchaseSaleOrderListMenuItem), PurchaseSaleOrderList)
         psl.SearchTxt.Text = "SKU-" & tag

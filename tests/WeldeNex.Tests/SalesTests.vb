@@ -205,6 +205,15 @@ Public Class SalesTests
         Dim h = Db.Table("SELECT shipping_status, shipment_provider FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
         Assert.Equal(CStr(h(0)) & "/DHL", shown)
         Assert.Equal("DHL", CStr(h(1)))
+        ' Reopened from the customer-service log, filtered by the channel status and the mediation the order has.
+        Dim log = DirectCast(OpenMenu(main.BitacoraVentasCSMenuItem), BitacoraVentasCS)
+        log.SearchTxt.Text = "REF" & tag
+        log.ChannelStatusLB.ClearSelected() : log.ChannelStatusLB.SelectedValue = "ready_to_ship"
+        log.MediationStatusLB.ClearSelected() : log.MediationStatusLB.SelectedValue = "claim_opened"
+        Assert.Equal({"ready_to_ship", "claim_opened"}, {CStr(log.ChannelStatusLB.SelectedValue), CStr(log.MediationStatusLB.SelectedValue)})
+        log.Button3.PerformClick()
+        OpenDetail(log, log.DataGridView1, so, Sub(d) shown = d.CarrierTxt.Text)
+        Assert.Equal("DHL", shown)
         Assert.Equal("Afecta", CStr(Db.Scalar("SELECT status_cs FROM sale_order_mediation_customer_service WHERE sale_order_id = @p0", so)))
     End Sub
 
@@ -330,7 +339,8 @@ Public Class SalesTests
 
     <Fact>
     Public Sub SaleOrderList_CancelSetsTheTickedLinesCancelled()
-        Dim so = AddOrder("REF" & tag)
+        ' A Venta directa order: the search keeps Tipo at "--Todos--".
+        Dim so = AddOrder("REF" & tag, type:=2)
         Dim list = SearchOutbound("REF" & tag)
         RowOf(list.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
         list.ActionMerchantCB.SelectedItem = "Cancelar"
@@ -351,14 +361,22 @@ Public Class SalesTests
                                lines = form.DataGridView1.Rows.Count
                                form.DataGridView1.Rows(0).Cells("quantity").Value = "3"
                                form.DataGridView1.Rows(0).Cells("suggested_price").Value = "348"
+                               ' A new line through the SKU box (suggestion "product_id *seller_sku -> name").
+                               form.TxtSearchSKU.Text = productId & " *SKU-" & tag & " -> Silla"
+                               Invoke(form, "TxtSearchSKU_KeyDown", form.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
+                               form.DataGridView1.Rows(1).Cells("suggested_price").Value = "116"
                                form.TxtReferenceOrderNumber.Text = "REF" & tag
                                form.Button1.PerformClick()
                            End Sub)
         Invoke(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
         Assert.Equal(1, lines)
         Assert.Equal({"Orden de Venta creada: " & so}, Ui.Messages)
-        Dim d = Db.Table("SELECT quantity, unit_price_tax_inc, unit_price_tax_exc, unit_cost_tax_inc FROM sale_order_detail WHERE sale_order_id = @p0", so).Rows(0)
+        Dim t = Db.Table("SELECT quantity, unit_price_tax_inc, unit_price_tax_exc, unit_cost_tax_inc, product_id FROM sale_order_detail WHERE sale_order_id = @p0 ORDER BY sale_order_detail_id", so)
+        Dim d = t.Rows(0)
         Assert.Equal({3D, 348D, 300D, 116D}, {CDec(d(0)), CDec(d(1)), Math.Round(CDec(d(2)), 2), CDec(d(3))})
+        Assert.Equal(2, t.Rows.Count)
+        Dim n = t.Rows(1)
+        Assert.Equal({CDec(productId), 1D, 116D, 100D}, {CDec(n(4)), CDec(n(0)), CDec(n(1)), Math.Round(CDec(n(2)), 2)})
     End Sub
 
     ' ---------- Extractions, pending orders, shipping quote ----------
@@ -375,6 +393,22 @@ Public Class SalesTests
         Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
         Dim h = Db.Table("SELECT h.sale_order_type_id, h.num_contenedor, h.pedimento_original, h.warehouse_id, d.quantity, d.c2, d.zoho_quote_id, d.tasa_interco FROM sale_order_header AS h JOIN sale_order_detail AS d ON d.sale_order_id = h.sale_order_id WHERE d.product_id = @p0", productId).Rows(0)
         Assert.Equal({"4", "CONT" & tag, "PED" & tag, "398", "4", "110.0000", "QZ1", "0.0500"}, h.ItemArray.Select(Function(v) CStr(v)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SaleOrderExtraction_SkuBoxAddsTheLineOfItsProduct()
+        Dim loc = CInt(Db.Exec("INSERT INTO location (location_name, warehouse_id, location_type_id, active) VALUES (@p0, 11, 1, 1)", "CONT" & tag))
+        Db.Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 5)", productId, loc)
+        Dim po = Db.Exec("INSERT INTO purchase_order_header (reference, date_created) VALUES (@p0, NOW())", "CONT" & tag)
+        Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, product_id, quantity, num_ralvenor) VALUES (@p0, @p1, 5, 'R1')", po, productId)
+        Dim ex = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
+        ex.NoContenedorSearchTxt.Text = "CONT" & tag & " -> 5"
+        Invoke(ex, "NoContenedorSearchTxt_KeyDown", ex.NoContenedorSearchTxt, New KeyEventArgs(Keys.Enter))
+        ' Only the SKU box is filled, with its suggestion "product_id *seller_sku -> reference".
+        ex.TxtSearchSKU.Text = productId & " *SKU-" & tag & " -> "
+        Invoke(ex, "TxtSearchSKU_KeyDown", ex.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
+        Dim row = ex.DataGridView1.Rows(0)
+        Assert.Equal({CStr(productId), "5"}, {CStr(row.Cells("product_id").Value), CStr(row.Cells("quantity_in_stock").Value)})
     End Sub
 
     <Fact>
