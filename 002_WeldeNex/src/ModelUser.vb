@@ -57,13 +57,13 @@ Module ModelUser
             command.CommandText = "SELECT * FROM user WHERE email = @email AND pass = MD5(@password) AND alpha = 1"
             command.Parameters.AddWithValue("@email", email)
             command.Parameters.AddWithValue("@password", password)
-            ds_userinfo = _GetDataSet(command, "userinfo")
-            Dim rowCount = ds_userinfo.Tables(0).Rows.Count
+            Dim ds_alphainfo As DataSet = _GetDataSet(command, "userinfo")
+            Dim rowCount = ds_alphainfo.Tables(0).Rows.Count
             If rowCount <= 0 Then
                 MsgBox("Lo siento muchacho, necesitas ser un alfa", vbInformation, "Aviso")
                 MDIParent1.AlphaLevelLBL.Text = "0"
             Else
-                MDIParent1.AlphaLevelLBL.Text = ds_userinfo.Tables(0).Rows(0).Item("user_id")
+                MDIParent1.AlphaLevelLBL.Text = ds_alphainfo.Tables(0).Rows(0).Item("user_id")
             End If
 
 

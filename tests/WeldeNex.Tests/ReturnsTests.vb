@@ -119,12 +119,20 @@ Public Class ReturnsTests
                                                   DirectCast(d, LoginAlphaLevel).PasswordTxt.Text = If(email = "jefe@test.local", "jefe", "dev")
                                                   DirectCast(d, LoginAlphaLevel).Button1.PerformClick()
                                               End Sub
+        ' After either login the user keeps their own data and rights: "Nuevo" loads to the end with Save enabled.
+        Dim nuevo = Function()
+                        list.Button1.PerformClick()
+                        Pump()
+                        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+                        Return f.LblLoadComplete.Text = "1" AndAlso f.Button1.Enabled
+                    End Function
         Ui.Dialogs.Enqueue(login("dev@test.local"))
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Contains("Lo siento muchacho, necesitas ser un alfa", Ui.Messages)
         Pump()
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE id_return = @p0", id))
+        Assert.True(nuevo())
         For Each row As DataGridViewRow In list.DataGridView1.Rows
             row.Cells("chk").Value = True
         Next
@@ -132,6 +140,7 @@ Public Class ReturnsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE id_return = @p0", id))
+        Assert.True(nuevo())
     End Sub
 
     <Fact>
