@@ -8,8 +8,8 @@ Module ModelReturns
     Public Function _addReturn(ByVal product_id, ByVal seller_sku, ByVal reference_order_number, ByVal channel_id, ByVal tracking_number, ByVal carrier_id,
                                ByVal return_status_id, ByVal reason_id, ByVal merchandise_state_id, ByVal quantity, ByVal comments) As Integer
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
-        cmd.CommandText = "INSERT INTO `return` (product_id, seller_sku, reference_order_number, channel_id, tracking_number, carrier_id, current_status, reason_id, merchandise_state_id, quantity, comments, location_id, user_id, date_created)
-                           VALUES (@product_id, @seller_sku, @reference_order_number, @channel_id, @tracking_number, @carrier_id, @current_status, @reason_id, @merchandise_state_id, @quantity, @comments, 0, @user_id, NOW());
+        cmd.CommandText = "INSERT INTO `return` (product_id, seller_sku, reference_order_number, sale_order_id, channel_id, tracking_number, carrier_id, current_status, reason_id, merchandise_state_id, quantity, comments, location_id, user_id, date_created)
+                           VALUES (@product_id, @seller_sku, @reference_order_number, (SELECT MAX(sale_order_id) FROM sale_order_header WHERE reference_order_number = @reference_order_number), @channel_id, @tracking_number, @carrier_id, @current_status, @reason_id, @merchandise_state_id, @quantity, @comments, 0, @user_id, NOW());
                            SELECT LAST_INSERT_ID();"
         cmd.Parameters.AddWithValue("@product_id", product_id)
         cmd.Parameters.AddWithValue("@seller_sku", seller_sku)

@@ -65,6 +65,7 @@ Public Class ReturnsTests
     <Fact>
     Public Sub NewReturnFromTheListIsSaved()
         Dim product = NewProduct("DEV-NEW")
+        Dim sale = NewSale(product, "ORD-7001", "TRK-7001")
         Dim main = Start()
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.Button1.PerformClick()
@@ -83,6 +84,12 @@ Public Class ReturnsTests
         Assert.Equal({"Se guardo correctamente informacion: " & r("id_return")}, Ui.Messages)
         Assert.Equal({product, 1, 5, 1, 2, 1, 1}, {r("product_id"), r("channel_id"), r("carrier_id"), r("current_status"), r("reason_id"), r("merchandise_state_id"), r("quantity")})
         Assert.Equal("Registrada", r("return_status_name"))
+        ' The return carries its order: OrdenCanal opens the order.
+        Assert.Equal(sale, CLng(r("sale_order_id")))
+        list = Search(main, "DEV-NEW")
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(11)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(11, 0))
+        Assert.Equal("SaleOrderDetailForm", Ui.Seen.Last())
     End Sub
 
     <Fact>
