@@ -468,7 +468,7 @@ Public Class MOCreate
     ''' </summary>
     Private Sub _PrintMODoc(moid)
         ' Datos del encabezado
-        Dim producto As String = SellerSkuManCB.Text 'Item
+        Dim producto As String = TxtSkuFixed_1.Text 'Item
         Dim cantidad As Integer = CInt(QuantityManTxt.Text)
         Dim fechaInicioPlan As String = DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss")
         Dim fechaFinPlan As String = DateTimePicker2.Value.ToString("yyyy-MM-dd HH:mm:ss")

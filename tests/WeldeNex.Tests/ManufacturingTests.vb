@@ -46,6 +46,14 @@ Public Class ManufacturingTests
         Return File.ReadAllLines(viewerLog)
     End Function
 
+    ''' <summary>The text of a PDF, as Ghostscript reads it.</summary>
+    Private Shared Function PdfText(pdf As String) As String
+        Dim gs = Process.Start(New ProcessStartInfo("gs", $"-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- ""{pdf}""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = gs.StandardOutput.ReadToEnd()
+        gs.WaitForExit()
+        Return text
+    End Function
+
     Private Shared Function Sheet(mo As Integer) As String
         Return $"/MerchantExportRALVENOR/ordenes_manufactura/manufacture_order_{mo}.pdf"
     End Function
@@ -163,6 +171,7 @@ Public Class ManufacturingTests
         Assert.True(File.Exists($"/MerchantExportRALVENOR/barcodes/bc_{mo}.jpg"))
         Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
         Assert.Contains("/Image", File.ReadAllText(pdf))
+        Assert.Contains("Producto: " & Sku(ids(0)), PdfText(pdf))
         Assert.Equal({pdf}, Opened())
         Assert.True(f.IsDisposed)
     End Sub
