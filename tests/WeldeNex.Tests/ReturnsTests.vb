@@ -65,6 +65,7 @@ Public Class ReturnsTests
     <Fact>
     Public Sub NewReturnFromTheListIsSaved()
         Dim product = NewProduct("DEV-NEW")
+        Dim sale = NewSale(product, "ORD-7001", "TRK-7001")
         Dim main = Start()
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.Button1.PerformClick()
@@ -83,6 +84,12 @@ Public Class ReturnsTests
         Assert.Equal({"Se guardo correctamente informacion: " & r("id_return")}, Ui.Messages)
         Assert.Equal({product, 1, 5, 1, 2, 1, 1}, {r("product_id"), r("channel_id"), r("carrier_id"), r("current_status"), r("reason_id"), r("merchandise_state_id"), r("quantity")})
         Assert.Equal("Registrada", r("return_status_name"))
+        ' The return carries its order: OrdenCanal opens the order.
+        Assert.Equal(sale, CLng(r("sale_order_id")))
+        list = Search(main, "DEV-NEW")
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(11)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(11, 0))
+        Assert.Equal("SaleOrderDetailForm", Ui.Seen.Last())
     End Sub
 
     <Fact>
@@ -119,12 +126,20 @@ Public Class ReturnsTests
                                                   DirectCast(d, LoginAlphaLevel).PasswordTxt.Text = If(email = "jefe@test.local", "jefe", "dev")
                                                   DirectCast(d, LoginAlphaLevel).Button1.PerformClick()
                                               End Sub
+        ' After either login the user keeps their own data and rights: "Nuevo" loads to the end with Save enabled.
+        Dim nuevo = Function()
+                        list.Button1.PerformClick()
+                        Pump()
+                        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+                        Return f.LblLoadComplete.Text = "1" AndAlso f.Button1.Enabled
+                    End Function
         Ui.Dialogs.Enqueue(login("dev@test.local"))
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Contains("Lo siento muchacho, necesitas ser un alfa", Ui.Messages)
         Pump()
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE id_return = @p0", id))
+        Assert.True(nuevo())
         For Each row As DataGridViewRow In list.DataGridView1.Rows
             row.Cells("chk").Value = True
         Next
@@ -132,6 +147,7 @@ Public Class ReturnsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
         Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE id_return = @p0", id))
+        Assert.True(nuevo())
     End Sub
 
     <Fact>
