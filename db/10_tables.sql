@@ -578,22 +578,6 @@ CREATE TABLE `move_type` (
   `move_type_name` VARCHAR(255),
   PRIMARY KEY (`move_type_id`)
 );
-CREATE TABLE `payment` (
-  `payment_id` INT NOT NULL AUTO_INCREMENT,
-  `amount_usd` DECIMAL(18,4),
-  `date_created` DATETIME,
-  `date_payment` DATETIME,
-  `document_attachment` LONGTEXT,
-  `exchange_type` DECIMAL(18,4),
-  `payment_concept_id` INT,
-  `payment_type_id` INT,
-  `product_id` INT,
-  `source` VARCHAR(16),
-  `source_id` INT,
-  `type_ext` VARCHAR(255),
-  `user_id` INT,
-  PRIMARY KEY (`payment_id`)
-);
 CREATE TABLE `payment_concept` (
   `payment_concept_id` INT NOT NULL AUTO_INCREMENT,
   `concept_name` VARCHAR(255),

@@ -347,6 +347,15 @@ LEFT JOIN payment_type AS pt ON pt.payment_type_id = pnp.payment_type_id
 LEFT JOIN `user` AS u ON u.user_id = pn.user_id
 WHERE pnp.source = 'CONT';
 
+-- The container payments that ContainerPayment writes (payment_note + payment_note_purchase, source 'CONT'), as
+-- ContainerForm reads them to download a payment's document: a PDF (the only kind ContainerPayment takes).
+CREATE VIEW payment AS
+SELECT pn.payment_note_id AS payment_id, pn.amount_usd, pn.date_created, pn.date_payment, pn.document_attachment, pn.exchange_type,
+       pnp.payment_concept_id, pnp.payment_type_id, pnp.product_id, pnp.source, pnp.soource_id AS source_id, '.pdf' AS type_ext, pn.user_id
+FROM payment_note_purchase AS pnp
+JOIN payment_note AS pn ON pn.payment_note_id = pnp.payment_note_id
+WHERE pnp.source = 'CONT';
+
 -- Purchase order totals (from the quotations of its lines), what has been paid on them by payment type, and the rest
 -- left to pay (pago_restante: total less what payment notes applied to the PO).
 CREATE VIEW ralvenor_v_purchase_order_list AS
@@ -434,10 +443,10 @@ LEFT JOIN purchase_order_detail AS d ON d.quote_id = q.quote_id
 LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = q.product_id
 LEFT JOIN container AS c ON c.container_id = co.container_id;
 
--- Purchase lines loaded into a container, with their quotation costs.
+-- Purchase lines loaded into a container, with their quotation costs; m3 is the space the line takes in it (m3_used).
 CREATE VIEW ralvenor_v_container_oc_product AS
 SELECT co.container_id, co.purchase_order_id, co.product_id, co.m3_used, p.product_name, p.seller_sku, s.supplier_name,
-       d.quantity, d.unit_cost_tax_exc, st.status_name, d.date_add AS date_created, q.cbm, q.m3, q.seafreight, q.landfreight,
+       d.quantity, d.unit_cost_tax_exc, st.status_name, d.date_add AS date_created, q.cbm, co.m3_used AS m3, q.seafreight, q.landfreight,
        q.aduana, q.arancel, q.dta, q.nom, q.aditional_cost, q.special_price, IFNULL(d.exchange_type, q.exchange_type) AS exchange_type,
        (d.quantity * d.unit_cost_tax_exc) AS total_usd,
        (d.quantity * d.unit_cost_tax_exc * IFNULL(IFNULL(d.exchange_type, q.exchange_type),0)) AS total_mxn,

@@ -75,6 +75,11 @@ Public Class AccountingPayNotesList
         If SupplierId <> 0 Then
             ReportesCmd.CommandText += " AND (a.supplier_id = " & SupplierId & ")"
         End If
+        ' Status id 0 is the "--Todos--" row added on load and means no status filter.
+        If StatusIdCB.SelectedValue.ToString <> "0" Then
+            ReportesCmd.CommandText += " AND (a.current_status_id = @status_id)"
+            ReportesCmd.Parameters.AddWithValue("@status_id", StatusIdCB.SelectedValue)
+        End If
 
         If FechaStrNew <> "0" And FechaFStrNew <> "0" Then
             ' A one-day range matches by LIKE on the date text, so any time on that day is

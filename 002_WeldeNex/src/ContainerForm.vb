@@ -738,9 +738,9 @@ Public Class ContainerForm
                         fs.Write(binaryData, 0, binaryData.Length)
                         fs.Close()
 
-                    ' Process.Start opens the saved file with the program Windows associates with
-                    ' its extension.
-                    System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
+                    ' The saved file opens with the program the desktop associates with its
+                    ' extension (xdg-open on Unix).
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & SaveFileDialog1.FileName.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
                 End If
             End If
             End If
@@ -882,7 +882,7 @@ Public Class ContainerForm
                     fs.Write(binaryData, 0, binaryData.Length)
                     fs.Close()
 
-                    System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & SaveFileDialog1.FileName.Replace("\", "/") & """") Else System.Diagnostics.Process.Start(SaveFileDialog1.FileName)
                 End If
             End If
         End If

@@ -24,7 +24,7 @@ Public Class DatabaseTests
         "mu_v_invoice_info", "mu_v_locationinfo", "mu_v_meliitemvariation_3", "mu_v_paynote_detail", "mu_v_paynote_header",
         "mu_v_product_to_location", "mu_v_product_to_publicationinfo", "mu_v_productinfo", "mu_v_return_package_reception",
         "mu_v_returninfo", "mu_v_salestatustracking", "mu_v_stockmoves", "mu_v_transferdetailinfo", "mu_v_transferheaderinfo",
-        "ralvenor_v_bitacora_payment_notes", "ralvenor_v_bitacora_quote", "ralvenor_v_bitacora_quote_ligth",
+        "payment", "ralvenor_v_bitacora_payment_notes", "ralvenor_v_bitacora_quote", "ralvenor_v_bitacora_quote_ligth",
         "ralvenor_v_container_oc_product", "ralvenor_v_payment_container", "ralvenor_v_product_master",
         "ralvenor_v_purchase_order_detail", "ralvenor_v_purchase_order_detail_list", "ralvenor_v_purchase_order_header_list",
         "ralvenor_v_purchase_order_list", "ralvenor_v_quotelist", "ralvenor_v_reception_oc", "v_getOrderlistSalidasMenudeo", "v_getProductListFull_2",

@@ -67,7 +67,7 @@ Public Class ManufacturingTests
     End Function
 
     ''' <summary>Answers the next save dialog with the given file.</summary>
-    Private Shared Sub SaveAs(file As String)
+    Friend Shared Sub SaveAs(file As String)
         Ui.Dialogs.Enqueue(Sub(f)
                                Dim owner = CType(f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), FileDialog)
                                CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), ComboBox).Text = file

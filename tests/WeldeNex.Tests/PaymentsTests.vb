@@ -217,6 +217,10 @@ Public Class PaymentsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         f.Button1.PerformClick()
         Assert.Equal({2, "Sin factura"}, Db.Table("SELECT current_status_id, comments FROM paynote_header WHERE paynote_id = @p0", second).Rows(0).ItemArray)
+        ' The Estatus filter lists the notes of that status only.
+        list.StatusIdCB.SelectedValue = 2
+        list.Button3.PerformClick()
+        Assert.Equal({CStr(second)}, list.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("paynote_id").Value)))
     End Sub
 
     <Fact>

@@ -170,8 +170,8 @@ Public Class PurchasingTests
         Throw New ArgumentException("no item " & CStr(value))
     End Sub
 
-    ''' <summary>A purchase order (status 1) of this test's supplier with one line made from the quote.</summary>
-    Private Function AddPurchaseOrder(quoteId As Integer, Optional quantity As Integer = 10) As Integer
+    ''' <summary>A purchase order (status 1) of this test's supplier with one line made from the quote (DBNull: from none).</summary>
+    Private Function AddPurchaseOrder(quoteId As Object, Optional quantity As Integer = 10) As Integer
         Dim po = CInt(Db.Exec("INSERT INTO purchase_order_header (supplier_id, purchase_order_status_id, user_id, date_add, date_created) VALUES (@p0, 1, 1, NOW(), NOW())", supplierId))
         Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, quote_id, product_id, quantity, unit_cost_tax_exc, exchange_type, purchase_order_status_id, date_add) " &
                 "VALUES (@p0, @p1, @p2, @p3, 5, 20, 1, NOW())", po, quoteId, productId, quantity)
@@ -340,6 +340,20 @@ Public Class PurchasingTests
         Assert.Equal(1, pay.Rows.Count)
         Assert.Equal(1500D, CDec(pay.Rows(0)("amount_usd")))
         Assert.Equal(5, CInt(pay.Rows(0)("payment_type_id")))
+        ' Tab "Pagos": the payment's document is saved and opened.
+        Dim saved = IO.Path.Combine(IO.Path.GetTempPath(), "pago-" & tag & ".pdf")
+        Dim log = ReturnsTests.Opened()
+        OnDialog(Of ContainerForm)(Sub(cf)
+                                       cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage3")
+                                       cf.DataGridView2.CurrentCell = cf.DataGridView2.Rows(0).Cells(0)
+                                       Ui.Answers.Enqueue(DialogResult.Yes)
+                                       Invoke(cf, "DataGridView2_CellClick", cf.DataGridView2, New DataGridViewCellEventArgs(10, 0))
+                                   End Sub)
+        ManufacturingTests.SaveAs(saved)
+        Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Pump(300)
+        Assert.Equal("%PDF-1.4 pago", IO.File.ReadAllText(saved))
+        Assert.Equal({saved}, IO.File.ReadAllLines(log))
     End Sub
 
     ' ---------- Suppliers, purchase orders, sale orders to buy ----------
@@ -544,9 +558,15 @@ Public Class PurchasingTests
         cl.DataGridView1.CurrentCell = row.Cells("container_id")
         Dim file = IO.Path.GetTempFileName()
         IO.File.WriteAllText(file, "%PDF-1.4 pedimento")
+        Dim saved = IO.Path.Combine(IO.Path.GetTempPath(), "pedimento-" & tag & ".pdf")
+        Dim log = ReturnsTests.Opened()
         OnDialog(Of ContainerForm)(Sub(cf)
                                        cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage4")
                                        cf.upAttachBtn.PerformClick()
+                                       ' "Descargar" saves the document and opens it.
+                                       cf.DataGridView3.CurrentCell = cf.DataGridView3.Rows(0).Cells(1)
+                                       Ui.Answers.Enqueue(DialogResult.Yes)
+                                       Invoke(cf, "DataGridView3_CellClick", cf.DataGridView3, New DataGridViewCellEventArgs(2, 0))
                                    End Sub)
         OnDialog(Of Form)(Sub(inputBox)
                               inputBox.Controls.OfType(Of TextBox).First().Text = "2647-" & tag
@@ -556,34 +576,42 @@ Public Class PurchasingTests
                               fileDialog.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
                               fileDialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
                           End Sub)
+        ManufacturingTests.SaveAs(saved)
         Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
+        Pump(300)
         Assert.Contains("Archivo(s) Cargado(s)", Ui.Messages)
         Assert.Equal("2647-" & tag, CStr(Db.Scalar("SELECT nbr_pediment FROM container WHERE container_id = @p0", c)))
         Assert.Equal(4, ContainerStatus(c))
         Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(file)), CStr(Db.Scalar("SELECT document_encode FROM document_attachment WHERE container_id = @p0", c)))
+        Assert.Equal("%PDF-1.4 pedimento", IO.File.ReadAllText(saved))
+        Assert.Equal({saved}, IO.File.ReadAllLines(log))
     End Sub
 
-    ''' <summary>ContainerForm tab "Ordenes" lists the order lines in the container; Delete takes one out.</summary>
+    ''' <summary>ContainerForm tab "Ordenes" lists the order lines in the container and the space they take
+    ''' (one line came from no quotation); Delete takes one out.</summary>
     <Fact>
     Public Sub ContainerForm_OrdersTabListsTheLinesAndDeleteTakesOneOut()
         Dim q = AddQuote()
         Dim po = AddPurchaseOrder(q)
+        Dim other = AddPurchaseOrder(DBNull.Value)
         Dim c = AddContainer(68)
-        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 20)", c, po, productId)
+        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 12), (@p0, @p3, @p2, 8)", c, po, productId, other)
         Dim cl = SearchContainers()
         Dim row = RowOf(cl.DataGridView1, "container_id", c)
         cl.DataGridView1.CurrentCell = row.Cells("container_id")
-        Dim listed As Integer = -1
+        Dim listed As Integer = -1, used As String = Nothing
         OnDialog(Of ContainerForm)(Sub(cf)
                                        cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage2")
                                        listed = cf.DataGridView1.Rows.Count
+                                       used = cf.spaceUsedTxt.Text & "/" & cf.spaceAvailableTxt.Text
                                        cf.DataGridView1.CurrentCell = cf.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
                                        Ui.Answers.Enqueue(DialogResult.Yes)
                                        Invoke(cf, "DataGridView1_KeyDown", cf.DataGridView1, New KeyEventArgs(Keys.Delete))
                                    End Sub)
         Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
-        Assert.Equal(1, listed)
-        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM container_oc_product WHERE container_id = @p0", c)))
+        Assert.Equal(2, listed)
+        Assert.Equal("20.0000/48.0000", used)
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM container_oc_product WHERE container_id = @p0", c)))
     End Sub
 
 End Class
