@@ -92,7 +92,7 @@ Module ModelStock
             End If
 
             _string = _InsertUpdateData(command1)
-            _string = _InsertUpdateData(command3)
+            If command3.CommandText <> "" Then _string = _InsertUpdateData(command3)
         Catch ex As Exception
 
             MsgBox(ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Critical, "Error")

@@ -107,8 +107,10 @@ Public Class ProductStockUpdateCSV2
 
         End With
 
-        ' From here on, changing the warehouse type reloads LocationNameCB.
+        ' From here on, changing the warehouse type reloads LocationNameCB; the first type's
+        ' warehouses are loaded now, as binding raised the change while the flag was still 0.
         LoadFlagLbl.Text = 1
+        WarehouseTypeIdCB_SelectedValueChanged(WarehouseTypeIdCB, EventArgs.Empty)
     End Sub
 
     Private Sub WarehouseTypeIdCB_SelectedValueChanged(sender As Object, e As EventArgs) Handles WarehouseTypeIdCB.SelectedValueChanged

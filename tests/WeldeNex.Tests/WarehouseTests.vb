@@ -336,8 +336,7 @@ Public Class WarehouseTests
         list.Button1.PerformClick()
         Pump()
         Dim f As ProductStockUpdateCSV2 = Forms.ProductStockUpdateCSV2
-        f.WarehouseTypeIdCB.SelectedValue = 2
-        f.WarehouseTypeIdCB.SelectedValue = 1
+        ' The warehouses of the first type are listed as the screen opens.
         f.LocationNameCB.SelectedValue = 11
         f.SeparatorCB.SelectedItem = ","
         Ui.Dialogs.Enqueue(Sub(d) ChooseFile(f.OpenFileDialog1, csv))
@@ -353,7 +352,7 @@ Public Class WarehouseTests
         Assert.Equal(7, Stock(p, 398))
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM stock_update_csv WHERE product_id = @p0 AND quantity = 7 AND location_id = 398", p))
         Assert.Equal(2D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
-        Assert.Equal("Se aplicaron correctamente los cambios", Ui.Messages.Last())
+        Assert.Equal({"¿Esta a punto de hacer un cambio masivo de Stock, desea continuar?", "Se aplicaron correctamente los cambios"}, Ui.Messages)
     End Sub
     <Fact>
     Public Sub StockListsByLocationAndTheMovesTraceShowAProductsStock()
