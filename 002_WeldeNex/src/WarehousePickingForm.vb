@@ -114,6 +114,7 @@ Public Class WarehousePickingForm
                 ErrorLbl.Text = ""
                 product_id = Ds.Tables(0).Rows(0).Item("product_id")
                 ProductNameTxt.Text = Ds.Tables(0).Rows(0).Item("product_name")
+                _productSelected(product_id)
             End If
         End If
     End Sub
@@ -198,6 +199,10 @@ Public Class WarehousePickingForm
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         WarehousePickingProductSelection.ShowDialog
+    End Sub
+
+    Private Sub WarehousePickingForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Me.Dispose()
     End Sub
 
     Private Sub _ClearDatagridViewSelection()

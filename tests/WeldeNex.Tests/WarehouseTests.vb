@@ -383,6 +383,8 @@ Public Class WarehouseTests
         Dim sku = "PICK-" & Tag
         Dim p = Product(sku, 433, 4)
         Dim so = SaleOrder(p, 2)
+        Dim p2 = Product(sku & "B", 433, 1)
+        SaleOrder(p2, 1)
         Dim main = Start()
         Dim list = DirectCast(OpenMenu(main.WarehousePickingListMenuItem), WarehousePickingList)
         list.SearchTxt.Text = sku
@@ -398,7 +400,7 @@ Public Class WarehouseTests
                                Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
                                f.ProductCodeBarTxt.Text = sku
                                Fire(f, "ProductCodeBarTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
-                               scanned = refused & "|" & f.ScannedLocationIdLbl.Text & "|" & f.ProductNameTxt.Text
+                               scanned = refused & "|" & f.ScannedLocationIdLbl.Text & "|" & f.ProductNameTxt.Text & "|" & f.ScannedProductIdLbl.Text
                                Ui.Dialogs.Enqueue(Sub(d2)
                                                       Dim pick = DirectCast(d2, WarehousePickingProductSelection)
                                                       pick.TxtSearchSellerSku.Text = sku & " *" & p & " -> x"
@@ -410,8 +412,17 @@ Public Class WarehouseTests
                            End Sub)
         DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
         Pump(300)
-        Assert.Equal("Ubicacion Invalida|433|Producto " & sku, scanned)
+        Assert.Equal("Ubicacion Invalida|433|Producto " & sku & "|" & p, scanned)
         Assert.Equal(CStr(p), selected)
+        ' The next order opens with its own line only, and no bin scanned yet.
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, WarehousePickingForm)
+                               scanned = String.Join(",", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("product_id").Value))) & "|" & f.SourceLocationNameTxt.Text
+                               f.Close()
+                           End Sub)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 1, 1)
+        Pump(300)
+        Assert.Equal(p2 & "|...", scanned)
     End Sub
     <Fact>
     Public Sub PackingScanOfOrderAndLabelMarksItShipped()
