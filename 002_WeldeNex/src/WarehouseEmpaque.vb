@@ -136,6 +136,7 @@ Public Class WarehouseEmpaque
                     DataGridView1.Rows.Add(arrayColumns)
                     cont = cont + 1
                 Next
+                DataGridView1.AutoResizeColumns() ' Mono sizes the columns to their headers alone as rows are added
                 GroupBox2.Text = "Total Items: " & cont
                 ' The order box locks and the label box unlocks, so a label can only be scanned
                 ' against a loaded order.

@@ -95,7 +95,7 @@ Partial Class WarehousePackageReception
         Me.DataGridView1.RowHeadersDefaultCellStyle = DataGridViewCellStyle2
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.DataGridView1.RowsDefaultCellStyle = DataGridViewCellStyle3
-        Me.DataGridView1.RowTemplate.Height = 25
+        Me.DataGridView1.RowTemplate.Height = 40
         Me.DataGridView1.Size = New System.Drawing.Size(954, 283)
         Me.DataGridView1.TabIndex = 0
         '

@@ -264,6 +264,7 @@ Public Class WarehousePackageReception
             DataGridView1.Columns(4).ReadOnly = True
 
             DataGridView1.DataSource = dr.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono sizes the columns to their headers alone as rows are bound
         End If
     End Sub
 

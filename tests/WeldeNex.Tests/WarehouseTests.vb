@@ -70,6 +70,17 @@ Public Module Wh
         Return so
     End Function
 
+    ''' <summary>
+    ''' The text cells of a grid's first row that cannot show their text, as "column size"; empty when all can.
+    ''' A cell shows it when its column is as wide as the cell's preferred width and its row, less the
+    ''' 2-pixel margin Mono paints within, is taller than the cell's font (Mono paints nothing otherwise).
+    ''' </summary>
+    Public Function Unreadable(grid As DataGridView) As String
+        Return String.Join(" ", grid.Rows(0).Cells.OfType(Of DataGridViewTextBoxCell).
+            Where(Function(c) c.Visible AndAlso (c.Size.Width < c.PreferredSize.Width OrElse c.Size.Height - 2 <= c.InheritedStyle.Font.Height)).
+            Select(Function(c) c.OwningColumn.Name & " " & c.Size.ToString()))
+    End Function
+
     Public Sub TickAll(grid As DataGridView)
         For Each r As DataGridViewRow In grid.Rows
             r.Cells("chk").Value = True
@@ -257,6 +268,7 @@ Public Class WarehouseTests
         Assert.Equal({"Se guardo correctamente la ubicacion: " & id}, Ui.Messages)
 
         Dim row = LocationRow(list, name)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         row.Cells("location_name").Value = renamed
         row.Cells("z").Value = "3"
         row.Cells("chk").Value = True
@@ -437,6 +449,7 @@ Public Class WarehouseTests
         f.txtbox_sale_order_1.Text = CStr(so)
         Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal({"1", guide}, {CStr(f.DataGridView1.Rows.Count), f.TrackingNumberLBL.Text})
+        Assert.Equal("", Unreadable(f.DataGridView1))
         f.TrackingNumberTXT.Text = guide
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("DHL", CStr(Db.Scalar("SELECT carrier_name FROM m_order_shipping WHERE sale_order_id = @p0 AND tracking_number = @p1", so, guide)))
@@ -466,6 +479,7 @@ Public Class WarehouseTests
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Dim reception = Db.Table("SELECT carrier_name, reception_status FROM return_package_reception WHERE tracking_number = @p0", guide).Rows(0)
         Assert.Equal({"Otro", "2"}, {CStr(reception(0)), CStr(reception(1))})
+        Assert.Equal("", Unreadable(f.DataGridView1))
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = @p0", reference))
         Assert.Empty(Ui.Messages)
     End Sub
