@@ -70,6 +70,17 @@ Public Module Wh
         Return so
     End Function
 
+    ''' <summary>
+    ''' The text cells of a grid's first row that cannot show their text, as "column size"; empty when all can.
+    ''' A cell shows it when its column is as wide as the cell's preferred width and its row, less the
+    ''' 2-pixel margin Mono paints within, is taller than the cell's font (Mono paints nothing otherwise).
+    ''' </summary>
+    Public Function Unreadable(grid As DataGridView) As String
+        Return String.Join(" ", grid.Rows(0).Cells.OfType(Of DataGridViewTextBoxCell).
+            Where(Function(c) c.Visible AndAlso (c.Size.Width < c.PreferredSize.Width OrElse c.Size.Height - 2 <= c.InheritedStyle.Font.Height)).
+            Select(Function(c) c.OwningColumn.Name & " " & c.Size.ToString()))
+    End Function
+
     Public Sub TickAll(grid As DataGridView)
         For Each r As DataGridViewRow In grid.Rows
             r.Cells("chk").Value = True
@@ -257,6 +268,7 @@ Public Class WarehouseTests
         Assert.Equal({"Se guardo correctamente la ubicacion: " & id}, Ui.Messages)
 
         Dim row = LocationRow(list, name)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         row.Cells("location_name").Value = renamed
         row.Cells("z").Value = "3"
         row.Cells("chk").Value = True
@@ -336,8 +348,7 @@ Public Class WarehouseTests
         list.Button1.PerformClick()
         Pump()
         Dim f As ProductStockUpdateCSV2 = Forms.ProductStockUpdateCSV2
-        f.WarehouseTypeIdCB.SelectedValue = 2
-        f.WarehouseTypeIdCB.SelectedValue = 1
+        ' The warehouses of the first type are listed as the screen opens.
         f.LocationNameCB.SelectedValue = 11
         f.SeparatorCB.SelectedItem = ","
         Ui.Dialogs.Enqueue(Sub(d) ChooseFile(f.OpenFileDialog1, csv))
@@ -353,7 +364,7 @@ Public Class WarehouseTests
         Assert.Equal(7, Stock(p, 398))
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM stock_update_csv WHERE product_id = @p0 AND quantity = 7 AND location_id = 398", p))
         Assert.Equal(2D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
-        Assert.Equal("Se aplicaron correctamente los cambios", Ui.Messages.Last())
+        Assert.Equal({"¿Esta a punto de hacer un cambio masivo de Stock, desea continuar?", "Se aplicaron correctamente los cambios"}, Ui.Messages)
     End Sub
     <Fact>
     Public Sub StockListsByLocationAndTheMovesTraceShowAProductsStock()
@@ -384,6 +395,8 @@ Public Class WarehouseTests
         Dim sku = "PICK-" & Tag
         Dim p = Product(sku, 433, 4)
         Dim so = SaleOrder(p, 2)
+        Dim p2 = Product(sku & "B", 433, 1)
+        SaleOrder(p2, 1)
         Dim main = Start()
         Dim list = DirectCast(OpenMenu(main.WarehousePickingListMenuItem), WarehousePickingList)
         list.SearchTxt.Text = sku
@@ -399,7 +412,7 @@ Public Class WarehouseTests
                                Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
                                f.ProductCodeBarTxt.Text = sku
                                Fire(f, "ProductCodeBarTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
-                               scanned = refused & "|" & f.ScannedLocationIdLbl.Text & "|" & f.ProductNameTxt.Text
+                               scanned = refused & "|" & f.ScannedLocationIdLbl.Text & "|" & f.ProductNameTxt.Text & "|" & f.ScannedProductIdLbl.Text
                                Ui.Dialogs.Enqueue(Sub(d2)
                                                       Dim pick = DirectCast(d2, WarehousePickingProductSelection)
                                                       pick.TxtSearchSellerSku.Text = sku & " *" & p & " -> x"
@@ -411,8 +424,17 @@ Public Class WarehouseTests
                            End Sub)
         DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
         Pump(300)
-        Assert.Equal("Ubicacion Invalida|433|Producto " & sku, scanned)
+        Assert.Equal("Ubicacion Invalida|433|Producto " & sku & "|" & p, scanned)
         Assert.Equal(CStr(p), selected)
+        ' The next order opens with its own line only, and no bin scanned yet.
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, WarehousePickingForm)
+                               scanned = String.Join(",", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("product_id").Value))) & "|" & f.SourceLocationNameTxt.Text
+                               f.Close()
+                           End Sub)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 1, 1)
+        Pump(300)
+        Assert.Equal(p2 & "|...", scanned)
     End Sub
     <Fact>
     Public Sub PackingScanOfOrderAndLabelMarksItShipped()
@@ -427,6 +449,7 @@ Public Class WarehouseTests
         f.txtbox_sale_order_1.Text = CStr(so)
         Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal({"1", guide}, {CStr(f.DataGridView1.Rows.Count), f.TrackingNumberLBL.Text})
+        Assert.Equal("", Unreadable(f.DataGridView1))
         f.TrackingNumberTXT.Text = guide
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("DHL", CStr(Db.Scalar("SELECT carrier_name FROM m_order_shipping WHERE sale_order_id = @p0 AND tracking_number = @p1", so, guide)))
@@ -456,6 +479,7 @@ Public Class WarehouseTests
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Dim reception = Db.Table("SELECT carrier_name, reception_status FROM return_package_reception WHERE tracking_number = @p0", guide).Rows(0)
         Assert.Equal({"Otro", "2"}, {CStr(reception(0)), CStr(reception(1))})
+        Assert.Equal("", Unreadable(f.DataGridView1))
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = @p0", reference))
         Assert.Empty(Ui.Messages)
     End Sub
