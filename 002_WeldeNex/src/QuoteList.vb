@@ -195,6 +195,10 @@ Public Class QuoteList
         If Len(supplier_id_imploded) > 0 And supplier_id_imploded <> "0" Then
             cmd.CommandText += " AND (IFNULL(b.supplier_id, a.supplier_id) in (" + supplier_id_imploded + "))"
         End If
+        If Len(status_id_imploded) > 0 And status_id_imploded <> "0" Then
+            cmd.Parameters.AddWithValue("@status_ids", status_id_imploded)
+            cmd.CommandText += " AND a.zoho_quote_status IN (SELECT status_name FROM quotation_status WHERE FIND_IN_SET(status_id, @status_ids))"
+        End If
 
         If (dt_Start <> "0" And dt_End <> "0") Then
             ' Equal dates match any time on that day by text. Otherwise BETWEEN compares against
@@ -548,7 +552,7 @@ Public Class QuoteList
             QuoteForm.ShowDialog()
         End If
 
-        If (e.ColumnIndex = 2) Then
+        If (e.ColumnIndex = 3) Then
             ' Rows without a purchase order open nothing.
             If IsDBNull(Me.DataGridView1.CurrentRow.Cells("purchase_order_id").Value) Then
                 Exit Sub

@@ -129,6 +129,19 @@ Public Class PurchasingTests
         Assert.Equal("Aprobada", CStr(RowOf(ql.DataGridView1, "quote_id", q).Cells("zoho_quote_status").Value))
     End Sub
 
+    ''' <summary>QuoteList's Estatus filter: "Aprobada" alone lists the approved quotes only.</summary>
+    <Fact>
+    Public Sub QuoteList_StatusFilterListsTheChosenStatusOnly()
+        Dim approved = AddQuote(status:=2)
+        AddQuote(status:=1)
+        Dim ql = DirectCast(OpenMenu(main.QuoteListMenuItem), QuoteList)
+        ql.StatusIdLB.ClearSelected()
+        Pick(ql.StatusIdLB, 2)
+        ql.SearchTxt.Text = "SKU-" & tag
+        ql.Button3.PerformClick()
+        Assert.Equal({CStr(approved)}, ql.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("quote_id").Value)))
+    End Sub
+
     <Fact>
     Public Sub QuoteList_ClonarCopiesTheQuoteAsPending()
         Dim q = AddQuote(status:=3)
@@ -181,9 +194,9 @@ Public Class PurchasingTests
     ' ---------- Purchase order, containers ----------
 
     ''' <summary>
-    ''' QuoteList opens the order (PurchaseOrderFormOLD); its ticked line goes to a container through
-    ''' PurchaseAssignContainer, which first refuses a container without room (rule: CBM check), then
-    ''' takes a new one made through ContainerForm.
+    ''' QuoteList opens the order (PurchaseOrderFormOLD) from its #PO_iD cell; its ticked line goes to a
+    ''' container through PurchaseAssignContainer, which first refuses a container without room (rule:
+    ''' CBM check), then takes a new one made through ContainerForm.
     ''' </summary>
     <Fact>
     Public Sub PurchaseOrder_AssignLineToANewContainerAfterTheCbmCheck()
@@ -192,7 +205,7 @@ Public Class PurchasingTests
         Dim small = AddContainer(10)
         Dim ql = SearchQuotes()
         Dim row = RowOf(ql.DataGridView1, "quote_id", q)
-        ql.DataGridView1.CurrentCell = row.Cells("zoho_quote_status")
+        ql.DataGridView1.CurrentCell = row.Cells("purchase_order_id")
         Dim containerShown As Object = Nothing
         OnDialog(Of PurchaseOrderFormOLD)(Sub(pof)
                                pof.DataGridView1.Rows(0).Cells("chk").Value = True
@@ -218,7 +231,7 @@ Public Class PurchasingTests
                                Pick(cf.companyCbx, 1)
                                cf.SaveContainerBtn.PerformClick()
                            End Sub)
-        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(2, row.Index))
+        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(ql.DataGridView1.CurrentCell.ColumnIndex, row.Index))
         Assert.Equal({"PurchaseOrderFormOLD", "PurchaseAssignContainer", "ContainerForm"}, Ui.Seen)
         Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Espacio insuficiente"))
         Assert.Contains("Contenedor Guardado", Ui.Messages)
@@ -495,7 +508,7 @@ Public Class PurchasingTests
         AddQuote(status:=1)
         Dim ql = SearchQuotes()
         Dim row = RowOf(ql.DataGridView1, "quote_id", q)
-        ql.DataGridView1.CurrentCell = row.Cells("zoho_quote_status")
+        ql.DataGridView1.CurrentCell = row.Cells("purchase_order_id")
         Dim listed As New List(Of String)
         OnDialog(Of PurchaseOrderFormOLD)(Sub(pof)
                                               Assert.Equal("Prov " & tag, pof.supplierNameTxt.Text)
@@ -506,7 +519,7 @@ Public Class PurchasingTests
                                                            If CInt(r.Cells("quote_id").Value) >= q Then listed.Add(CStr(r.Cells("quote_id").Value))
                                                        Next
                                                    End Sub)
-        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(2, row.Index))
+        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(ql.DataGridView1.CurrentCell.ColumnIndex, row.Index))
         Assert.Equal({CStr(approved)}, listed)
     End Sub
 
