@@ -368,7 +368,8 @@ FROM purchase_order_header AS h
 LEFT JOIN supplier AS s ON s.supplier_id = h.supplier_id;
 
 -- Purchase lines with their quotation costs, container and the payments made (payment_note_purchase by type:
--- 2 advance, 3 final, 8 special price, others = rest/tax).
+-- 2 advance, 3 final, 8 special price, 7 tax); a stage not yet paid shows its amount due in total_usd_* (advance 30%,
+-- rest 70% of the line, tax the quote's arancel + dta), which Binacle sums as pending.
 CREATE VIEW ralvenor_v_purchase_order_detail AS
 SELECT d.purchase_order_detail_id, d.purchase_order_id, h.supplier_id, s.supplier_name, d.product_id, p.product_name, p.seller_sku,
        d.quantity, d.unit_cost_tax_exc, d.quote_id, st.status_name, d.date_add AS date_created,
@@ -379,15 +380,15 @@ SELECT d.purchase_order_detail_id, d.purchase_order_id, h.supplier_id, s.supplie
        (d.quantity * d.unit_cost_tax_exc * IFNULL(IFNULL(d.exchange_type, q.exchange_type),0)) AS total_mxn,
        pa.amount_usd AS advance_payment_usd, pa.amount_usd * pa.exchange_type AS advance_payment_mxn, pa.date_payment AS date_payment_advance,
        pa.exchange_type AS exchange_type_advance_payment, IF(pa.amount_usd IS NULL,'Pendiente','Pagado') AS status_advance_payment,
-       pa.date_payment AS date_advance, pa.exchange_type AS exchange_type_advance, pa.amount_usd AS total_usd_advance,
+       pa.date_payment AS date_advance, pa.exchange_type AS exchange_type_advance, IFNULL(pa.amount_usd, d.quantity * d.unit_cost_tax_exc * 0.30) AS total_usd_advance,
        pa.amount_usd * pa.exchange_type AS total_mxn_advance, IF(pa.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_advance,
        pf.amount_usd AS final_payment_usd, pf.amount_usd * pf.exchange_type AS final_payment_mxn, pf.date_payment AS date_payment_final,
        pf.exchange_type AS exchange_type_final_payment, IF(pf.amount_usd IS NULL,'Pendiente','Pagado') AS status_final_payment,
-       pf.date_payment AS date_rest, pf.exchange_type AS exchange_type_rest, pf.amount_usd AS total_usd_rest,
+       pf.date_payment AS date_rest, pf.exchange_type AS exchange_type_rest, IFNULL(pf.amount_usd, d.quantity * d.unit_cost_tax_exc * 0.70) AS total_usd_rest,
        pf.amount_usd * pf.exchange_type AS total_mxn_rest, IF(pf.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_rest,
        ps.amount_usd AS special_payment_usd, ps.amount_usd * ps.exchange_type AS special_payment_mxn, ps.date_payment AS date_payment_sub,
        ps.exchange_type AS exchange_type_special_payment, IF(ps.amount_usd IS NULL,'Pendiente','Pagado') AS status_special_payment,
-       pt.date_payment AS date_tax, pt.exchange_type AS exchange_type_tax, pt.amount_usd AS total_usd_tax,
+       pt.date_payment AS date_tax, pt.exchange_type AS exchange_type_tax, IFNULL(pt.amount_usd, IFNULL(q.arancel,0) + IFNULL(q.dta,0)) AS total_usd_tax,
        pt.amount_usd * pt.exchange_type AS total_mxn_tax, IF(pt.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_tax
 FROM purchase_order_detail AS d
 LEFT JOIN purchase_order_header AS h ON h.purchase_order_id = d.purchase_order_id

@@ -350,6 +350,7 @@ Public Class Binacle
             ' The data source is set last so it binds to the columns defined above.
             DataGridView1.DataSource = ds.Tables(0)
         End If
+        _Calculation()
     End Sub
 
     ''' <summary>
@@ -358,7 +359,6 @@ Public Class Binacle
     ''' </summary>
     Private Sub _Calculation()
         Dim TotalT As Decimal = 0.00
-        ' With zero rows the loop never runs, so AccumulatedTtx keeps its previous text.
         For i = 0 To DataGridView1.Rows.Count - 1
             If DataGridView1.Rows(i).Cells("status_payment_advance").Value = "Pendiente" Then
                 TotalT += DataGridView1.Rows(i).Cells("total_usd_advance").Value
@@ -369,9 +369,8 @@ Public Class Binacle
             If DataGridView1.Rows(i).Cells("status_payment_tax").Value = "Pendiente" Then
                 TotalT += DataGridView1.Rows(i).Cells("total_usd_tax").Value
             End If
-            ' The box is rewritten on every row, so after the loop it holds the full total.
-            AccumulatedTtx.Text = TotalT.ToString("0,0.00")
         Next
+        AccumulatedTtx.Text = TotalT.ToString("0,0.00")
     End Sub
 
     Private Sub Binacle_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -391,6 +390,7 @@ Public Class Binacle
         ' Default range is today to tomorrow. Only the date part is used when searching.
         DateTimePicker1.Value = DateTime.Now.AddDays(0)
         DateTimePicker2.Value = DateTime.Now.AddDays(1)
+        _Calculation()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -400,8 +400,8 @@ Public Class Binacle
     Private Sub exchangeTypeTxt_KeyDown(sender As Object, e As KeyEventArgs) Handles exchangeTypeTxt.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Converts the pending USD total to pesos when Enter is pressed: 1,250.00 × 19.50 =
-            ' 24,375.00. Here both values go through CDec unguarded, so a non-numeric rate raises
-            ' an error.
+            ' 24,375.00. The rate goes through CDec unguarded, so a non-numeric rate raises an
+            ' error.
             Dim num1 As Decimal = CDec(AccumulatedTtx.Text)
             Dim num2 As Decimal = CDec(exchangeTypeTxt.Text)
             Dim Total As Decimal = num1 * num2
@@ -411,7 +411,7 @@ Public Class Binacle
 
     Private Sub exchangeTypeTxt_Leave(sender As Object, e As EventArgs) Handles exchangeTypeTxt.Leave
         ' Same conversion when focus leaves the box. Only the rate is guarded, and it falls back
-        ' to 0, which gives 00.00. An empty or non-numeric total still makes CDec throw.
+        ' to 0, which gives 00.00.
         Dim num1 As Decimal = CDec(AccumulatedTtx.Text)
         Dim num2 As Decimal
         Try

@@ -440,7 +440,7 @@ Public Class PurchasingTests
 
     ' ---------- Logs and reports (search) ----------
 
-    ''' <summary>BitacoraCompras, Binacle and PaymentQuoteList find this test's order line / quote by its SKU.</summary>
+    ''' <summary>BitacoraCompras, Binacle (with its pending total in USD and MXN) and PaymentQuoteList find this test's order line / quote by its SKU.</summary>
     <Fact>
     Public Sub PurchaseLogs_FindTheOrderLineAndTheQuoteBySku()
         Dim q = AddQuote()
@@ -456,6 +456,14 @@ Public Class PurchasingTests
         bn.SearchTxt.Text = "SKU-" & tag
         bn.Button3.PerformClick()
         Assert.Equal("CONT-" & tag & "-68", CStr(RowOf(bn.DataGridView1, "purchase_order_id", po).Cells("container_name").Value))
+        ' Nothing paid yet: advance 30% + rest 70% of 10 x 5 USD, no taxes; a rate typed converts it to MXN.
+        Assert.Equal("50.00", bn.AccumulatedTtx.Text)
+        bn.exchangeTypeTxt.Text = "19.5"
+        Invoke(bn, "exchangeTypeTxt_KeyDown", bn.exchangeTypeTxt, New KeyEventArgs(Keys.Enter))
+        Assert.Equal("975.00", bn.amountMxnTxt.Text)
+        bn.exchangeTypeTxt.Text = "20"
+        Invoke(bn, "exchangeTypeTxt_Leave", bn.exchangeTypeTxt, EventArgs.Empty)
+        Assert.Equal("1,000.00", bn.amountMxnTxt.Text)
 
         Dim pq = DirectCast(OpenMenu(main.PaymentQuoteListMenuItem), PaymentQuoteList)
         pq.SearchTxt.Text = "SKU-" & tag
