@@ -140,12 +140,13 @@ Module ModelPayNotes
     End Function
 
     ''' <summary>
-    ''' Applies part of a payment note to a purchase order (source "PO").
+    ''' Applies part of a payment note to a purchase order (source "PO"); product_id 0 marks it as
+    ''' paid on the whole order, as ContainerPayment marks a container payment.
     ''' </summary>
     Public Sub _addPayNotetoPurchaseOrder(ByVal payment_note_id, ByVal purchase_order_id, ByVal amount_payed_usd, ByVal payment_type_id)
         Dim cmd As New MySql.Data.MySqlClient.MySqlCommand
-        cmd.CommandText = "INSERT INTO payment_note_purchase (payment_note_id, source_id, source, amount_payed_usd, payment_type_id, date_created)
-                           VALUES (@payment_note_id, @source_id, 'PO', @amount_payed_usd, @payment_type_id, NOW())"
+        cmd.CommandText = "INSERT INTO payment_note_purchase (payment_note_id, product_id, source_id, source, amount_payed_usd, payment_type_id, date_created)
+                           VALUES (@payment_note_id, 0, @source_id, 'PO', @amount_payed_usd, @payment_type_id, NOW())"
         cmd.Parameters.AddWithValue("@payment_note_id", payment_note_id)
         cmd.Parameters.AddWithValue("@source_id", purchase_order_id)
         cmd.Parameters.AddWithValue("@amount_payed_usd", amount_payed_usd)

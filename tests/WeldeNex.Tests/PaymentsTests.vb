@@ -357,6 +357,10 @@ Public Class PaymentsTests
         Assert.Equal("Se aplicaron cambios", Ui.Messages.Last())
         Assert.Equal({pos(0) & ":300:2:PO", pos(1) & ":200:2:PO"}, Db.Table("SELECT CONCAT(source_id, ':', ROUND(amount_payed_usd), ':', payment_type_id, ':', source) FROM payment_note_purchase WHERE payment_note_id = @p0 ORDER BY source_id", note).Rows.Cast(Of DataRow).Select(Function(r) r(0)))
         Assert.Equal(0D, CDec(Db.Scalar("SELECT balance FROM ralvenor_v_bitacora_payment_notes WHERE payment_note_id = @p0", note)))
+        ' The order's line (PurchaseOrderFormOLD, the Bitacora) shows the advance paid.
+        Dim line = Db.Table("SELECT status_advance_payment, advance_payment_usd FROM ralvenor_v_purchase_order_detail WHERE purchase_order_id = @p0", pos(0))
+        Assert.Equal("Pagado", CStr(line.Rows(0)("status_advance_payment")))
+        Assert.Equal(300D, CDec(line.Rows(0)("advance_payment_usd")))
     End Sub
 
 End Class
