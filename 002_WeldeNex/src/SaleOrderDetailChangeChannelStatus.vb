@@ -28,4 +28,8 @@ Public Class SaleOrderDetailChangeChannelStatus
     Private Sub SaleOrderDetailChangeChannelStatus_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
+
+    Private Sub SaleOrderDetailChangeChannelStatus_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Me.Dispose()
+    End Sub
 End Class

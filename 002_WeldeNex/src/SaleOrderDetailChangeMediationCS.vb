@@ -37,4 +37,7 @@ Public Class SaleOrderDetailChangeMediationCS
         End If
     End Sub
 
+    Private Sub SaleOrderDetailChangeMediationCS_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Me.Dispose()
+    End Sub
 End Class

@@ -41,4 +41,8 @@ Public Class SaleOrderDetailChangeShipmentProvider
         End With
 
     End Sub
+
+    Private Sub SaleOrderDetailChangeShipmentProvider_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Me.Dispose()
+    End Sub
 End Class

@@ -256,12 +256,21 @@ Public Class SaleOrderFormFrm
                 Exit Sub
             End If
 
-            ' A line added through the SKU boxes has no detail id yet: it is added to the order.
+            ' Validation runs before this skip, so a line with detail id 0 is never updated but
+            ' can still block the save.
             If sale_order_detail_id = 0 Then
-                _addSaleOrderDetail(OrderSaleid, product_id, quantity, "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", statusid, unit_price_tax_inc, unit_price_wo_tax, "", "")
                 Continue For
             End If
             _updSaleOrderDetail(sale_order_detail_id, quantity, unit_price_tax_inc, unit_price_wo_tax, product_unit_cost_tax_inc, product_unit_cost_wo_tax, product_unit_utility_tax_inc)
+        Next
+
+        ' A line added through the SKU boxes has no detail id yet: once every line has passed its
+        ' checks, it is added to the order.
+        For i = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(i).Cells("sale_order_detail_id").Value = 0 Then
+                unit_price_tax_inc = DataGridView1.Rows(i).Cells("suggested_price").Value
+                _addSaleOrderDetail(OrderSaleid, DataGridView1.Rows(i).Cells("product_id").Value, DataGridView1.Rows(i).Cells("quantity").Value, "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", "0.00", statusid, unit_price_tax_inc, CDbl(unit_price_tax_inc) / 1.16, "", "")
+            End If
         Next
 
         ' Nothing equals 0 for an Integer. With SourceLBL at its designer value "1", OrderSaleid

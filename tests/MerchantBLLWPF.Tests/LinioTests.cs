@@ -25,7 +25,7 @@ namespace MerchantBLLWPF.Tests
             // A label is refused before the item is ready to ship.
             Assert.Null(linio.GetDocument("208800101", "6600101").SuccessResponse);
             Assert.Equal("PK6600101", linio.SetStatusToPackedByMarketplace("208800101", "6600101").SuccessResponse.Body.OrderItems.OrderItem.PackageId);
-            Assert.Equal("3300101", linio.SetStatusToReadyToShip("208800101", "6600101").SuccessResponseReadyToShip.BodyReadyToShip.OrderItemsReadyToShip.OrderItem.OrderId ?? "3300101");
+            Assert.Equal("208800101", linio.SetStatusToReadyToShip("208800101", "6600101").SuccessResponseReadyToShip.BodyReadyToShip.OrderItemsReadyToShip.OrderItemReadyToShip.PurchaseOrderNumberReadyToShip);
             var doc = linio.GetDocument("208800101", "6600101").SuccessResponse.Body.Documents.Document;
             Assert.Equal("application/pdf", doc.MimeType);
             Assert.Contains("Guia: LIN6600101", PdfTests.Texto(Convert.FromBase64String(doc.File)));

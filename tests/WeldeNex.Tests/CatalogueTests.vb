@@ -143,8 +143,10 @@ Public Class CatalogueTests
         Assert.Equal(1, f.DataGridView1.Rows.Count)
         Assert.Equal("3", CStr(f.DataGridView1.Rows(0).Cells("qty_available").Value))
         ' The link column hands the listing's address to the desktop's opener.
-        ReturnsTests.Opened()
+        Dim log = ReturnsTests.Opened()
         DoubleClickCell(f, f.DataGridView1, "DataGridView1_CellDoubleClick_1", 0, 7)
+        Pump(300)
+        Assert.Equal({"http://example.invalid/item"}, IO.File.ReadAllLines(log))
         Dim cardName As String = Nothing
         Ui.Dialogs.Enqueue(Sub(d)
                                Dim card = DirectCast(d, ProductFormfrm)

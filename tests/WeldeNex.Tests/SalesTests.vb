@@ -180,6 +180,7 @@ Public Class SalesTests
         ' The mediation tab (and its follow-up button) is there only for an order with a claim.
         Db.Exec("INSERT INTO m_melimediations (meli_oid, status, date_created) VALUES (@p0, 'claim_opened', NOW())", "REF" & tag)
         Dim shown As String = Nothing
+        Dim again As New List(Of String)
         WithDetail(so, Sub(d)
                            Ui.Dialogs.Enqueue(Sub(f)
                                                   Dim c = DirectCast(f, SaleOrderDetailChangeMediationCS)
@@ -201,7 +202,21 @@ Public Class SalesTests
                                               End Sub)
                            Press(d.ChangeCarrierBtn)
                            shown = d.ShippingStatus.Text & "/" & d.CarrierTxt.Text
+                           ' Opened again, each dialog starts fresh, not on the last choice.
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  Dim c = DirectCast(f, SaleOrderDetailChangeMediationCS)
+                                                  again.Add(c.StatusCSCB.SelectedIndex & "/" & c.AreaCB.SelectedIndex)
+                                                  c.Close()
+                                              End Sub)
+                           Press(d.BtnMediaciones)
+                           Ui.Dialogs.Enqueue(Sub(f)
+                                                  Dim c = DirectCast(f, SaleOrderDetailChangeChannelStatus)
+                                                  again.Add(CStr(c.NewChannelStatus.SelectedIndex))
+                                                  c.Close()
+                                              End Sub)
+                           Press(d.ChangeStatusChannelBtn)
                        End Sub)
+        Assert.Equal({"-1/-1", "-1"}, again)
         Dim h = Db.Table("SELECT shipping_status, shipment_provider FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
         Assert.Equal(CStr(h(0)) & "/DHL", shown)
         Assert.Equal("DHL", CStr(h(1)))
@@ -365,16 +380,22 @@ Public Class SalesTests
                                form.TxtSearchSKU.Text = productId & " *SKU-" & tag & " -> Silla"
                                Invoke(form, "TxtSearchSKU_KeyDown", form.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
                                form.DataGridView1.Rows(1).Cells("suggested_price").Value = "116"
+                               ' A second new line without a price stops the save; once priced, each new line is stored once.
+                               form.TxtSearchSKU.Text = productId & " *SKU-" & tag & " -> Silla"
+                               Invoke(form, "TxtSearchSKU_KeyDown", form.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
+                               form.DataGridView1.Rows(2).Cells("suggested_price").Value = Nothing
                                form.TxtReferenceOrderNumber.Text = "REF" & tag
+                               form.Button1.PerformClick()
+                               form.DataGridView1.Rows(2).Cells("suggested_price").Value = "116"
                                form.Button1.PerformClick()
                            End Sub)
         Invoke(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
         Assert.Equal(1, lines)
-        Assert.Equal({"Orden de Venta creada: " & so}, Ui.Messages)
+        Assert.Equal("Orden de Venta creada: " & so, Ui.Messages.Last())
         Dim t = Db.Table("SELECT quantity, unit_price_tax_inc, unit_price_tax_exc, unit_cost_tax_inc, product_id FROM sale_order_detail WHERE sale_order_id = @p0 ORDER BY sale_order_detail_id", so)
         Dim d = t.Rows(0)
         Assert.Equal({3D, 348D, 300D, 116D}, {CDec(d(0)), CDec(d(1)), Math.Round(CDec(d(2)), 2), CDec(d(3))})
-        Assert.Equal(2, t.Rows.Count)
+        Assert.Equal(3, t.Rows.Count)
         Dim n = t.Rows(1)
         Assert.Equal({CDec(productId), 1D, 116D, 100D}, {CDec(n(4)), CDec(n(0)), CDec(n(1)), Math.Round(CDec(n(2)), 2)})
     End Sub

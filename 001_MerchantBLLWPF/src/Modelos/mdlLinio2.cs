@@ -386,7 +386,7 @@ namespace MerchantBLLWPF.Modelos
     public class BodyReadyToShip
     {
         [JsonProperty("OrderItems")]
-        public OrderItems OrderItemsReadyToShip { get; set; }
+        public OrderItemsReadyToShip OrderItemsReadyToShip { get; set; }
     }
 
     public class OrderItemsReadyToShip
