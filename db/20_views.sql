@@ -378,7 +378,8 @@ LEFT JOIN supplier AS s ON s.supplier_id = h.supplier_id;
 
 -- Purchase lines with their quotation costs, container and the payments made (payment_note_purchase by type:
 -- 2 advance, 3 final, 8 special price, 7 tax); a stage not yet paid shows its amount due in total_usd_* (advance 30%,
--- rest 70% of the line, tax the quote's arancel + dta), which Binacle sums as pending.
+-- rest 70% of the line, tax the quote's arancel + dta), which Binacle sums as pending; a line in several containers
+-- gives its amounts due on its first container's row only (0 on the others), so it counts once.
 CREATE VIEW ralvenor_v_purchase_order_detail AS
 SELECT d.purchase_order_detail_id, d.purchase_order_id, h.supplier_id, s.supplier_name, d.product_id, p.product_name, p.seller_sku,
        d.quantity, d.unit_cost_tax_exc, d.quote_id, st.status_name, d.date_add AS date_created,
@@ -389,15 +390,15 @@ SELECT d.purchase_order_detail_id, d.purchase_order_id, h.supplier_id, s.supplie
        (d.quantity * d.unit_cost_tax_exc * IFNULL(IFNULL(d.exchange_type, q.exchange_type),0)) AS total_mxn,
        pa.amount_usd AS advance_payment_usd, pa.amount_usd * pa.exchange_type AS advance_payment_mxn, pa.date_payment AS date_payment_advance,
        pa.exchange_type AS exchange_type_advance_payment, IF(pa.amount_usd IS NULL,'Pendiente','Pagado') AS status_advance_payment,
-       pa.date_payment AS date_advance, pa.exchange_type AS exchange_type_advance, IFNULL(pa.amount_usd, d.quantity * d.unit_cost_tax_exc * 0.30) AS total_usd_advance,
+       pa.date_payment AS date_advance, pa.exchange_type AS exchange_type_advance, IFNULL(pa.amount_usd, IF(co.container_id > cf.container_id, 0, d.quantity * d.unit_cost_tax_exc * 0.30)) AS total_usd_advance,
        pa.amount_usd * pa.exchange_type AS total_mxn_advance, IF(pa.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_advance,
        pf.amount_usd AS final_payment_usd, pf.amount_usd * pf.exchange_type AS final_payment_mxn, pf.date_payment AS date_payment_final,
        pf.exchange_type AS exchange_type_final_payment, IF(pf.amount_usd IS NULL,'Pendiente','Pagado') AS status_final_payment,
-       pf.date_payment AS date_rest, pf.exchange_type AS exchange_type_rest, IFNULL(pf.amount_usd, d.quantity * d.unit_cost_tax_exc * 0.70) AS total_usd_rest,
+       pf.date_payment AS date_rest, pf.exchange_type AS exchange_type_rest, IFNULL(pf.amount_usd, IF(co.container_id > cf.container_id, 0, d.quantity * d.unit_cost_tax_exc * 0.70)) AS total_usd_rest,
        pf.amount_usd * pf.exchange_type AS total_mxn_rest, IF(pf.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_rest,
        ps.amount_usd AS special_payment_usd, ps.amount_usd * ps.exchange_type AS special_payment_mxn, ps.date_payment AS date_payment_sub,
        ps.exchange_type AS exchange_type_special_payment, IF(ps.amount_usd IS NULL,'Pendiente','Pagado') AS status_special_payment,
-       pt.date_payment AS date_tax, pt.exchange_type AS exchange_type_tax, IFNULL(pt.amount_usd, IFNULL(q.arancel,0) + IFNULL(q.dta,0)) AS total_usd_tax,
+       pt.date_payment AS date_tax, pt.exchange_type AS exchange_type_tax, IFNULL(pt.amount_usd, IF(co.container_id > cf.container_id, 0, IFNULL(q.arancel,0) + IFNULL(q.dta,0))) AS total_usd_tax,
        pt.amount_usd * pt.exchange_type AS total_mxn_tax, IF(pt.amount_usd IS NULL,'Pendiente','Pagado') AS status_payment_tax
 FROM purchase_order_detail AS d
 LEFT JOIN purchase_order_header AS h ON h.purchase_order_id = d.purchase_order_id
@@ -406,6 +407,8 @@ LEFT JOIN product AS p ON p.product_id = d.product_id
 LEFT JOIN purchase_order_status AS st ON st.purchase_order_status_id = d.purchase_order_status_id
 LEFT JOIN quotation_items AS q ON q.quote_id = d.quote_id
 LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = d.product_id
+LEFT JOIN (SELECT purchase_order_id, product_id, MIN(container_id) AS container_id FROM container_oc_product
+           GROUP BY purchase_order_id, product_id) AS cf ON cf.purchase_order_id = d.purchase_order_id AND cf.product_id = d.product_id
 LEFT JOIN container AS c ON c.container_id = co.container_id
 LEFT JOIN (SELECT x.source_id, x.product_id, SUM(x.amount_payed_usd) AS amount_usd, MAX(n.exchange_type) AS exchange_type, MAX(n.date_payment) AS date_payment
            FROM payment_note_purchase AS x JOIN payment_note AS n ON n.payment_note_id = x.payment_note_id
@@ -420,21 +423,22 @@ LEFT JOIN (SELECT x.source_id, x.product_id, SUM(x.amount_payed_usd) AS amount_u
            FROM payment_note_purchase AS x JOIN payment_note AS n ON n.payment_note_id = x.payment_note_id
            WHERE x.payment_type_id = 7 GROUP BY x.source_id, x.product_id) AS pt ON pt.source_id = d.purchase_order_id AND (pt.product_id = d.product_id OR pt.product_id = 0);
 
--- Quotations with container and the pay notes applied (advance 2, final without subtotal 3, subtotal 8).
+-- Quotations with container and the pay notes applied, by type as AccountingPaymentNoteDetail reads them (advance 2,
+-- subtotal 3, final without subtotal 8); a note applied to the whole order (product_id 0) counts for each of its lines.
 CREATE VIEW ralvenor_v_bitacora_quote_ligth AS
 SELECT q.quote_id, q.product_id, p.product_name, p.seller_sku, q.supplier_id, s.supplier_name, q.quantity, q.unit_cost, q.special_price,
        q.exchange_type, q.cbm AS CBM, q.m3 AS M3, q.seafreight, q.landfreight, q.aduana, q.arancel AS Arancel, q.dta, q.nom, q.aditional_cost,
        q.production_days, q.date_production, q.current_status_id, qs.status_name AS quote_current_status_name, u.user_name,
        d.purchase_order_id, co.container_id, c.container_name, c.date_arrival, c.date_delivery,
        (q.quantity * q.unit_cost * 0.30) AS advance_USD, (q.quantity * q.unit_cost * 0.30 * IFNULL(q.exchange_type,0)) AS advance_mxn,
-       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id = q.product_id AND x.payment_type_id = 2 LIMIT 1) AS advance_payment_note_id,
+       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 2 LIMIT 1) AS advance_payment_note_id,
        (q.quantity * q.unit_cost * 0.70) AS subtotal_usd, (q.quantity * q.unit_cost * 0.70 * IFNULL(q.exchange_type,0)) AS subtotal_mxn,
-       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id = q.product_id AND x.payment_type_id = 8 LIMIT 1) AS subtotal_payment_note_id,
+       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 3 LIMIT 1) AS subtotal_payment_note_id,
        (IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) AS final_payment_wout_sub_usd,
        (IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) * IFNULL(q.exchange_type,0) AS final_payment_wout_sub_mxn,
-       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id = q.product_id AND x.payment_type_id = 3 LIMIT 1) AS final_payment_wout_sub_payment_note_id,
+       (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 8 LIMIT 1) AS final_payment_wout_sub_payment_note_id,
        (q.quantity * q.unit_cost - IFNULL((SELECT SUM(x.amount_payed_usd) FROM payment_note_purchase AS x
-          WHERE x.source_id = d.purchase_order_id AND x.product_id = q.product_id),0)) AS pago_restante
+          WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0)),0)) AS pago_restante
 FROM quotation_items AS q
 LEFT JOIN product AS p ON p.product_id = q.product_id
 LEFT JOIN supplier AS s ON s.supplier_id = q.supplier_id
@@ -444,16 +448,17 @@ LEFT JOIN purchase_order_detail AS d ON d.quote_id = q.quote_id
 LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = q.product_id
 LEFT JOIN container AS c ON c.container_id = co.container_id;
 
--- Purchase lines loaded into a container, with their quotation costs; m3 is the space the line takes in it (m3_used).
+-- Purchase lines loaded into a container, with their quotation costs; m3 is the space the line takes in it (m3_used);
+-- payment_usd/mxn: the notes applied to the line or to its whole order (product_id 0).
 CREATE VIEW ralvenor_v_container_oc_product AS
 SELECT co.container_id, co.purchase_order_id, co.product_id, co.m3_used, p.product_name, p.seller_sku, s.supplier_name,
        d.quantity, d.unit_cost_tax_exc, st.status_name, d.date_add AS date_created, q.cbm, co.m3_used AS m3, q.seafreight, q.landfreight,
        q.aduana, q.arancel, q.dta, q.nom, q.aditional_cost, q.special_price, IFNULL(d.exchange_type, q.exchange_type) AS exchange_type,
        (d.quantity * d.unit_cost_tax_exc) AS total_usd,
        (d.quantity * d.unit_cost_tax_exc * IFNULL(IFNULL(d.exchange_type, q.exchange_type),0)) AS total_mxn,
-       (SELECT IFNULL(SUM(x.amount_payed_usd),0) FROM payment_note_purchase AS x WHERE x.source_id = co.purchase_order_id AND x.product_id = co.product_id) AS payment_usd,
+       (SELECT IFNULL(SUM(x.amount_payed_usd),0) FROM payment_note_purchase AS x WHERE x.source_id = co.purchase_order_id AND x.product_id IN (co.product_id, 0)) AS payment_usd,
        (SELECT IFNULL(SUM(x.amount_payed_usd * n.exchange_type),0) FROM payment_note_purchase AS x JOIN payment_note AS n ON n.payment_note_id = x.payment_note_id
-         WHERE x.source_id = co.purchase_order_id AND x.product_id = co.product_id) AS payment_mxn
+         WHERE x.source_id = co.purchase_order_id AND x.product_id IN (co.product_id, 0)) AS payment_mxn
 FROM container_oc_product AS co
 LEFT JOIN purchase_order_detail AS d ON d.purchase_order_id = co.purchase_order_id AND d.product_id = co.product_id
 LEFT JOIN purchase_order_header AS h ON h.purchase_order_id = co.purchase_order_id

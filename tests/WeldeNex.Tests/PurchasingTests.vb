@@ -460,7 +460,7 @@ Public Class PurchasingTests
     Public Sub PurchaseLogs_FindTheOrderLineAndTheQuoteBySku()
         Dim q = AddQuote()
         Dim po = AddPurchaseOrder(q)
-        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 20)", AddContainer(68), po, productId)
+        Db.Exec("INSERT INTO container_oc_product (container_id, purchase_order_id, product_id, m3_used) VALUES (@p0, @p1, @p2, 20), (@p3, @p1, @p2, 5)", AddContainer(68), po, productId, AddContainer(58))
 
         Dim bc = DirectCast(OpenMenu(main.BitacoraComprasMenuItem), BitacoraCompras)
         bc.SearchTxt.Text = "SKU-" & tag
@@ -471,7 +471,7 @@ Public Class PurchasingTests
         bn.SearchTxt.Text = "SKU-" & tag
         bn.Button3.PerformClick()
         Assert.Equal("CONT-" & tag & "-68", CStr(RowOf(bn.DataGridView1, "purchase_order_id", po).Cells("container_name").Value))
-        ' Nothing paid yet: advance 30% + rest 70% of 10 x 5 USD, no taxes; a rate typed converts it to MXN.
+        ' Nothing paid yet: advance 30% + rest 70% of 10 x 5 USD (counted once, though the line is in two containers), no taxes; a rate typed converts it to MXN.
         Assert.Equal("50.00", bn.AccumulatedTtx.Text)
         bn.exchangeTypeTxt.Text = "19.5"
         Invoke(bn, "exchangeTypeTxt_KeyDown", bn.exchangeTypeTxt, New KeyEventArgs(Keys.Enter))
@@ -480,10 +480,15 @@ Public Class PurchasingTests
         Invoke(bn, "exchangeTypeTxt_Leave", bn.exchangeTypeTxt, EventArgs.Empty)
         Assert.Equal("1,000.00", bn.amountMxnTxt.Text)
 
+        ' A subtotal (type 3) note applied to the whole order (AplicarPago): the quote and the container lines show it.
+        Dim note = CInt(Db.Exec("INSERT INTO payment_note (supplier_id, amount_usd, payment_type_id, bank_type_id, date_payment, date_created) VALUES (@p0, 35, 3, 1, NOW(), NOW())", supplierId))
+        ModelPayNotes._addPayNotetoPurchaseOrder(note, po, 35D, 3)
         Dim pq = DirectCast(OpenMenu(main.PaymentQuoteListMenuItem), PaymentQuoteList)
         pq.SearchTxt.Text = "SKU-" & tag
         pq.Button3.PerformClick()
-        Assert.Equal(CStr(po), CStr(RowOf(pq.DataGridView1, "quote_id", q).Cells("purchase_order_id").Value))
+        Dim quoteRow = RowOf(pq.DataGridView1, "quote_id", q)
+        Assert.Equal({CStr(po), CStr(note), "15.0000"}, {"purchase_order_id", "subtotal_payment_note_id", "pago_restante"}.Select(Function(c) Convert.ToString(quoteRow.Cells(c).Value)))
+        Assert.Equal(35D, CDec(Db.Scalar("SELECT MIN(payment_usd) FROM ralvenor_v_container_oc_product WHERE purchase_order_id = @p0", po)))
         Assert.Empty(Ui.Messages)
     End Sub
 
