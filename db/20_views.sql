@@ -119,7 +119,8 @@ SELECT v.sale_order_id, v.sale_order_detail_id, v.reference_order_number, v.cust
        v.warehouse_id
 FROM v_getSaleOrderDetailList2 AS v;
 
--- Lines to pick: the sale line with the tracking label and the location it is to be taken from.
+-- Lines to pick: the sale line with the tracking label and the location it is to be taken from; for a kit,
+-- location_id_kit lists the location of each component (0 where none holds it), comma-separated in kit_id order.
 CREATE VIEW v_getOrderlistSalidasMenudeo AS
 SELECT v.*,
        (SELECT tn.tracking_base64 FROM sale_order_tracking_number AS tn WHERE tn.sale_order_id = v.sale_order_id
@@ -130,8 +131,9 @@ SELECT v.*,
          AND x.location_type_id IN (1,6) AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1) AS location_name,
        (SELECT x.barcode FROM mu_v_product_to_location AS x WHERE x.product_id = v.product_id AND x.warehouse_id = 28
          AND x.location_type_id IN (1,6) AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1) AS location_barcode,
-       (SELECT x.location_id FROM product_kit AS k JOIN mu_v_product_to_location AS x ON x.product_id = k.kit_product_id
-         WHERE k.product_id = v.product_id AND x.warehouse_id = 28 AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1) AS location_id_kit,
+       (SELECT GROUP_CONCAT(IFNULL((SELECT x.location_id FROM mu_v_product_to_location AS x WHERE x.product_id = k.kit_product_id
+         AND x.warehouse_id = 28 AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1), 0) ORDER BY k.kit_id)
+         FROM product_kit AS k WHERE k.product_id = v.product_id) AS location_id_kit,
        pi.qty_available_almex, pi.qty_available_mkz
 FROM v_getSaleOrderDetailList2 AS v
 LEFT JOIN mu_v_productinfo AS pi ON pi.product_id = v.product_id;

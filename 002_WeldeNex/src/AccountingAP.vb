@@ -198,6 +198,7 @@ Public Class AccountingAP
             ' Binding comes after the columns are set up, so rows fill through DataPropertyName
             ' rather than through generated columns.
             DataGridView1.DataSource = ds_orderlist.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..."
 
             'TOTALES

@@ -164,6 +164,7 @@ Public Class AccountingPayNotesList
             DataGridView1.Columns(8).Width = 50
             DataGridView1.Columns(8).ReadOnly = True
             DataGridView1.DataSource = dsTbl.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..."
         End If
     End Sub

@@ -279,6 +279,7 @@ Public Class AccountingPurchaseOrderList
             ' Binding happens after the columns are defined. With AutoGenerateColumns off, only
             ' these 25 columns appear.
             DataGridView1.DataSource = _ds.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..."
         End If
     End Sub

@@ -314,6 +314,7 @@ Public Class BitacoraCompras
 
       ' The data source is set last, so binding uses the DataPropertyName values defined above.
       .DataSource = _ds_orderlist.Tables(0)
+      .AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
       MDIParent1.MDIMessage_lbl.Text = "..."
     End With
 

@@ -458,6 +458,7 @@ Public Class BitacoraVentas
 
             ' Binding comes after the layout, so the rows fill the columns defined above.
             DataGridView1.DataSource = _ds_orderlist.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..."
             _getTotals()
         End If

@@ -527,6 +527,7 @@ Public Class BitacoraVentasBalance
             DataGridView1.Columns(39).Visible = True
 
             DataGridView1.DataSource = ds.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
 
             MDIParent1.MDIMessage_lbl.Text = "..."
 

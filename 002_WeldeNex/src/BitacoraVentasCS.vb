@@ -607,6 +607,7 @@ Public Class BitacoraVentasCS
 
 
                 .DataSource = ds_warehouse_delivery_order.Tables(0)
+                .AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
                 MDIParent1.MDIMessage_lbl.Text = "..."
                 ' Totals read the grid cells, so they must run after the data source is set.
                 _getTotals()

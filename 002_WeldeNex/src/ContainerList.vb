@@ -225,6 +225,7 @@ Public Class ContainerList
             DataGridView1.Columns(16).ReadOnly = True
 
             DataGridView1.DataSource = dsSearchContainer.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..."
         End If
 

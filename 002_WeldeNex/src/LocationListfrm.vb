@@ -99,6 +99,7 @@ Public Class LocationListfrm
             DataGridView1.Columns(13).DataPropertyName = "active"
             ' The source is bound last, after every column has its DataPropertyName.
             DataGridView1.DataSource = ds_LocationList.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
         Else
             ' With no rows the grid stays empty after the reset above, and the checkbox column
             ' does not exist.

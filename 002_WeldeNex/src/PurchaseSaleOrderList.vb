@@ -414,6 +414,7 @@ Public Class PurchaseSaleOrderList
         ' The DataSource is assigned only after every column is defined, so binding fills the
         ' columns configured above.
         DataGridView1.DataSource = _ds.Tables(0)
+        DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
         Mdiparent1.MDIMessage_lbl.Text = "..."
     End Sub
 

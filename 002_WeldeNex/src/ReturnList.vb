@@ -409,6 +409,7 @@ Public Class ReturnList
             ' The data source is bound only after all columns are named, so each DataPropertyName
             ' is already set when the rows arrive.
             DataGridView1.DataSource = DS.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             WeldeNex.MDIParent1.MDIMessage_lbl.Text = "..."
         End If
 

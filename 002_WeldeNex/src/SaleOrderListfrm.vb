@@ -376,6 +376,7 @@ Public Class SaleOrderListfrm
             DataGridView1.Columns(34).Visible = False
 
             DataGridView1.DataSource = ds_data.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             ' The status text is set back only when rows were found. After an empty result it
             ' keeps "Ejecutando query...".
             MDIParent1.MDIMessage_lbl.Text = "..."

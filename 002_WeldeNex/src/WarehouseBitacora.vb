@@ -462,6 +462,7 @@ Public Class WarehouseBitacora
             DataGridView1.Columns(28).Visible = False
 
             DataGridView1.DataSource = ds.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
 
             MDIParent1.MDIMessage_lbl.Text = "..."
         Else

@@ -180,6 +180,7 @@ Public Class WarehousePickingList
 
         ' The data source is set only after all columns exist, so the rows bind to them.
         DataGridView1.DataSource = _ds.Tables(0)
+        DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
         mdiparent1.MDIMessage_lbl.Text = "..."
 
     End Sub

@@ -487,6 +487,7 @@ Public Class WarehouseStockMoves
             ' Binding comes after the columns are set. DataPropertyName must match the SQL
             ' aliases, so renaming an alias in the query leaves that grid column empty.
             DataGridView1.DataSource = ds_orderlist.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             MDIParent1.MDIMessage_lbl.Text = "..." 'Limpiando mensaje Query Ejecuta 
         Else
             GroupBox2.Text = "Resultado: 0"

@@ -63,6 +63,7 @@ Public Class PaymentsTests
         Dim main = Start()
         Dim list = SearchLines(main, supplier)
         Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         list.ActionMerchantCB.SelectedItem = "CrearNotaPago"
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
         list.Button2.PerformClick()
@@ -203,6 +204,7 @@ Public Class PaymentsTests
         list.CBSupplier_id.SelectedValue = supplier
         list.Button3.PerformClick()
         Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         Dim row = list.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("paynote_id").Value = second)
         list.DataGridView1.CurrentCell = row.Cells(1)
         Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
@@ -238,6 +240,7 @@ Public Class PaymentsTests
         list.Button3.PerformClick()
         Assert.Equal(2, list.DataGridView1.Rows.Count)
         Assert.Equal("75.50", list.TXTTotalAmount.Text)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         list.StatusIdCB.SelectedValue = 1
         list.Button3.PerformClick()
         Assert.Equal(1, list.DataGridView1.Rows.Count)

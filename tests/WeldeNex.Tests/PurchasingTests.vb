@@ -288,6 +288,7 @@ Public Class PurchasingTests
     Public Sub ContainerList_StatusMovesOneStepForwardAndBackOnlyWithASupervisor()
         Dim c = AddContainer(68)
         Dim cl = SearchContainers()
+        Assert.Equal("", Unreadable(cl.DataGridView1))
         Dim tracked = CLng(Db.Scalar("SELECT COUNT(*) FROM container_status_tracking"))
         SetStatus(cl, c, 2)
         Assert.Equal(2, ContainerStatus(c))
@@ -439,6 +440,7 @@ Public Class PurchasingTests
         Dim psl = DirectCast(OpenMenu(main.PurchaseSaleOrderListMenuItem), PurchaseSaleOrderList)
         psl.SearchTxt.Text = "SKU-" & tag
         psl.Button3.PerformClick()
+        Assert.Equal("", Unreadable(psl.DataGridView1))
         RowOf(psl.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
         psl.ActionMerchantCB.SelectedItem = "Dropshipping"
         OnDialog(Of WarehouseDeliveryOrderListDropshippingWarehouseList)(Sub(p)
@@ -465,6 +467,7 @@ Public Class PurchasingTests
         Dim bc = DirectCast(OpenMenu(main.BitacoraComprasMenuItem), BitacoraCompras)
         bc.SearchTxt.Text = "SKU-" & tag
         bc.Button3.PerformClick()
+        Assert.Equal("", Unreadable(bc.DataGridView1))
         Assert.Equal("Silla " & tag, CStr(RowOf(bc.DataGridView1, "purchase_order_id", po).Cells("product_name").Value))
 
         Dim bn = DirectCast(OpenMenu(main.BinacleMenuItem), Binacle)

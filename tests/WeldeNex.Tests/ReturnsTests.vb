@@ -100,6 +100,7 @@ Public Class ReturnsTests
         Dim main = Start()
         Dim list = Search(main, "DEV-STOCK")
         Assert.Equal(2, list.DataGridView1.Rows.Count)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         list.ActionMerchantCB.SelectedItem = "IngresarInventario"
         Ui.Dialogs.Enqueue(Sub(d)
                                DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431

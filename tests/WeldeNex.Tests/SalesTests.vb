@@ -93,6 +93,7 @@ Public Class SalesTests
         log.SearchTxt.Text = "REF" & tag
         log.Button3.PerformClick()
         Assert.Equal(1, log.DataGridView1.Rows.Count)
+        Assert.Equal("", Unreadable(log.DataGridView1))
         Dim loaded As String = Nothing
         Dim closed = False
         OpenDetail(log, log.DataGridView1, so, Sub(d)
@@ -113,6 +114,7 @@ Public Class SalesTests
         log.SearchTxt.Text = "REF" & tag
         log.Button3.PerformClick()
         Dim row = RowOf(log.DataGridView1, "sale_order_id", so)
+        Assert.Equal("", Unreadable(log.DataGridView1))
         Assert.Equal(400D, CDec(row.Cells("balance").Value))
         Dim loaded As String = Nothing
         OpenDetail(log, log.DataGridView1, so, Sub(d) loaded = d.SaleOrderIdTxt.Text)
@@ -128,6 +130,7 @@ Public Class SalesTests
         log.SearchTxt.Text = ref
         log.Button3.PerformClick()
         RowOf(log.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
+        Assert.Equal("", Unreadable(log.DataGridView1))
         log.Button1.PerformClick()
         Assert.Equal({"¿Esta a punto de hacer un cambio masivo en MERCHANT, desea continuar?"}, Ui.Messages)
         ' The stand-in takes a reference once: sending it again is refused with its reason.
@@ -342,6 +345,7 @@ Public Class SalesTests
         ' A Venta directa order: the search keeps Tipo at "--Todos--".
         Dim so = AddOrder("REF" & tag, type:=2)
         Dim list = SearchOutbound("REF" & tag)
+        Assert.Equal("", Unreadable(list.DataGridView1))
         RowOf(list.DataGridView1, "sale_order_id", so).Cells("chk").Value = True
         list.ActionMerchantCB.SelectedItem = "Cancelar"
         list.Button2.PerformClick()

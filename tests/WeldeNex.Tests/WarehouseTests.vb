@@ -71,14 +71,18 @@ Public Module Wh
     End Function
 
     ''' <summary>
-    ''' The text cells of a grid's first row that cannot show their text, as "column size"; empty when all can.
-    ''' A cell shows it when its column is as wide as the cell's preferred width and its row, less the
-    ''' 2-pixel margin Mono paints within, is taller than the cell's font (Mono paints nothing otherwise).
+    ''' The text cells of a grid's first row, and their column headers, that cannot show their text, as
+    ''' "column size" or "column header widthxheight"; empty when all can.
+    ''' A cell shows it when its column is as wide as the cell's preferred width (a header: as its text)
+    ''' and its row, less the 2-pixel margin Mono paints within, is taller than the cell's font (Mono
+    ''' paints nothing otherwise).
     ''' </summary>
     Public Function Unreadable(grid As DataGridView) As String
-        Return String.Join(" ", grid.Rows(0).Cells.OfType(Of DataGridViewTextBoxCell).
-            Where(Function(c) c.Visible AndAlso (c.Size.Width < c.PreferredSize.Width OrElse c.Size.Height - 2 <= c.InheritedStyle.Font.Height)).
-            Select(Function(c) c.OwningColumn.Name & " " & c.Size.ToString()))
+        Dim cells = grid.Rows(0).Cells.OfType(Of DataGridViewTextBoxCell).Where(Function(c) c.Visible)
+        Return String.Join(" ", cells.Where(Function(c) c.Size.Width < c.PreferredSize.Width OrElse c.Size.Height - 2 <= c.InheritedStyle.Font.Height).
+            Select(Function(c) c.OwningColumn.Name & " " & c.Size.ToString()).Concat(cells.Select(Function(c) c.OwningColumn.HeaderCell).
+            Where(Function(h) h.OwningColumn.Width < TextRenderer.MeasureText(h.OwningColumn.HeaderText, h.InheritedStyle.Font).Width OrElse grid.ColumnHeadersHeight - 2 <= h.InheritedStyle.Font.Height).
+            Select(Function(h) h.OwningColumn.Name & " header " & h.OwningColumn.Width & "x" & grid.ColumnHeadersHeight)))
     End Function
 
     Public Sub TickAll(grid As DataGridView)
@@ -382,6 +386,7 @@ Public Class WarehouseTests
         moves.SearchTxt.Text = CStr(p)
         moves.Button3.PerformClick()
         Assert.Equal(2, moves.DataGridView1.Rows.Count)
+        Assert.Equal("", Unreadable(moves.DataGridView1))
         ' The kardex detail of one product and move type between two dates (its caller sets these).
         Dim kardex As New WarehouseKardexStockMoves With {.kardex_product_id = p, .kardex_move_type_id = 2,
             .kardex_fechaInicio = DateTime.Today.ToString("yyyy-MM-dd"), .kardex_fechaFinal = DateTime.Today.AddDays(1).ToString("yyyy-MM-dd")}
@@ -402,6 +407,7 @@ Public Class WarehouseTests
         list.SearchTxt.Text = sku
         list.Button3.PerformClick()
         Assert.Equal(CStr(so), CStr(list.DataGridView1.Rows(0).Cells("sale_order_id").Value))
+        Assert.Equal("", Unreadable(list.DataGridView1))
         Dim scanned As String = Nothing, selected As String = Nothing
         Ui.Dialogs.Enqueue(Sub(d)
                                Dim f = DirectCast(d, WarehousePickingForm)
@@ -437,6 +443,37 @@ Public Class WarehouseTests
         Assert.Equal(p2 & "|...", scanned)
     End Sub
     <Fact>
+    Public Sub PickingAKitTicksEachComponentAtItsLocation()
+        Dim sku = "KIT-" & Tag
+        Dim bin = CInt(Db.Exec("INSERT INTO location (active, barcode, location_name, location_type_id, warehouse_id) VALUES (1, @p0, @p0, 1, 28)", sku))
+        Dim a = Product(sku & "A", bin, 5), b = Product(sku & "B", 433, 5), kit = Product(sku)
+        Db.Exec("UPDATE product SET is_kit = 1 WHERE product_id = @p0", kit)
+        Db.Exec("INSERT INTO product_kit (product_id, kit_product_id, quantity) VALUES (@p0, @p1, 1), (@p0, @p2, 1)", kit, a, b)
+        SaleOrder(kit, 1)
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.WarehousePickingListMenuItem), WarehousePickingList)
+        list.SearchTxt.Text = sku
+        list.Button3.PerformClick()
+        Dim rows As String = Nothing
+        Ui.Dialogs.Enqueue(Sub(d)
+                               Dim f = DirectCast(d, WarehousePickingForm)
+                               rows = String.Join(" ", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("product_id").Value & "@" & r.Cells("location_id").Value))
+                               Dim scan = Sub(location As String, code As String)
+                                              f.SourceLocationBarCodeTxt.Text = location
+                                              Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                                              f.ProductCodeBarTxt.Text = code
+                                              Fire(f, "ProductCodeBarTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                                          End Sub
+                               scan(sku, sku & "A")
+                               scan("LOC0433", sku & "B")
+                               f.Close()
+                           End Sub)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Pump(300)
+        Assert.Equal(a & "@" & bin & " " & b & "@433", rows)
+        Assert.Equal({"Se han surtido todos los items del kit"}, Ui.Messages)
+    End Sub
+    <Fact>
     Public Sub PackingScanOfOrderAndLabelMarksItShipped()
         Dim p = Product("EMP-" & Tag, 433, 1)
         Dim guide = (DateTime.Now.Ticks Mod 10000000000L).ToString("0000000000")
@@ -466,6 +503,7 @@ Public Class WarehouseTests
         log.SearchTxt.Text = CStr(so)
         log.Button3.PerformClick()
         Assert.Equal(1, log.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells("sale_order_id").Value) = CStr(so)))
+        Assert.Equal("", Unreadable(log.DataGridView1))
     End Sub
     <Fact>
     Public Sub ReturnedParcelIsLoggedAndOpensAReturnForItsOrder()
