@@ -119,8 +119,9 @@ SELECT v.sale_order_id, v.sale_order_detail_id, v.reference_order_number, v.cust
        v.warehouse_id
 FROM v_getSaleOrderDetailList2 AS v;
 
--- Lines to pick: the sale line with the tracking label and the location it is to be taken from; for a kit,
--- location_id_kit lists the location of each component (0 where none holds it), comma-separated in kit_id order.
+-- Lines to pick: the sale line with the tracking label and the location it is to be taken from (a bin of type 1 or 6);
+-- for a kit, location_id_kit lists the location of each component (0 where none holds it), comma-separated in kit_id
+-- order, and is empty for a kit without components.
 CREATE VIEW v_getOrderlistSalidasMenudeo AS
 SELECT v.*,
        (SELECT tn.tracking_base64 FROM sale_order_tracking_number AS tn WHERE tn.sale_order_id = v.sale_order_id
@@ -131,9 +132,9 @@ SELECT v.*,
          AND x.location_type_id IN (1,6) AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1) AS location_name,
        (SELECT x.barcode FROM mu_v_product_to_location AS x WHERE x.product_id = v.product_id AND x.warehouse_id = 28
          AND x.location_type_id IN (1,6) AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1) AS location_barcode,
-       (SELECT GROUP_CONCAT(IFNULL((SELECT x.location_id FROM mu_v_product_to_location AS x WHERE x.product_id = k.kit_product_id
-         AND x.warehouse_id = 28 AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1), 0) ORDER BY k.kit_id)
-         FROM product_kit AS k WHERE k.product_id = v.product_id) AS location_id_kit,
+       IFNULL((SELECT GROUP_CONCAT(IFNULL((SELECT x.location_id FROM mu_v_product_to_location AS x WHERE x.product_id = k.kit_product_id
+         AND x.warehouse_id = 28 AND x.location_type_id IN (1,6) AND x.quantity > 0 ORDER BY x.quantity DESC LIMIT 1), 0) ORDER BY k.kit_id)
+         FROM product_kit AS k WHERE k.product_id = v.product_id), '') AS location_id_kit,
        pi.qty_available_almex, pi.qty_available_mkz
 FROM v_getSaleOrderDetailList2 AS v
 LEFT JOIN mu_v_productinfo AS pi ON pi.product_id = v.product_id;
@@ -426,21 +427,25 @@ LEFT JOIN (SELECT x.source_id, x.product_id, SUM(x.amount_payed_usd) AS amount_u
            WHERE x.payment_type_id = 7 GROUP BY x.source_id, x.product_id) AS pt ON pt.source_id = d.purchase_order_id AND (pt.product_id = d.product_id OR pt.product_id = 0);
 
 -- Quotations with container and the pay notes applied, by type as AccountingPaymentNoteDetail reads them (advance 2,
--- subtotal 3, final without subtotal 8); a note applied to the whole order (product_id 0) counts for each of its lines.
+-- subtotal 3, final without subtotal 8); a note applied to the whole order (product_id 0) counts for each of its lines,
+-- and pago_restante takes a share of it in proportion to the line's amount. A line in several containers gives its
+-- amounts on its first container's row only (0 on the others), so PaymentQuoteList's totals count the quote once.
 CREATE VIEW ralvenor_v_bitacora_quote_ligth AS
 SELECT q.quote_id, q.product_id, p.product_name, p.seller_sku, q.supplier_id, s.supplier_name, q.quantity, q.unit_cost, q.special_price,
        q.exchange_type, q.cbm AS CBM, q.m3 AS M3, q.seafreight, q.landfreight, q.aduana, q.arancel AS Arancel, q.dta, q.nom, q.aditional_cost,
        q.production_days, q.date_production, q.current_status_id, qs.status_name AS quote_current_status_name, u.user_name,
        d.purchase_order_id, co.container_id, c.container_name, c.date_arrival, c.date_delivery,
-       (q.quantity * q.unit_cost * 0.30) AS advance_USD, (q.quantity * q.unit_cost * 0.30 * IFNULL(q.exchange_type,0)) AS advance_mxn,
+       IF(co.container_id > cf.container_id, 0, q.quantity * q.unit_cost * 0.30) AS advance_USD, IF(co.container_id > cf.container_id, 0, q.quantity * q.unit_cost * 0.30 * IFNULL(q.exchange_type,0)) AS advance_mxn,
        (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 2 LIMIT 1) AS advance_payment_note_id,
-       (q.quantity * q.unit_cost * 0.70) AS subtotal_usd, (q.quantity * q.unit_cost * 0.70 * IFNULL(q.exchange_type,0)) AS subtotal_mxn,
+       IF(co.container_id > cf.container_id, 0, q.quantity * q.unit_cost * 0.70) AS subtotal_usd, IF(co.container_id > cf.container_id, 0, q.quantity * q.unit_cost * 0.70 * IFNULL(q.exchange_type,0)) AS subtotal_mxn,
        (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 3 LIMIT 1) AS subtotal_payment_note_id,
-       (IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) AS final_payment_wout_sub_usd,
-       (IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) * IFNULL(q.exchange_type,0) AS final_payment_wout_sub_mxn,
+       IF(co.container_id > cf.container_id, 0, IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) AS final_payment_wout_sub_usd,
+       IF(co.container_id > cf.container_id, 0, (IFNULL(q.seafreight,0) + IFNULL(q.landfreight,0) + IFNULL(q.aduana,0) + IFNULL(q.arancel,0) + IFNULL(q.dta,0) + IFNULL(q.nom,0) + IFNULL(q.aditional_cost,0)) * IFNULL(q.exchange_type,0)) AS final_payment_wout_sub_mxn,
        (SELECT x.payment_note_id FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0) AND x.payment_type_id = 8 LIMIT 1) AS final_payment_wout_sub_payment_note_id,
-       (q.quantity * q.unit_cost - IFNULL((SELECT SUM(x.amount_payed_usd) FROM payment_note_purchase AS x
-          WHERE x.source_id = d.purchase_order_id AND x.product_id IN (q.product_id, 0)),0)) AS pago_restante
+       IF(co.container_id > cf.container_id, 0, q.quantity * q.unit_cost - IFNULL((SELECT SUM(x.amount_payed_usd) FROM payment_note_purchase AS x
+          WHERE x.source_id = d.purchase_order_id AND x.product_id = q.product_id),0)
+          - IFNULL((SELECT SUM(x.amount_payed_usd) FROM payment_note_purchase AS x WHERE x.source_id = d.purchase_order_id AND x.product_id = 0)
+          * d.quantity * d.unit_cost_tax_exc / (SELECT SUM(o.quantity * o.unit_cost_tax_exc) FROM purchase_order_detail AS o WHERE o.purchase_order_id = d.purchase_order_id),0)) AS pago_restante
 FROM quotation_items AS q
 LEFT JOIN product AS p ON p.product_id = q.product_id
 LEFT JOIN supplier AS s ON s.supplier_id = q.supplier_id
@@ -448,6 +453,8 @@ LEFT JOIN quotation_status AS qs ON qs.status_id = q.current_status_id
 LEFT JOIN `user` AS u ON u.user_id = q.user_id
 LEFT JOIN purchase_order_detail AS d ON d.quote_id = q.quote_id
 LEFT JOIN container_oc_product AS co ON co.purchase_order_id = d.purchase_order_id AND co.product_id = q.product_id
+LEFT JOIN (SELECT purchase_order_id, product_id, MIN(container_id) AS container_id FROM container_oc_product
+           GROUP BY purchase_order_id, product_id) AS cf ON cf.purchase_order_id = d.purchase_order_id AND cf.product_id = q.product_id
 LEFT JOIN container AS c ON c.container_id = co.container_id;
 
 -- Purchase lines loaded into a container, with their quotation costs; m3 is the space the line takes in it (m3_used);

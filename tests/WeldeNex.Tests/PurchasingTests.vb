@@ -483,14 +483,21 @@ Public Class PurchasingTests
         Invoke(bn, "exchangeTypeTxt_Leave", bn.exchangeTypeTxt, EventArgs.Empty)
         Assert.Equal("1,000.00", bn.amountMxnTxt.Text)
 
-        ' A subtotal (type 3) note applied to the whole order (AplicarPago): the quote and the container lines show it.
+        ' A second line (10 x 2 USD, not in a container), then a subtotal (type 3) note applied to the whole order (AplicarPago):
+        ' the quotes and the container lines show it; each quote has its share of it still to pay (50 - 25, 20 - 10), counted once.
+        Dim product2 = CInt(Db.Exec("INSERT INTO product (product_name, seller_sku, supplier_id, active, cbm) VALUES (@p0, @p1, @p2, 1, 2)", "Mesa " & tag, "SKU-" & tag & "-2", supplierId))
+        Dim q2 = CInt(Db.Exec("INSERT INTO quotation_items (product_id, supplier_id, quantity, unit_cost, exchange_type, current_status_id, date_production, date_created) VALUES (@p0, @p1, 10, 2, 20, 1, NOW(), NOW())", product2, supplierId))
+        Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, quote_id, product_id, quantity, unit_cost_tax_exc, exchange_type, purchase_order_status_id, date_add) VALUES (@p0, @p1, @p2, 10, 2, 20, 1, NOW())", po, q2, product2)
         Dim note = CInt(Db.Exec("INSERT INTO payment_note (supplier_id, amount_usd, payment_type_id, bank_type_id, date_payment, date_created) VALUES (@p0, 35, 3, 1, NOW(), NOW())", supplierId))
         ModelPayNotes._addPayNotetoPurchaseOrder(note, po, 35D, 3)
         Dim pq = DirectCast(OpenMenu(main.PaymentQuoteListMenuItem), PaymentQuoteList)
         pq.SearchTxt.Text = "SKU-" & tag
         pq.Button3.PerformClick()
         Dim quoteRow = RowOf(pq.DataGridView1, "quote_id", q)
-        Assert.Equal({CStr(po), CStr(note), "15.0000"}, {"purchase_order_id", "subtotal_payment_note_id", "pago_restante"}.Select(Function(c) Convert.ToString(quoteRow.Cells(c).Value)))
+        Assert.Equal({CStr(po), CStr(note)}, {"purchase_order_id", "subtotal_payment_note_id"}.Select(Function(c) Convert.ToString(quoteRow.Cells(c).Value)))
+        Dim due = Function(id As Integer) pq.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells("quote_id").Value) = CStr(id)).Sum(Function(r) CDec(r.Cells("pago_restante").Value))
+        Assert.Equal({25D, 10D}, {due(q), due(q2)})
+        Assert.Equal({"3", "21.00", "49.00"}, {CStr(pq.DataGridView1.Rows.Count), pq.AdvanceUSDTxt.Text, pq.SubTotalUSDTxt.Text})
         Assert.Equal(35D, CDec(Db.Scalar("SELECT MIN(payment_usd) FROM ralvenor_v_container_oc_product WHERE purchase_order_id = @p0", po)))
         Assert.Empty(Ui.Messages)
     End Sub

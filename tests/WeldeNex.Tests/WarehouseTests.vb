@@ -446,7 +446,8 @@ Public Class WarehouseTests
     Public Sub PickingAKitTicksEachComponentAtItsLocation()
         Dim sku = "KIT-" & Tag
         Dim bin = CInt(Db.Exec("INSERT INTO location (active, barcode, location_name, location_type_id, warehouse_id) VALUES (1, @p0, @p0, 1, 28)", sku))
-        Dim a = Product(sku & "A", bin, 5), b = Product(sku & "B", 433, 5), kit = Product(sku)
+        ' A's larger stock at RECEPCION (type 3) is not a bin to pick from.
+        Dim a = Product(sku & "A", bin, 5, 4, 50), b = Product(sku & "B", 433, 5), kit = Product(sku)
         Db.Exec("UPDATE product SET is_kit = 1 WHERE product_id = @p0", kit)
         Db.Exec("INSERT INTO product_kit (product_id, kit_product_id, quantity) VALUES (@p0, @p1, 1), (@p0, @p2, 1)", kit, a, b)
         SaleOrder(kit, 1)
@@ -472,6 +473,19 @@ Public Class WarehouseTests
         Pump(300)
         Assert.Equal(a & "@" & bin & " " & b & "@433", rows)
         Assert.Equal({"Se han surtido todos los items del kit"}, Ui.Messages)
+        ' A kit without components opens with no rows.
+        Dim empty = Product(sku & "E")
+        Db.Exec("UPDATE product SET is_kit = 1 WHERE product_id = @p0", empty)
+        SaleOrder(empty, 1)
+        list.SearchTxt.Text = sku & "E"
+        list.Button3.PerformClick()
+        Ui.Dialogs.Enqueue(Sub(d)
+                               rows = DirectCast(d, WarehousePickingForm).GroupBox3.Text
+                               d.Close()
+                           End Sub)
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
+        Pump(300)
+        Assert.Equal("0 Items", rows)
     End Sub
     <Fact>
     Public Sub PackingScanOfOrderAndLabelMarksItShipped()
