@@ -184,6 +184,7 @@ Public Class PurchaseOrderList
                 .Columns(7).ReadOnly = True
 
                 .DataSource = _ds_orders_list.Tables(0)
+                .AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
             End With
 
             MDIParent1.MDIMessage_lbl.Text = "..."

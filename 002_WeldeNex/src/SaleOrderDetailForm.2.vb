@@ -180,6 +180,7 @@ Partial Public Class SaleOrderDetailForm
             DataGridView1.Columns(2).ReadOnly = True
 
             DataGridView1.DataSource = ds.Tables(0)
+            DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         End If
 
@@ -660,6 +661,7 @@ Partial Public Class SaleOrderDetailForm
             DataGridViewReturnLabel.Columns(5).Resizable = DataGridViewTriState.True
 
             DataGridViewReturnLabel.DataSource = ds.Tables(0)
+            DataGridViewReturnLabel.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         End If
     End Sub

@@ -102,6 +102,7 @@ Partial Public Class SaleOrderDetailForm
             ' The data source is assigned last, after every column has its DataPropertyName, so
             ' the binding fills only the predefined columns.
             WarrantyDataGridView.DataSource = dsOrderItems.Tables(0)
+            WarrantyDataGridView.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         Else
 
@@ -188,6 +189,7 @@ Partial Public Class SaleOrderDetailForm
             ForwardLabelsGridView.Columns(5).Resizable = DataGridViewTriState.True
 
             ForwardLabelsGridView.DataSource = dsOrderItems.Tables(0)
+            ForwardLabelsGridView.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         Else
 
@@ -464,6 +466,7 @@ Partial Public Class SaleOrderDetailForm
 
 
         DataGridViewMediation.DataSource = ds2.Tables(0)
+        DataGridViewMediation.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
 
 

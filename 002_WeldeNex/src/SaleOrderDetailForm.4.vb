@@ -92,6 +92,7 @@ Partial Class SaleOrderDetailForm
             ' The DataSource is set after the columns are declared so each DataPropertyName binds
             ' to its table column.
             DataGridView3.DataSource = ds.Tables(0)
+            DataGridView3.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
         End If
     End Sub
 
@@ -160,6 +161,7 @@ Partial Class SaleOrderDetailForm
             DataGridViewComments.Columns(3).ReadOnly = True
 
             DataGridViewComments.DataSource = ds.Tables(0)
+            DataGridViewComments.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         End If
     End Sub
@@ -278,6 +280,7 @@ Partial Class SaleOrderDetailForm
             DataGridViewReturns.Columns(11).ReadOnly = True
 
             DataGridViewReturns.DataSource = ds.Tables(0)
+            DataGridViewReturns.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
         End If
     End Sub
@@ -344,6 +347,7 @@ Partial Class SaleOrderDetailForm
             MovementsDataGridView.Columns(2).Resizable = DataGridViewTriState.True
 
             MovementsDataGridView.DataSource = ds.Tables(0)
+            MovementsDataGridView.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive too narrow for their text
 
             Dim row As Integer
             Dim Subtotal As Decimal = 0

@@ -413,6 +413,7 @@ Public Class PurchasingTests
         Pick(pl.CBSupplier_id, supplierId)
         pl.Button3.PerformClick()
         Dim row = RowOf(pl.DataGridView1, "purchase_order_id", po)
+        Assert.Equal("", Unreadable(pl.DataGridView1))
         Assert.Equal("Abierta", CStr(row.Cells("status_name").Value))
         row.Cells("chk").Value = True
         pl.ActionMerchantCB.SelectedItem = "AplicarPago"

@@ -88,8 +88,14 @@ Public Class ReturnsTests
         Assert.Equal(sale, CLng(r("sale_order_id")))
         list = Search(main, "DEV-NEW")
         list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(11)
+        Dim returns As String = Nothing
+        Ui.Dialogs.Enqueue(Sub(d)
+                               returns = Unreadable(DirectCast(d, SaleOrderDetailForm).DataGridViewReturns)
+                               d.Close()
+                           End Sub)
         Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(11, 0))
         Assert.Equal("SaleOrderDetailForm", Ui.Seen.Last())
+        Assert.Equal("", returns)
     End Sub
 
     <Fact>

@@ -89,19 +89,22 @@ Public Class SalesTests
     <Fact>
     Public Sub BitacoraVentas_SearchListsTheOrderAndOpensItsDetail()
         Dim so = AddOrder("REF" & tag)
+        Db.Exec("INSERT INTO sale_order_tracking (sale_order_id, sale_order_status_id, user_id, date_created) VALUES (@p0, 1, @p1, NOW())", so, userId)
         Dim log = DirectCast(OpenMenu(main.BitacoraVentasMenuItem), BitacoraVentas)
         log.SearchTxt.Text = "REF" & tag
         log.Button3.PerformClick()
         Assert.Equal(1, log.DataGridView1.Rows.Count)
         Assert.Equal("", Unreadable(log.DataGridView1))
-        Dim loaded As String = Nothing
+        Dim loaded As String = Nothing, cut As String = Nothing
         Dim closed = False
         OpenDetail(log, log.DataGridView1, so, Sub(d)
                                                    loaded = d.SaleOrderIdTxt.Text & "/" & d.ProductIdTXT.Text & "/" & d.CommentTypeCB.Text
+                                                   cut = Unreadable(d.DataGridView1)
                                                    Press(d.BtnCloseForm)
                                                    closed = d.IsDisposed
                                                End Sub)
         Assert.Equal(so & "/" & productId & "/General", loaded)
+        Assert.Equal("", cut)
         Assert.True(closed And log.Enabled)
         Assert.Empty(Ui.Messages)
     End Sub
@@ -110,15 +113,20 @@ Public Class SalesTests
     Public Sub BitacoraVentasBalance_SearchListsTheOrderWithItsStatement()
         Dim so = AddOrder("REF" & tag)
         Db.Exec("INSERT INTO sale_order_statement (reference_order_number, balance, charges, comission, others, shipping_charge) VALUES (@p0, 400, 10, 30, 0, 60)", "REF" & tag)
+        Db.Exec("INSERT INTO m_melimovements (reference_order_number, payment_date, type_operation, amount) VALUES (@p0, NOW(), 'Cobro', 500)", "REF" & tag)
         Dim log = DirectCast(OpenMenu(main.BitacoraVentasBalanceMenuItem), BitacoraVentasBalance)
         log.SearchTxt.Text = "REF" & tag
         log.Button3.PerformClick()
         Dim row = RowOf(log.DataGridView1, "sale_order_id", so)
         Assert.Equal("", Unreadable(log.DataGridView1))
         Assert.Equal(400D, CDec(row.Cells("balance").Value))
-        Dim loaded As String = Nothing
-        OpenDetail(log, log.DataGridView1, so, Sub(d) loaded = d.SaleOrderIdTxt.Text)
+        Dim loaded As String = Nothing, cut As String = Nothing
+        OpenDetail(log, log.DataGridView1, so, Sub(d)
+                                                   loaded = d.SaleOrderIdTxt.Text
+                                                   cut = Unreadable(d.MovementsDataGridView)
+                                               End Sub)
         Assert.Equal(CStr(so), loaded)
+        Assert.Equal("", cut)
         Assert.Empty(Ui.Messages)
     End Sub
 
@@ -156,12 +164,13 @@ Public Class SalesTests
     <Fact>
     Public Sub Detail_CommentAndShippingAddressAreSaved()
         Dim so = AddOrder("REF" & tag)
-        Dim comments = 0
+        Dim comments = 0, cut As String = Nothing
         WithDetail(so, Sub(d)
                            d.TxtSaleOrderComments.Text = "Cliente pide factura"
                            d.CommentTypeCB.SelectedValue = 2
                            Press(d.Button15)
                            comments = d.DataGridViewComments.Rows.Count
+                           cut = Unreadable(d.DataGridViewComments)
                            d.TxtShippingRecipient.Text = "Maria Lopez"
                            d.TxtShippingAddress1.Text = "Calle 5 de Mayo 10"
                            d.TxtShippingPostalcode.Text = "06000"
@@ -169,6 +178,7 @@ Public Class SalesTests
                            Press(d.Button10)
                        End Sub)
         Assert.Equal(1, comments)
+        Assert.Equal("", cut)
         Dim c = Db.Table("SELECT comments, comment_type_id, user_id FROM sale_order_comments WHERE sale_order_id = @p0", so).Rows(0)
         Assert.Equal({"Cliente pide factura", "2", CStr(userId)}, {CStr(c(0)), CStr(c(1)), CStr(c(2))})
         Dim h = Db.Table("SELECT shipping_recipient, shipping_address1, shipping_zipcode FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
@@ -182,9 +192,11 @@ Public Class SalesTests
         Dim so = AddOrder("REF" & tag)
         ' The mediation tab (and its follow-up button) is there only for an order with a claim.
         Db.Exec("INSERT INTO m_melimediations (meli_oid, status, date_created) VALUES (@p0, 'claim_opened', NOW())", "REF" & tag)
-        Dim shown As String = Nothing
+        Db.Exec("INSERT INTO m_melimediations_shipping_details (meli_oid, type, tracking_number, tracking_method, status, sub_status) VALUES (@p0, 'return', 'TRK', 'Fedex', 'delivered', 'returned')", "REF" & tag)
+        Dim shown As String = Nothing, cut As String = Nothing
         Dim again As New List(Of String)
         WithDetail(so, Sub(d)
+                           cut = Unreadable(d.DataGridViewMediation)
                            Ui.Dialogs.Enqueue(Sub(f)
                                                   Dim c = DirectCast(f, SaleOrderDetailChangeMediationCS)
                                                   c.StatusCSCB.SelectedItem = "Afecta"
@@ -220,6 +232,7 @@ Public Class SalesTests
                            Press(d.ChangeStatusChannelBtn)
                        End Sub)
         Assert.Equal({"-1/-1", "-1"}, again)
+        Assert.Equal("", cut)
         Dim h = Db.Table("SELECT shipping_status, shipment_provider FROM sale_order_header WHERE sale_order_id = @p0", so).Rows(0)
         Assert.Equal(CStr(h(0)) & "/DHL", shown)
         Assert.Equal("DHL", CStr(h(1)))
@@ -252,8 +265,14 @@ Public Class SalesTests
     <Fact>
     Public Sub Detail_AutofacturaSendsTheOrderAndShowsTheAnswer()
         Dim so = AddOrder("REF" & tag, customer:=2)
-        WithDetail(so, Sub(d) Press(d.BtnAutofactura))
+        Db.Exec("INSERT INTO autofactura_request (sale_order_id, reference_order_number, request_str, response_str, response_id, date_created) VALUES (@p0, @p1, 'ref', 'ok', '0', NOW())", so, "REF" & tag)
+        Dim cut As String = Nothing
+        WithDetail(so, Sub(d)
+                           cut = Unreadable(d.DataGridView3)
+                           Press(d.BtnAutofactura)
+                       End Sub)
         Assert.Equal({"El pedido esta listo para ser facturado"}, Ui.Messages)
+        Assert.Equal("", cut)
     End Sub
 
     <Fact>
@@ -263,18 +282,20 @@ Public Class SalesTests
             Db.Exec("INSERT INTO shipping_label_info (sale_order_id, tracking_number, carrier_name, service_type, shipment_cost, shipment_type, user_id, date_created) VALUES (@p0, @p1, 'Fedex', 'Express', 100, @p2, @p3, NOW())", so, "GUIA" & t & tag, t, userId)
         Next
         Db.Exec("INSERT INTO sale_order_warranty (sale_order_id, warranty_type_id, comments, user_id, date_created) VALUES (@p0, 1, 'Cambio', @p1, NOW())", so, userId)
-        Dim seen As New List(Of String)
+        Dim seen As New List(Of String), cut As String() = Nothing
         Dim keep = Sub(f As Form)
                        Dim g = f.Controls.OfType(Of DataGridView).Single()
                        seen.Add(f.GetType().Name & ":" & String.Join(",", g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("NoGuia").Value))))
                        f.Close()
                    End Sub
         WithDetail(so, Sub(d)
+                           cut = {Unreadable(d.ForwardLabelsGridView), Unreadable(d.WarrantyDataGridView), Unreadable(d.DataGridViewReturnLabel)}
                            Ui.Dialogs.Enqueue(keep) : Press(d.BtnShippmentList)
                            Ui.Dialogs.Enqueue(keep) : Press(d.BtnShippmentWarranty)
                            seen.Add("grid:" & d.DataGridViewReturnLabel.Rows.Count)
                        End Sub)
         Assert.Equal({"ShippmentList:GUIA1" & tag, "ShipmentWarranty:GUIA3" & tag, "grid:1"}, seen)
+        Assert.Equal({"", "", ""}, cut)
     End Sub
 
     <Fact>
