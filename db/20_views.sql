@@ -148,7 +148,7 @@ LEFT JOIN `user` AS u ON u.user_id = t.user_id;
 -- Invoices (stamped) and self-invoicing requests of a sale order.
 CREATE VIEW mu_v_invoice_info AS
 SELECT i.sale_order_id, i.reference_order_number, i.serie, i.folio, i.UUID, i.invoice_date, i.date_created,
-       NULL AS request_str, NULL AS response_str, NULL AS response_id, i.`type`, i.SAT_status
+       NULL AS request_str, NULL AS response_str, 0 AS response_id, i.`type`, i.SAT_status
 FROM invoice_info AS i
 UNION ALL
 SELECT a.sale_order_id, a.reference_order_number, NULL, NULL, NULL, NULL, a.date_created,

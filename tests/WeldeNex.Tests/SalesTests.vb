@@ -266,13 +266,16 @@ Public Class SalesTests
     Public Sub Detail_AutofacturaSendsTheOrderAndShowsTheAnswer()
         Dim so = AddOrder("REF" & tag, customer:=2)
         Db.Exec("INSERT INTO autofactura_request (sale_order_id, reference_order_number, request_str, response_str, response_id, date_created) VALUES (@p0, @p1, 'ref', 'ok', '0', NOW())", so, "REF" & tag)
-        Dim cut As String = Nothing
+        Db.Exec("INSERT INTO invoice_info (sale_order_id, reference_order_number, serie, folio, UUID, SAT_status, date_created) VALUES (@p0, @p1, 'A', '17', 'UUID-17', 'Vigente', NOW())", so, "REF" & tag)
+        Dim cut As String = Nothing, rows = 0
         WithDetail(so, Sub(d)
                            cut = Unreadable(d.DataGridView3)
+                           rows = d.DataGridView3.Rows.Count
                            Press(d.BtnAutofactura)
                        End Sub)
         Assert.Equal({"El pedido esta listo para ser facturado"}, Ui.Messages)
         Assert.Equal("", cut)
+        Assert.Equal(2, rows)
     End Sub
 
     <Fact>
