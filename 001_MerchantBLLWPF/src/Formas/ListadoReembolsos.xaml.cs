@@ -200,7 +200,7 @@ namespace MerchantBLLWPF.Formas
                     FechaSolicitudDevolucion = dr["FechaSolicitudDevolucion"].ToString(),
                     Observacion = dr["Observacion"].ToString(),
                     TipoDevolucion = dr["TipoDevolucion"].ToString(),
-                    Total = float.Parse(dr["Total"].ToString()).ToString("C"),
+                    Total = decimal.Parse(dr["Total"].ToString()).ToString("C"),
                     bank_name = dr["bank_name"].ToString(),
                     customer_name = dr["customer_name"].ToString(),
                     date_add = dr["date_add"].ToString(),
@@ -208,7 +208,7 @@ namespace MerchantBLLWPF.Formas
                     product_name = dr["product_name"].ToString(),
                     reference_order_number = dr["reference_order_number"].ToString(),
                     shipping_recipient = dr["shipping_recipient"].ToString(),
-                    unit_price_tax_inc = float.Parse(dr["unit_price_tax_inc"].ToString()).ToString("C"),
+                    unit_price_tax_inc = decimal.Parse(dr["unit_price_tax_inc"].ToString()).ToString("C"),
                     TieneComprobante = dr["TieneComprobante"].ToString()
                 }).ToList();
 
