@@ -116,14 +116,14 @@ namespace MerchantBLLWPF.Formas
         }
 
         /// <summary>
-        /// The sum must equal Total exactly, as a double. For example, 0.1 + 0.2 adds up to
-        /// 0.30000000000000004, which does not equal 0.3, so PagosAgregados would be false.
+        /// The amounts are summed as decimal and compared with Total as decimal, so for example
+        /// 0.1 + 0.2 matches a Total of 0.3.
         /// DialogResult is true either way, so callers must check PagosAgregados.
         /// </summary>
         private void CmdGuardar_OnClick(object sender, RoutedEventArgs e)
         {
-            double importe = (from DataRow dr in dtPagos.Rows select (double) dr["mount"]).Sum();
-            PagosAgregados = importe == Total;
+            decimal importe = (from DataRow dr in dtPagos.Rows select (decimal) (double) dr["mount"]).Sum();
+            PagosAgregados = importe == (decimal) Total;
             DialogResult = true;
             this.Close();
         }
