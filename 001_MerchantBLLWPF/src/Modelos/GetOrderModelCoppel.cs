@@ -247,12 +247,10 @@ namespace MerchantBLLWPF.Modelos
         public string Street2 { get; set; }
 
         /// <summary>
-        /// Stored as a number, so the value written back by ToJson is the string form of that long,
-        /// not the original text.
+        /// Stored as text, so the value written back by ToJson is the original text.
         /// </summary>
         [JsonProperty("zip_code")]
-        [JsonConverter(typeof(ParseStringConverter))]
-        public long ZipCode { get; set; }
+        public string ZipCode { get; set; }
 
         [JsonProperty("additional_info")]
         public object AdditionalInfo { get; set; }
