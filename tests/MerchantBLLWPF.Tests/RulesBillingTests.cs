@@ -1,5 +1,6 @@
 using System;
 using MerchantBLLWPF.Modelos;
+using MySqlConnector;
 using Xunit;
 
 namespace MerchantBLLWPF.Tests
@@ -105,6 +106,8 @@ namespace MerchantBLLWPF.Tests
             Assert.True(clsRulesBilling.ReglaDetailGeneral_Trans(consulta));
             Assert.Equal("Mesa", TestDb.Scalar("SELECT description FROM invoice_detail WHERE invoice_id = 56"));
             Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM m_invoice_detail WHERE verified = 1")));
+            // A query that fails reaches the caller, not an empty copy committed as a success.
+            Assert.Throws<MySqlException>(() => clsRulesBilling.ReglaDetailGeneral_Trans("SELECT * FROM no_such_table"));
         }
     }
 }

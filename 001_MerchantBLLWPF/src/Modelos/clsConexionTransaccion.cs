@@ -35,7 +35,7 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                StreamWriter streamWriter = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_InsertUpdateData_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                StreamWriter streamWriter = File.AppendText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_InsertUpdateData_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                 streamWriter.WriteLine("Title: " + ex.Source);
                 streamWriter.WriteLine("Message: " + ex.Message);
                 streamWriter.WriteLine("StackTrace: " + ex.StackTrace);
@@ -43,6 +43,7 @@ namespace MerchantBLLWPF.Modelos
                 streamWriter.WriteLine("Query: " + consulta);
                 streamWriter.WriteLine("================================================");
                 streamWriter.Close();
+                throw;
             }
             return num;
         }
@@ -62,7 +63,7 @@ namespace MerchantBLLWPF.Modelos
             }
             catch (Exception ex)
             {
-                StreamWriter streamWriter = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_GetDataTable_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                StreamWriter streamWriter = File.AppendText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_GetDataTable_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                 streamWriter.WriteLine("Title: " + ex.Source);
                 streamWriter.WriteLine("Message: " + ex.Message);
                 streamWriter.WriteLine("StackTrace: " + ex.StackTrace);
@@ -70,6 +71,7 @@ namespace MerchantBLLWPF.Modelos
                 streamWriter.WriteLine("Query: " + consulta);
                 streamWriter.WriteLine("================================================");
                 streamWriter.Close();
+                throw;
             }
             return dataTable;
         }
