@@ -739,7 +739,7 @@ namespace MerchantBLLWPF.Modelos
                     NombreEstacion = "",
                     FechaHoraSalida = ""
                 };
-                String calle = destino["shipping_address1"].ToString() + " " + destino["shipping_address1"].ToString();
+                String calle = destino["shipping_address1"].ToString() + " " + destino["shipping_address2"].ToString();
                 // The street is cut to at most 100 characters. For example, a 130-character join
                 // keeps only its first 100.
                 if (calle.Length > 100)
@@ -887,7 +887,7 @@ namespace MerchantBLLWPF.Modelos
                     NombreEstacion = "",
                     FechaHoraSalida = ""
                 };
-                String calle = destino["shipping_address1"].ToString() + " " + destino["shipping_address1"].ToString();
+                String calle = destino["shipping_address1"].ToString() + " " + destino["shipping_address2"].ToString();
                 if (calle.Length > 100)
                 {
                     calle = calle.Substring(0, 100);
