@@ -48,7 +48,7 @@ namespace MerchantBLLWPF.Tests
             string libro = Libro("ventas.xlsx", new[] { "sale_order_id", "Número de operación", "customer_id", "Título", "Precio unitario", "Cantidad", "SKU de la publicación" },
                 new object[] { "8803", "ML-8803", "1", "Silla gris", 1160, 2, "SILLA-8803" },
                 new object[] { "8804", "ML-8804", "1", "Otro", 100, 1, "OTRO-8804" },
-                new object[] { "8805", "ML-8803", "1", "Silla gris", 1160, 1, "R8803" });
+                new object[] { "8805", "ML-8803", "1", "Silla & mesa", 999999.99, 1, "R8803" });
             new clsImportaExcel().EnviaAF(libro, 1);
             Assert.Equal("1", TestDb.Scalar("SELECT response_id FROM autofactura_request WHERE sale_order_id = '8803'"));
             Assert.Contains("OK: Venta registrada OK, total 2320.00", (string)TestDb.Scalar("SELECT response_str FROM autofactura_request WHERE sale_order_id = '8803'"));
@@ -56,6 +56,9 @@ namespace MerchantBLLWPF.Tests
             // A category the point of sale does not stock is refused.
             Assert.Contains("ERROR: Partida 0: articulo 99999999 no existe", (string)TestDb.Scalar("SELECT response_str FROM autofactura_request WHERE sale_order_id = '8804'"));
             Assert.Equal("1", TestDb.Scalar("SELECT response_id FROM autofactura_request WHERE sale_order_id = '8805'"));
+            // The price keeps its cents, and the title's reserved form characters travel escaped.
+            Assert.Contains("OK: Venta registrada OK, total 999999.99", (string)TestDb.Scalar("SELECT response_str FROM autofactura_request WHERE sale_order_id = '8805'"));
+            Assert.Contains("items[0][description]=ML-8803_8805_Silla%20%26%20mesa&", (string)TestDb.Scalar("SELECT request_str FROM autofactura_request WHERE sale_order_id = '8805'"));
         }
 
         [Fact]

@@ -137,7 +137,7 @@ namespace MerchantBLLWPF.Modelos
                 // parameters are used for both IN clauses. An empty sheet leaves an empty string
                 // here, and the Substring below then fails.
                 string saleOrders = string.Concat(orders.Rows.Cast<DataRow>().Select((dr, k) => "@so" + k + ","));
-                MySqlParameter[] parametrosOrdenes = orders.Rows.Cast<DataRow>().Select((dr, k) => new MySqlParameter("@so" + k, dr["sale_order_id"]?.ToString())).ToArray();
+                MySqlParameter[] parametrosOrdenes = orders.Rows.Cast<DataRow>().Select((dr, k) => new MySqlParameter("@so" + k, dr["SKU de la publicación"]?.ToString())).ToArray();
                 
                 saleOrders = saleOrders.Substring(0, saleOrders.Length - 1);
 
@@ -159,7 +159,7 @@ namespace MerchantBLLWPF.Modelos
                         string title = order["Título"].ToString();
                         // The sheet price is divided by 1.16 to remove the tax; e.g. 116 becomes
                         // 100. Parsing uses the current culture.
-                        double unitPrice = float.Parse(order["Precio unitario"].ToString()) / 1.16;
+                        double unitPrice = double.Parse(order["Precio unitario"].ToString()) / 1.16;
                         // Quantity must fit in a byte (0 to 255), otherwise parsing throws and the
                         // row is logged as an error.
                         byte quantity = byte.Parse(order["Cantidad"].ToString());
@@ -181,14 +181,14 @@ namespace MerchantBLLWPF.Modelos
                             category = products[0]["category_id"].ToString();
 
                         string param1 = "items[0][stock_id]=" + category;
-                        string param2 = "items[0][description]=" + refOrderNumber + "_" + salordid + "_" + order["Título"]?.ToString();
+                        string param2 = "items[0][description]=" + Uri.EscapeDataString(refOrderNumber + "_" + salordid + "_" + order["Título"]?.ToString());
                         string param3 = "items[0][price]=" + unitPrice.ToString();
                         string param4 = "items[0][discount]=0";
                         string param5 = "items[0][qty]=" + quantity.ToString();
                         string parameters = param1 + "&" + param2 + "&" + param3 + "&" + param4 + "&" + param5 + "&";
                         // The request reference is "<operation>_<sale_order_id>_G" and is placed
                         // before the item fields.
-                        string parameters2 = "ref=" + refOrderNumber + "_" + salordid + "_G";
+                        string parameters2 = "ref=" + Uri.EscapeDataString(refOrderNumber + "_" + salordid + "_G");
                         parameters = parameters.Substring(0, parameters.Length - 1);
                         parameters = parameters2 + "&" + parameters;
                         clsAutoFactura autofactura = new clsAutoFactura();
@@ -213,8 +213,8 @@ namespace MerchantBLLWPF.Modelos
                     {
                         // One log file is created per failing row, named by month, day, minute and
                         // second; two failures within the same second share a name and the later
-                        // write replaces the earlier one.
-                        StreamWriter sw = File.CreateText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
+                        // record is appended after the earlier one.
+                        StreamWriter sw = File.AppendText(Path.Combine(Properties.Settings.Default.ExportRoot, "errorlog_EnviaAF_" + DateTime.Now.Month.ToString() + "_" + DateTime.Now.Day.ToString() + "-" + DateTime.Now.Minute.ToString() + "-" + DateTime.Now.Second.ToString() + ".txt"));
                         sw.WriteLine(DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") + " SO: " + salordid + " " + ex.Message);
                         sw.WriteLine("================================================");
                         sw.Close();
