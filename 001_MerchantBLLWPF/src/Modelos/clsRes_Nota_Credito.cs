@@ -89,7 +89,7 @@ namespace MerchantBLLWPF.Modelos
             public int id { get; set; }
             public string name { get; set; }
             public string type { get; set; }
-            public int percentage { get; set; }
+            public decimal percentage { get; set; }
             public double value { get; set; }
         }
 
