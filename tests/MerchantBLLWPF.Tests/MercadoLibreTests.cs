@@ -217,6 +217,13 @@ namespace MerchantBLLWPF.Tests
                 "Estafeta 283x567 3", "Estafeta2 283x567 3", "Estafeta3Renvilor 283x567 3", "IENVIOS 283x567 3",
                 "99Min 283x567 3", "99MinShopee 283x567 3",
             }, hechos);
+            // The letter label is turned to fit the landscape page: its first line stays on the page.
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(ml.ManipulatePdf(Convert.ToBase64String(PdfTests.Etiqueta(PageSize.Letter, "Guia pagina 1")), "8110"))))
+            {
+                var hoja = d.GetPage(1);
+                Assert.NotEmpty(hoja.Letters);
+                Assert.All(hoja.Letters, l => Assert.InRange(l.GlyphRectangle.Top, 0, hoja.Height));
+            }
         }
     }
 }

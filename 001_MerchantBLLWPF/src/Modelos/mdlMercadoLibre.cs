@@ -373,6 +373,7 @@ new MySqlConnector.MySqlParameter[] { new MySqlConnector.MySqlParameter("@refere
                     PdfImportedPage page = writer.GetImportedPage(sourceDocument, p);
                     iTextSharp.text.Image instance = iTextSharp.text.Image.GetInstance(page);
 
+                    instance.RotationDegrees = 90;
                     instance.ScalePercent(87f);
                     // Absolute positioning at (0,0) is the bottom-left corner, which is the PDF
                     // origin.
