@@ -3,7 +3,7 @@ Imports System.IO
 Imports WeldeNex
 
 ''' <summary>
-''' The database of issue 3: the schema loads into an empty server (tables, the views, the
+''' The database: the schema loads into an empty server (tables, the views, the
 ''' procedures, merchantu and merchantmx, the seed rows), every view runs, and the rules of each
 ''' stored procedure, called the way the program calls them.
 ''' The rows a test adds use ids of its own (products 9400xx, locations 94xx), removed first.

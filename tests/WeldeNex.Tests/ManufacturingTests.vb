@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports WeldeNex
 
 ''' <summary>
-''' Manufacturing (issue 8): each screen as the Manufactura menu opens it, then the production rules of the
+''' Manufacturing: each screen as the Manufactura menu opens it, then the production rules of the
 ''' stored procedures (transfer into production, transform into stock, status change, daily costs).
 ''' Locations of the plant: 4196 parts (CKD), 4589 production, 4197 finished stock.
 ''' </summary>

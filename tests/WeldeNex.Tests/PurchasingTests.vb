@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports WeldeNex
 
 ''' <summary>
-''' Purchasing, quotations and containers (issue 5): each job driven from the menu as a user runs it,
+''' Purchasing, quotations and containers: each job driven from the menu as a user runs it,
 ''' then the rules they rest on (quotation to purchase order, PO status, container CBM check, alpha login).
 ''' </summary>
 Public Class PurchasingTests

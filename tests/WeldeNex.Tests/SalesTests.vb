@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports WeldeNex
 
 ''' <summary>
-''' Sales and customer service (issue 4): each job driven from the menu as a user runs it, then the
+''' Sales and customer service: each job driven from the menu as a user runs it, then the
 ''' status rules of ModelSales.
 ''' </summary>
 Public Class SalesTests
