@@ -488,17 +488,17 @@ Public Class MOCreate
         ModelWarehouse._generateBarCode(moid)
         Dim bcImagePath As String = "\MerchantExportRALVENOR\barcodes\bc_" & moid & ".jpg"
 
-        Dim pdfDoc As New PdfEdit.Pdf.PdfDocument()
+        Dim pdfDoc As New PdfSharp.Pdf.PdfDocument()
         Dim page = pdfDoc.AddPage()
 
-        page.Size = PdfEdit.PageSize.Letter
+        page.Size = PdfSharp.PageSize.Letter
 
-        PdfEditFontResolver.Register()
-        Dim gfx = PdfEdit.Drawing.XGraphics.FromPdfPage(page)
-        Dim font As New PdfEdit.Drawing.XFont("Arial", 12, PdfEdit.Drawing.XFontStyle.Regular)
-        Dim fontBold As New PdfEdit.Drawing.XFont("Arial", 14, PdfEdit.Drawing.XFontStyle.Bold)
-        Dim fontSmall As New PdfEdit.Drawing.XFont("Arial", 9)
-        Dim pen As New PdfEdit.Drawing.XPen(PdfEdit.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1)
+        PdfSharpFontResolver.Register()
+        Dim gfx = PdfSharp.Drawing.XGraphics.FromPdfPage(page)
+        Dim font As New PdfSharp.Drawing.XFont("Arial", 12, PdfSharp.Drawing.XFontStyle.Regular)
+        Dim fontBold As New PdfSharp.Drawing.XFont("Arial", 14, PdfSharp.Drawing.XFontStyle.Bold)
+        Dim fontSmall As New PdfSharp.Drawing.XFont("Arial", 9)
+        Dim pen As New PdfSharp.Drawing.XPen(PdfSharp.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1)
 
         ' Coordenadas iniciales
         Dim xInicio As Integer = 40
@@ -507,20 +507,20 @@ Public Class MOCreate
         Dim y As Integer = 40
 
         ' Encabezado
-        gfx.DrawString("Orden de Manufactura", fontBold, PdfEdit.Drawing.XBrushes.Black, New Point(200, 20))
-        gfx.DrawString("MO ID: " & moid, font, PdfEdit.Drawing.XBrushes.Black, New Point(xInicio, y))
-        gfx.DrawString("Inicio Planeado: " & fechaInicioPlan, font, PdfEdit.Drawing.XBrushes.Black, New Point(xFin, y))
+        gfx.DrawString("Orden de Manufactura", fontBold, PdfSharp.Drawing.XBrushes.Black, New Point(200, 20))
+        gfx.DrawString("MO ID: " & moid, font, PdfSharp.Drawing.XBrushes.Black, New Point(xInicio, y))
+        gfx.DrawString("Inicio Planeado: " & fechaInicioPlan, font, PdfSharp.Drawing.XBrushes.Black, New Point(xFin, y))
         y += 20
-        gfx.DrawString("Producto: " & producto, font, PdfEdit.Drawing.XBrushes.Black, New Point(xInicio, y))
-        gfx.DrawString("Fin Planeado: " & fechaFinPlan, font, PdfEdit.Drawing.XBrushes.Black, New Point(xFin, y))
+        gfx.DrawString("Producto: " & producto, font, PdfSharp.Drawing.XBrushes.Black, New Point(xInicio, y))
+        gfx.DrawString("Fin Planeado: " & fechaFinPlan, font, PdfSharp.Drawing.XBrushes.Black, New Point(xFin, y))
         y += 20
-        gfx.DrawString("Cantidad a Producir: " & cantidad, font, PdfEdit.Drawing.XBrushes.Black, New Point(xInicio, y))
-        gfx.DrawString("Centro de Trabajo: " & centroTrabajo, font, PdfEdit.Drawing.XBrushes.Black, New Point(xFin, y))
+        gfx.DrawString("Cantidad a Producir: " & cantidad, font, PdfSharp.Drawing.XBrushes.Black, New Point(xInicio, y))
+        gfx.DrawString("Centro de Trabajo: " & centroTrabajo, font, PdfSharp.Drawing.XBrushes.Black, New Point(xFin, y))
         y += 30
 
         'Imagen del código de barras
         If File.Exists(bcImagePath) Then
-            Dim imgBarCode = PdfEdit.Drawing.XImage.FromFile(bcImagePath)
+            Dim imgBarCode = PdfSharp.Drawing.XImage.FromFile(bcImagePath)
             ' Placed at x 480, y 40, beside the header text, independent of the running y.
             gfx.DrawImage(imgBarCode, xImagen + 50, 40)
         End If
@@ -528,10 +528,10 @@ Public Class MOCreate
         ' Tabla - encabezados
         gfx.DrawLine(pen, New Point(20, y), New Point(590, y))
         y += 20
-        gfx.DrawString("CKD ID", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(40, y))
-        gfx.DrawString("Cantidad Req.", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(140, y))
-        gfx.DrawString("SKU", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(260, y))
-        gfx.DrawString("Total Req.", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(460, y))
+        gfx.DrawString("CKD ID", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(40, y))
+        gfx.DrawString("Cantidad Req.", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(140, y))
+        gfx.DrawString("SKU", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(260, y))
+        gfx.DrawString("Total Req.", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(460, y))
         y += 15
         gfx.DrawLine(pen, New Point(20, y), New Point(590, y))
         y += 10
@@ -545,10 +545,10 @@ Public Class MOCreate
             Dim descripcion = row.Cells("seller_sku_ckd").Value.ToString()
             Dim totalReq = row.Cells("total_requerido").Value.ToString()
 
-            gfx.DrawString(ckdId, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(40, y))
-            gfx.DrawString(cantidadReq, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(160, y))
-            gfx.DrawString(descripcion, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(260, y))
-            gfx.DrawString(totalReq, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(460, y))
+            gfx.DrawString(ckdId, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(40, y))
+            gfx.DrawString(cantidadReq, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(160, y))
+            gfx.DrawString(descripcion, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(260, y))
+            gfx.DrawString(totalReq, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(460, y))
 
             ' Each row moves down 10 points in total. The separator line falls 2 points below the
             ' row's text position.

@@ -222,41 +222,41 @@ Public Class MOEdit
                 "\MerchantExportRALVENOR\barcodes\bc_" & _manufacture_order_id & ".jpg"
 
             ' Crear documento y página
-            Dim Doc As New PdfEdit.Pdf.PdfDocument
-            Dim Page As PdfEdit.Pdf.PdfPage = Doc.AddPage
-            Page.Size = PdfEdit.PageSize.Letter
-            PdfEditFontResolver.Register()
-            Dim g As PdfEdit.Drawing.XGraphics = PdfEdit.Drawing.XGraphics.FromPdfPage(Page)
+            Dim Doc As New PdfSharp.Pdf.PdfDocument
+            Dim Page As PdfSharp.Pdf.PdfPage = Doc.AddPage
+            Page.Size = PdfSharp.PageSize.Letter
+            PdfSharpFontResolver.Register()
+            Dim g As PdfSharp.Drawing.XGraphics = PdfSharp.Drawing.XGraphics.FromPdfPage(Page)
 
             ' Crear fuentes y configuraciones de estilo
-            Dim font As New PdfEdit.Drawing.XFont("Arial", 12, PdfEdit.Drawing.XFontStyle.Regular)
-            Dim fontBold As New PdfEdit.Drawing.XFont("Arial", 14, PdfEdit.Drawing.XFontStyle.Bold)
-            Dim fontSmall As New PdfEdit.Drawing.XFont("Arial", 9)
-            Dim linePen As New PdfEdit.Drawing.XPen(PdfEdit.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1.0)
+            Dim font As New PdfSharp.Drawing.XFont("Arial", 12, PdfSharp.Drawing.XFontStyle.Regular)
+            Dim fontBold As New PdfSharp.Drawing.XFont("Arial", 14, PdfSharp.Drawing.XFontStyle.Bold)
+            Dim fontSmall As New PdfSharp.Drawing.XFont("Arial", 9)
+            Dim linePen As New PdfSharp.Drawing.XPen(PdfSharp.Drawing.XColor.FromArgb(Color.Black.ToArgb()), 1.0)
             Dim col1X As Integer = 40  ' Coordenada X para la primera columna
             Dim col2X As Integer = 230 ' Coordenada X para la segunda columna
             Dim colImgX As Integer = 430
             Dim currentY As Integer = 40
 
-            g.DrawString("Orden de Manufactura", fontBold, PdfEdit.Drawing.XBrushes.Black, New Point(200, 20))
-            g.DrawString("MO ID: " & _manufacture_order_id, font, PdfEdit.Drawing.XBrushes.Black, New Point(col1X, currentY))
-            g.DrawString("Inicio Planeado: " & _planned_start_date, font, PdfEdit.Drawing.XBrushes.Black, New Point(col2X, currentY))
+            g.DrawString("Orden de Manufactura", fontBold, PdfSharp.Drawing.XBrushes.Black, New Point(200, 20))
+            g.DrawString("MO ID: " & _manufacture_order_id, font, PdfSharp.Drawing.XBrushes.Black, New Point(col1X, currentY))
+            g.DrawString("Inicio Planeado: " & _planned_start_date, font, PdfSharp.Drawing.XBrushes.Black, New Point(col2X, currentY))
 
             currentY += 20
-            g.DrawString("Producto: " & _seller_sku, font, PdfEdit.Drawing.XBrushes.Black, New Point(col1X, currentY))
-            g.DrawString("Fin Planeado: " & _planned_end_date, font, PdfEdit.Drawing.XBrushes.Black, New Point(col2X, currentY))
+            g.DrawString("Producto: " & _seller_sku, font, PdfSharp.Drawing.XBrushes.Black, New Point(col1X, currentY))
+            g.DrawString("Fin Planeado: " & _planned_end_date, font, PdfSharp.Drawing.XBrushes.Black, New Point(col2X, currentY))
 
             currentY += 20
-            g.DrawString("Cantidad a Producir: " & _quantity, font, PdfEdit.Drawing.XBrushes.Black, New Point(col1X, currentY))
-            g.DrawString("Centro de Trabajo: " & _work_center, font, PdfEdit.Drawing.XBrushes.Black, New Point(col2X, currentY))
+            g.DrawString("Cantidad a Producir: " & _quantity, font, PdfSharp.Drawing.XBrushes.Black, New Point(col1X, currentY))
+            g.DrawString("Centro de Trabajo: " & _work_center, font, PdfSharp.Drawing.XBrushes.Black, New Point(col2X, currentY))
 
             currentY += 30
 
-            Dim barcodeImage As PdfEdit.Drawing.XImage
+            Dim barcodeImage As PdfSharp.Drawing.XImage
             ' The barcode is drawn only when this file exists. Otherwise the sheet prints without
             ' it.
             If IO.File.Exists(barcodePath) Then
-                barcodeImage = PdfEdit.Drawing.XImage.FromFile(barcodePath)
+                barcodeImage = PdfSharp.Drawing.XImage.FromFile(barcodePath)
                 ' The barcode is placed at a fixed spot in the top right and does not move
                 ' currentY.
                 g.DrawImage(barcodeImage, colImgX + 50, 40)
@@ -264,10 +264,10 @@ Public Class MOEdit
             ' Encabezados de la tabla
             g.DrawLine(linePen, New Point(20, currentY), New Point(590, currentY))
             currentY += 20
-            g.DrawString("CKD ID", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(40, currentY))
-            g.DrawString("Cantidad Req.", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(140, currentY))
-            g.DrawString("SKU", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(260, currentY))
-            g.DrawString("Total Req.", fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(460, currentY))
+            g.DrawString("CKD ID", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(40, currentY))
+            g.DrawString("Cantidad Req.", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(140, currentY))
+            g.DrawString("SKU", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(260, currentY))
+            g.DrawString("Total Req.", fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(460, currentY))
             currentY += 15
             g.DrawLine(linePen, New Point(20, currentY), New Point(590, currentY))
             currentY += 10
@@ -283,10 +283,10 @@ Public Class MOEdit
                 Dim ckdSUk As String = row.Cells("seller_sku_ckd").Value.ToString
 
                 Dim totalRequerido As String = row.Cells("total_requerido").Value.ToString
-                g.DrawString(ckdId, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(40, currentY))
-                g.DrawString(ckdQty, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(160, currentY))
-                g.DrawString(ckdSUk, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(260, currentY))
-                g.DrawString(totalRequerido, fontSmall, PdfEdit.Drawing.XBrushes.Black, New Point(460, currentY))
+                g.DrawString(ckdId, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(40, currentY))
+                g.DrawString(ckdQty, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(160, currentY))
+                g.DrawString(ckdSUk, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(260, currentY))
+                g.DrawString(totalRequerido, fontSmall, PdfSharp.Drawing.XBrushes.Black, New Point(460, currentY))
                 currentY += 7
                 ' The separator sits 2 points below the row's y. With the 3 points added next,
                 ' each row advances 10 points in all.

@@ -1,4 +1,4 @@
-' Stand-in for the Windows font access of PDFsharp 1.x GDI (the "PdfEdit" build): the served PDFsharp 1.50.4000-beta3b
+' Stand-in for the Windows font access of PDFsharp 1.x GDI (the build the program was written against): the served PDFsharp 1.50.4000-beta3b
 ' reads font bytes through user32/gdi32 (GetDC, GetFontData), which Mono on Linux lacks. This resolver asks fontconfig
 ' (fc-match) for the file of a family/style, else looks in /usr/share/fonts, and hands PDFsharp its bytes. Register() does nothing on Windows.
 Imports System.Collections.Generic
@@ -8,7 +8,7 @@ Imports System.Linq
 Imports Microsoft.VisualBasic
 Imports PdfSharp.Fonts
 
-Public Class PdfEditFontResolver
+Public Class PdfSharpFontResolver
     Implements IFontResolver
 
     Private Shared ReadOnly _lock As New Object
@@ -18,7 +18,7 @@ Public Class PdfEditFontResolver
     Public Shared Sub Register()
         If Environment.OSVersion.Platform <> PlatformID.Unix AndAlso Environment.OSVersion.Platform <> PlatformID.MacOSX Then Return
         SyncLock _lock
-            If GlobalFontSettings.FontResolver Is Nothing Then GlobalFontSettings.FontResolver = New PdfEditFontResolver()
+            If GlobalFontSettings.FontResolver Is Nothing Then GlobalFontSettings.FontResolver = New PdfSharpFontResolver()
         End SyncLock
     End Sub
 
