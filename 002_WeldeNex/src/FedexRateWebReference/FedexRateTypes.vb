@@ -1,5 +1,5 @@
 ' Stands in for nothing: these are the declarations the generated FedEx Rate v24 proxy in this
-' folder (Reference.vb ... Reference.23.vb, FedexRateService.vb) refers to but did not carry:
+' folder (the Reference*.vb files and FedexRateService.vb) refers to but did not carry:
 ' the schema's enumerations, Address, FreightRateDetail, ShipmentLegRateDetail and the service
 ' contract RatePortType that RatePortTypeClient implements. Enumeration members are the XML values
 ' of the v24 schema; members whose XML value is not a valid identifier carry XmlEnumAttribute.
