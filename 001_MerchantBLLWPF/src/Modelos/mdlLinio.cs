@@ -46,13 +46,13 @@ namespace MerchantBLLWPF.Modelos
                 var key = "YOUR_LINIO_API_KEY";
                 var header_firm = WebUtility.UrlEncode(value_concatenate);
 
-                // The signed text is the URL-encoded query with lowercase escapes but with literal
-                // '=' and '&' separators. WebUtility.UrlEncode emits uppercase hex, so ':' in the
-                // timestamp becomes "%3A" and then "%3a", and "[123]" becomes "%5b123%5d".
+                // The signed text is the URL-encoded query with literal '=' and '&' separators.
+                // WebUtility.UrlEncode emits uppercase hex, which the pattern below (lowercase hex
+                // only) leaves as it is: ':' in the timestamp stays "%3A" and "[123]" becomes
+                // "%5B123%5D", as the server signs it.
                 // Changing the order of these replacements changes the signature.
                 header_firm = Regex.Replace(header_firm, "(%[0-9a-f]{2})", c => c.Value.ToLowerInvariant());
-                // This runs after lowercasing, so "%3d" is the form that actually occurs here;
-                // "%3D" is also matched.
+                // "%3D" is the form that actually occurs here; "%3d" is also matched.
                 header_firm = Regex.Replace(header_firm, "(%3d|%3D)", c => "=");
                 header_firm = Regex.Replace(header_firm, "(%26)", c => "&");
 
