@@ -345,11 +345,11 @@ Public Class LocationListfrm
             End If
             Dim timeNow As DateTime = DateTime.Now
             ' The name holds month, day, minute and second only. For example, 3 March at 14:05:09
-            ' gives errorlog_PrintLocationLabel_3_3-5-9.txt. File.CreateText replaces an existing
-            ' file with the same name, so errors sharing that stamp keep only the last one.
+            ' gives errorlog_PrintLocationLabel_3_3-5-9.txt. Errors sharing that stamp are appended to
+            ' the same file.
             Dim logFileName As String = $"errorlog_PrintLocationLabel_{timeNow.Month}_{timeNow.Day}-{timeNow.Minute}-{timeNow.Second}.txt"
             Dim logFile As String = Path.Combine(logFolder, logFileName)
-            Using sw As StreamWriter = File.CreateText(logFile)
+            Using sw As StreamWriter = File.AppendText(logFile)
                 ' The null-conditional keeps the log writable when no exception object is passed.
                 sw.Write("Title: " & ex?.Source & vbNewLine)
                 sw.Write("Message: " & ex?.Message & vbNewLine)
