@@ -136,14 +136,14 @@ namespace MerchantBLLWPF.Modelos
                 // Builds "@so0,@so1,..." with one placeholder per sheet row; the same list and
                 // parameters are used for both IN clauses. An empty sheet leaves an empty string
                 // here, and the Substring below then fails.
-                string saleOrders = string.Concat(orders.Rows.Cast<DataRow>().Select((dr, k) => "@so" + k + ","));
-                MySqlParameter[] parametrosOrdenes = orders.Rows.Cast<DataRow>().Select((dr, k) => new MySqlParameter("@so" + k, dr["SKU de la publicación"]?.ToString())).ToArray();
+                string skus = string.Concat(orders.Rows.Cast<DataRow>().Select((dr, k) => "@so" + k + ","));
+                MySqlParameter[] parametrosSkus = orders.Rows.Cast<DataRow>().Select((dr, k) => new MySqlParameter("@so" + k, dr["SKU de la publicación"]?.ToString())).ToArray();
                 
-                saleOrders = saleOrders.Substring(0, saleOrders.Length - 1);
+                skus = skus.Substring(0, skus.Length - 1);
 
                 // One query fetches candidate products for all rows, matched against either
                 // seller_sku or reference.
-                DataTable productData = conexion.TraeDataTable("SELECT product_id, category_id, product_name, seller_sku, reference FROM product WHERE seller_sku IN (" + saleOrders + ") OR reference IN (" + saleOrders + ")", parametrosOrdenes, CommandType.Text);
+                DataTable productData = conexion.TraeDataTable("SELECT product_id, category_id, product_name, seller_sku, reference FROM product WHERE seller_sku IN (" + skus + ") OR reference IN (" + skus + ")", parametrosSkus, CommandType.Text);
 
                 foreach (DataRow order in orders.Rows)
                 {
