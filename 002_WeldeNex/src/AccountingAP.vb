@@ -69,6 +69,7 @@ Public Class AccountingAP
                 ' was already cleared above, so it stays empty.
                 DateTimePicker1.Value = Today()
                 DateTimePicker2.Value = Today()
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -98,9 +99,9 @@ Public Class AccountingAP
                 ' day. A BETWEEN with two equal day strings would only match midnight.
                 command.CommandText += " AND (a.date_created like '%" + fecha_ini + "%')"
             Else
-                ' The end day string compares as midnight, so rows later on the end day fall
-                ' outside. The default range of today to tomorrow therefore covers all of today.
-                command.CommandText += " AND (a.date_created between '" + fecha_ini + "' AND '" + fecha_fin + "')"
+                ' The range runs up to, but not including, midnight after the end day, so the
+                ' whole end day is included.
+                command.CommandText += " AND (a.date_created >= '" + fecha_ini + "' AND a.date_created < DATE_ADD('" + fecha_fin + "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -113,6 +114,8 @@ Public Class AccountingAP
         If Not rowscount > 0 Then
 
             GroupBox2.Text = "Resultado: 0"
+            TXTTotalAmount.Text = CDec(0).ToString("0,0.00")
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             'LLENA EL GRID VIEW DE LAS FACTURAS
@@ -234,7 +237,7 @@ Public Class AccountingAP
 
             AccountingPoPayments.InvoiceNbrTXT.Text = DataGridView1.CurrentRow.Cells("invoice_nbr").Value
 
-            AccountingPoPayments.PayNoteiDLBL.Text = DataGridView1.CurrentRow.Cells("paynote_id").Value
+            AccountingPoPayments.PayNoteiDLBL.Text = Convert.ToString(DataGridView1.CurrentRow.Cells("paynote_id").Value)
 
             AccountingPoPayments.Ap_IdTxt.Text = ap_id
 
