@@ -55,7 +55,7 @@ Public Class AccountingPayNotesList
         ' WHERE 1=1 lets every optional filter below be appended as " AND ...".
         ReportesCmd.CommandText = "SELECT * FROM mu_v_paynote_header as a WHERE 1=1 "
         'AGREGAR LA CONDICION
-        If Len(PaynoteIdStr) > 3 Then
+        If Len(PaynoteIdStr) > 0 Then
             ReportesCmd.CommandText += " And (a.paynote_id = @paynote_id )"
             ReportesCmd.Parameters.AddWithValue("@paynote_id", PaynoteIdStr)
         End If
@@ -64,6 +64,7 @@ Public Class AccountingPayNotesList
             If FechaStrNew > FechaFStrNew Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -87,7 +88,7 @@ Public Class AccountingPayNotesList
             If FechaStrNew = FechaFStrNew Then
                 ReportesCmd.CommandText += " AND (a.date_created like '%" & FechaStrNew & "%')"
             Else
-                ReportesCmd.CommandText += " AND (a.date_created between '" & FechaStrNew & "' AND '" & FechaFStrNew & "')"
+                ReportesCmd.CommandText += " AND (a.date_created >= '" & FechaStrNew & "' AND a.date_created < '" & $"{Df.AddDays(1):yyyy-MM-dd}" & "')"
             End If
         End If
         ReportesCmd.CommandText += " ORDER BY a.date_created"
@@ -95,6 +96,7 @@ Public Class AccountingPayNotesList
         RowsCount = dsTbl.Tables(0).Rows.Count
         If RowsCount <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & RowsCount & " registros"
