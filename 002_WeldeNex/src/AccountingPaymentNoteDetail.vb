@@ -183,7 +183,7 @@ Public Class AccountingPaymentNoteDetail
             End If
 
             Dim _payment_note_id As Integer = PaymentNoteIdTxt.Text
-            Dim _date_payment As String = DatePaymentTxt.Value.ToString("yyyy-MM-dd hh:mm:ss")
+            Dim _date_payment As String = DatePaymentTxt.Value.ToString("yyyy-MM-dd HH:mm:ss")
 
             ' Exchange rate and comments go in as parameters; the other values are concatenated
             ' into the SQL text.
