@@ -131,15 +131,15 @@ Public Class AccountingPaymentNoteForm
         Dim datePayment = DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss")
         Dim paymentType As Integer = 0
         Dim ds = New DataSet
-        If amountUsdTxt.Text.Length = 0 Or Convert.ToDecimal(amountUsdTxt.Text) = 0 Then
+        If amountUsdTxt.Text.Length = 0 OrElse Not IsNumeric(amountUsdTxt.Text) OrElse Convert.ToDecimal(amountUsdTxt.Text) = 0 Then
             amountUsdTxt.Text = "0.00"
         End If
 
-        If exchangeTypeTxt.Text.Length = 0 Or Convert.ToDecimal(exchangeTypeTxt.Text) = 0 Then
+        If exchangeTypeTxt.Text.Length = 0 OrElse Not IsNumeric(exchangeTypeTxt.Text) OrElse Convert.ToDecimal(exchangeTypeTxt.Text) = 0 Then
             exchangeTypeTxt.Text = "0.00"
         End If
 
-        If paymentTypeCBX.SelectedValue = 0 Or bankTypeCbx.SelectedValue = 0 Or Convert.ToDecimal(amountUsdTxt.Text) = 0 Or (Convert.ToDecimal(exchangeTypeTxt.Text) = 0 And attachmentTxt.Text.Length = 0) Then
+        If paymentTypeCBX.SelectedValue = 0 Or bankTypeCbx.SelectedValue = 0 Or Convert.ToDecimal(amountUsdTxt.Text) = 0 Or Convert.ToDecimal(exchangeTypeTxt.Text) = 0 Or attachmentTxt.Text.Length = 0 Then
             MsgBox("CALMA CALMA CALMA!!!" + vbCrLf + "***Recuerda: " + vbCrLf + "Ningun campo debe estar vacio, a excepcion de comentarios (n_n)Y", MsgBoxStyle.Information, "Aviso")
             Return
         End If
