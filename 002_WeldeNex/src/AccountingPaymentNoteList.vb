@@ -44,7 +44,7 @@ Public Class AccountingPaymentNoteList
         cmd.CommandText = "SELECT * FROM ralvenor_v_bitacora_payment_notes AS a  WHERE 1=1"
 
         'Order No
-        If Len(search) > 3 Then
+        If Len(search) > 0 Then
             Dim OrderNoteIds() As String = search.Split(","c)
             Dim OrderNoteParams As New List(Of String)
             For p As Integer = 0 To OrderNoteIds.Length - 1
@@ -62,6 +62,7 @@ Public Class AccountingPaymentNoteList
             If date_fr > date_to Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -76,13 +77,13 @@ Public Class AccountingPaymentNoteList
 
         If date_fr <> "0" And date_to <> "0" Then
             ' When both ends fall on the same day, LIKE matches any stored value whose text
-            ' contains that day, including values with a time part. If date_payment holds times,
-            ' the BETWEEN range counts the end day only up to its midnight.
+            ' contains that day, including values with a time part. A range runs up to, but not
+            ' including, midnight after the end day, so the whole end day is included.
             If date_fr = date_to Then
                 cmd.CommandText = cmd.CommandText & " AND (date_payment like @date_like)"
                 cmd.Parameters.AddWithValue("@date_like", "%" & date_fr & "%")
             Else
-                cmd.CommandText = cmd.CommandText & " AND (date_payment between @date_fr AND @date_to)"
+                cmd.CommandText = cmd.CommandText & " AND (date_payment >= @date_fr AND date_payment < DATE_ADD(@date_to, INTERVAL 1 DAY))"
                 cmd.Parameters.AddWithValue("@date_fr", date_fr)
                 cmd.Parameters.AddWithValue("@date_to", date_to)
 
@@ -98,6 +99,7 @@ Public Class AccountingPaymentNoteList
         ' The grid stays empty here because its columns and source were already cleared.
         If RegisterCount <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Exit Sub
         End If
@@ -215,9 +217,9 @@ Public Class AccountingPaymentNoteList
         End If
 
         Dim ofile As IO.StreamWriter
-        ' The name joins month, day and minute without padding, so month 3, day 5, minute 7 gives
-        ' "357". CreateText replaces any existing file with that name.
-        ofile = IO.File.CreateText(folderPath & "\paynotes_list_" & date1.Month & date1.Day & date1.Minute & ".txt")
+        ' The name carries the full padded date and time down to the second. CreateText replaces
+        ' any existing file with that name.
+        ofile = IO.File.CreateText(folderPath & "\paynotes_list_" & date1.ToString("yyyyMMdd_HHmmss") & ".txt")
 
         Dim colDel As String = ";"
         Dim Value As String
