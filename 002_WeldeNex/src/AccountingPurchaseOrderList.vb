@@ -23,7 +23,7 @@ Public Class AccountingPurchaseOrderList
             .SelectedIndex = 0
         End With
         ' The default range runs from today to tomorrow, so the two date strings differ and
-        ' _Search takes the BETWEEN branch rather than the LIKE branch.
+        ' _Search takes the range branch rather than the LIKE branch.
         DateTimePicker1.Value = Date.Now.AddDays(0)
         DateTimePicker2.Value = Date.Now.AddDays(1)
     End Sub
@@ -73,10 +73,11 @@ Public Class AccountingPurchaseOrderList
         If chb_FilterByDate.Checked = True Then
             ' The order check runs only when date filtering is on. On a reversed range both
             ' pickers reset to today and the search stops before any query. The grid was already
-            ' cleared, and the status label still reads "Ejecutando query...".
+            ' cleared, and the status label is set back.
             If Ds1 > Ds2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -107,12 +108,12 @@ Public Class AccountingPurchaseOrderList
             End If
         End If
         If Ds1 <> "0" And Ds2 <> "0" Then
-            ' Equal dates match any date_add whose text contains that day. Different dates use an
-            ' inclusive BETWEEN on the date-only strings.
+            ' Equal dates match any date_add whose text contains that day. Different dates match
+            ' from the start of the first day through the end of the last day.
             If Ds1 = Ds2 Then
                 _cmd.CommandText += " AND (a.date_add like '%" & Ds1 & "%')"
             Else
-                _cmd.CommandText += " AND (a.date_add between '" & Ds1 & "' AND '" & Ds2 & "')"
+                _cmd.CommandText += " AND (a.date_add >= '" & Ds1 & "' AND a.date_add < DATE_ADD('" & Ds2 & "', INTERVAL 1 DAY))"
             End If
         End If
         _cmd.CommandText += " ORDER BY date_add"
@@ -123,6 +124,7 @@ Public Class AccountingPurchaseOrderList
         ' returns results.
         If cuenta <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & cuenta & " registros"
@@ -317,14 +319,17 @@ Public Class AccountingPurchaseOrderList
             If result = DialogResult.Yes Then
                 ' The combined note carries the sum of unit_cost_tax_exc over the checked lines
                 ' and an empty invoice code. The supplier is taken from the last checked line.
-                ' With no line checked, a note is still requested with amount 0 and supplier 0.
+                ' With no line checked, no note is requested.
                 Dim amount As Decimal = 0
+                Dim _checkedCount As Integer = 0
                 For Each row As DataGridViewRow In DataGridView1.Rows
                     If CBool(row.Cells("chk").Value) = True Then
                         amount += row.Cells("unit_cost_tax_exc").Value
                         _supplier_id = row.Cells("supplier_id").Value
+                        _checkedCount += 1
                     End If
                 Next
+                If _checkedCount = 0 Then Exit Sub
                 _id = ModelPayNotes._addPayNote(_supplier_id, amount, "")
                 ' A returned id of 0 means no note was created, and then no lines or updates are
                 ' written.
@@ -417,7 +422,7 @@ Public Class AccountingPurchaseOrderList
                 Dim _cmd2 As New MySqlCommand
                 Dim _sale_order_id_ As Integer
                 For Each row As DataGridViewRow In DataGridView1.Rows
-                    If CBool(row.Cells("chk").Value) = True Then
+                    If CBool(row.Cells("chk").Value) = True AndAlso Not IsDBNull(row.Cells("sale_order_id").Value) Then
                         _sale_order_id_ = row.Cells("sale_order_id").Value
                         _cmd2.CommandText = "UPDATE sale_order_header SET shipping_status = 'delivered' WHERE sale_order_id = " & _sale_order_id_
                         ModelMain._InsertUpdateData(_cmd2)
@@ -461,10 +466,9 @@ Public Class AccountingPurchaseOrderList
             System.IO.Directory.CreateDirectory(myPath)
         End If
         Dim file As System.IO.StreamWriter
-        ' The name joins month, day and minute without padding or hour. CreateText replaces an
-        ' existing file, so exports in the same minute number of the same day overwrite each
-        ' other.
-        file = System.IO.File.CreateText(myPath & "\bitacora_compras_" & fechahora.Month & fechahora.Day & fechahora.Minute & ".txt")
+        ' The name joins the zero-padded year, month, day, hour, minute and second. CreateText
+        ' replaces an existing file, so only exports in the same second overwrite each other.
+        file = System.IO.File.CreateText(myPath & "\bitacora_compras_" & fechahora.ToString("yyyyMMddHHmmss") & ".txt")
         Dim delimiter = ";"
         ' Obtener datos de las columnas
         Dim iTotCols As Integer
