@@ -13,9 +13,9 @@ Public Class AsignarWarehouseList
             .DataSource = ds.Tables(0)
             .DisplayMember = "reference"
             .ValueMember = "warehouse_id"
-            ' With no matching warehouse the table is empty and this line throws, since index 0
-            ' does not exist.
-            .SelectedIndex = 0
+            ' With no matching warehouse the table is empty and index 0
+            ' does not exist, so it is only set when there are rows.
+            If ds.Tables(0).Rows.Count > 0 Then .SelectedIndex = 0
         End With
 
     End Sub
