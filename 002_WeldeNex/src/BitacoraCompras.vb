@@ -50,8 +50,7 @@ Public Class BitacoraCompras
 
     '--Fechas
     DateTimePicker1.Value = DateTime.Now.AddDays(0)
-    ' The end date defaults to tomorrow so that the midnight upper bound of BETWEEN still takes in
-    ' all of today.
+    ' The end date defaults to tomorrow.
     DateTimePicker2.Value = DateTime.Now.AddDays(1)
   End Sub
 
@@ -130,6 +129,7 @@ Public Class BitacoraCompras
       If _date1_string > _date2_string Then
         DateTimePicker1.Value = Today
         DateTimePicker2.Value = Today
+        MDIParent1.MDIMessage_lbl.Text = "..."
         MsgBox("La fecha final debe ser posterior a la inicial.")
         Exit Sub
       End If
@@ -156,12 +156,12 @@ Public Class BitacoraCompras
       End If
     End If
     If _date1_string <> "0" And _date2_string <> "0" Then
-      ' A single day matches the day prefix of date_add as text. A range uses BETWEEN, whose upper
-      ' bound is midnight of the end date, so lines later on that day fall outside it.
+      ' A single day matches the day prefix of date_add as text. A range runs up to, but not
+      ' including, midnight after the end date, so the whole end day is included.
       If _date1_string = _date2_string Then
         _cmd_orderlist.CommandText += " AND (a.date_add like '%" + _date1_string + "%')"
       Else
-        _cmd_orderlist.CommandText += " AND (a.date_add between '" + _date1_string + "' AND '" + _date2_string + "')"
+        _cmd_orderlist.CommandText += " AND (a.date_add >= '" + _date1_string + "' AND a.date_add < DATE_ADD('" + _date2_string + "', INTERVAL 1 DAY))"
       End If
     End If
 
@@ -169,9 +169,10 @@ Public Class BitacoraCompras
     _ds_orderlist = ModelMain._GetDataSet(_cmd_orderlist, "ds_orderlist")
     _rows = _ds_orderlist.Tables(0).Rows.Count
 
-    ' With no rows the grid stays empty and the status label keeps its "Ejecutando query..." text.
+    ' With no rows the grid stays empty and the status label is set back.
     If _rows <= 0 Then
       GroupBox2.Text = "Resultado: 0"
+      MDIParent1.MDIMessage_lbl.Text = "..."
       MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
       Exit Sub
     End If
@@ -339,10 +340,9 @@ Public Class BitacoraCompras
     Dim _dt As DateTime = DateTime.Now
     Dim _directory As String = "\MerchantExportRALVENOR"
     If Not System.IO.Directory.Exists(_directory) Then System.IO.Directory.CreateDirectory(_directory)
-    ' The file name joins month, day and minute with no padding and no hour, so month 1, day 12,
-    ' minute 5 and month 11, day 2, minute 5 both give "1125", and File.CreateText replaces any
+    ' The file name carries the full date and time to the second, and File.CreateText replaces any
     ' file already there.
-    Dim _file_name As System.IO.StreamWriter = System.IO.File.CreateText(_directory + "\bitacora_compras_" + CStr(_dt.Month) + CStr(_dt.Day) + CStr(_dt.Minute) + ".txt")
+    Dim _file_name As System.IO.StreamWriter = System.IO.File.CreateText(_directory + "\bitacora_compras_" + _dt.ToString("yyyyMMdd_HHmmss") + ".txt")
     Dim _delimiter = ";"
     Dim _data As String
     Dim _data_temp As String
