@@ -53,6 +53,7 @@ Public Class BitacoraPedimentos
         If _fecha_orden_ds > _fecha_orden_ds_to Then
             DateTimePicker1.Value = Today
             DateTimePicker2.Value = Today
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("La fecha final debe ser posterior a la inicial.")
             Exit Sub
         End If
@@ -230,6 +231,7 @@ Public Class BitacoraPedimentos
         ' an empty header line.
         If num_rec <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & num_rec & " registros"
@@ -390,10 +392,10 @@ Public Class BitacoraPedimentos
         End If
 
         ' Create a file to write to.
-        Dim fileName As String = String.Format("pedimentos_{0:MMddmm}.txt", d)
+        Dim fileName As String = String.Format("pedimentos_{0:MMddHHmm}.txt", d)
         Dim diafile As StreamWriter
-        ' The name holds only month, day and minute, e.g. pedimentos_021258.txt for 12 February at
-        ' xx:58. A later export with the same name overwrites the earlier file.
+        ' The name holds month, day, hour and minute, e.g. pedimentos_02121458.txt for 12 February at
+        ' 14:58. A later export with the same name overwrites the earlier file.
         diafile = File.CreateText(Path.Combine(exportDir, fileName))
 
         Dim separator As String = ";"
