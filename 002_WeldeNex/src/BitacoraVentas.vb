@@ -137,6 +137,7 @@ Public Class BitacoraVentas
             If mydate1 > mydate2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -186,7 +187,7 @@ Public Class BitacoraVentas
             If mydate1 = mydate2 Then
                 cmd.CommandText += " AND (a.date_add like '%" & mydate1 & "%')"
             Else
-                cmd.CommandText += " AND (a.date_add between '" & mydate1 & "' AND '" & mydate2 & "')"
+                cmd.CommandText += " AND (a.date_add >= '" & mydate1 & "' AND a.date_add < DATE_ADD('" & mydate2 & "', INTERVAL 1 DAY))"
             End If
         End If
         ' This product id is excluded from every search, whatever the other filters are.
@@ -196,10 +197,12 @@ Public Class BitacoraVentas
 
         Dim _ds_orderlist = _GetDataSet(cmd, "ds_orderlist")
         Dim num = _ds_orderlist.Tables(0).Rows.Count
-        ' With no rows the grid stays empty after the clear above, and the totals box keeps its
-        ' previous value.
+        ' With no rows the grid stays empty after the clear above, and the totals box is reset to
+        ' zero.
         If num <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            TXTTotalAmount.Text = CDec(0).ToString("0,0.00")
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & num & " registros"
@@ -487,10 +490,9 @@ Public Class BitacoraVentas
         If (Not System.IO.Directory.Exists(directoryPath)) Then
             System.IO.Directory.CreateDirectory(directoryPath)
         End If
-        ' The name joins month, day and minute without padding. Month 1, day 12, minute 3 gives
-        ' "1123", the same as month 11, day 2, minute 3. CreateText overwrites a file that already
-        ' has the name.
-        Dim sw As IO.StreamWriter = IO.File.CreateText(directoryPath + "\bitacora_ventas_" & _Today.Month & _Today.Day & _Today.Minute & ".txt")
+        ' The name holds the padded date and time down to the second. CreateText overwrites a
+        ' file that already has the name.
+        Dim sw As IO.StreamWriter = IO.File.CreateText(directoryPath + "\bitacora_ventas_" & _Today.ToString("yyyyMMdd_HHmmss") & ".txt")
         Dim _sep As String = ";"
         Dim _txt As String, _rowtxt As String = ""
         ' This is the last column index. Before any search there are no columns, so it is -1 and
