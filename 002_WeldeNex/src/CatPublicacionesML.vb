@@ -209,6 +209,7 @@ Partial Public Class CatPublicacionesML
 
         If _rowCount <= 0 Then
             GroupBox2.Text = "Resultado: " + "0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
 
@@ -348,8 +349,8 @@ Partial Public Class CatPublicacionesML
 
             If _flag = True Then
                 _meli_id = DataGridView1.Rows(i).Cells("item_id").Value
-                _qty = DataGridView1.Rows(i).Cells("qty_available").Value
-                _crescentgroupid = DataGridView1.Rows(i).Cells("product_id").Value
+                _qty = If(IsDBNull(DataGridView1.Rows(i).Cells("qty_available").Value), 0, DataGridView1.Rows(i).Cells("qty_available").Value)
+                _crescentgroupid = If(IsDBNull(DataGridView1.Rows(i).Cells("product_id").Value), 0, DataGridView1.Rows(i).Cells("product_id").Value)
 
                 ' Listings without a variation are sent with "0" as the variation id.
                 If IsDBNull(DataGridView1.Rows(i).Cells("variation_id").Value) Then
@@ -441,10 +442,9 @@ Partial Public Class CatPublicacionesML
         '=========== CREATE DIR TO SAVE
         If Not Directory.Exists(_exportFolder) Then Directory.CreateDirectory(_exportFolder)
 
-        ' The name uses only month, day and minute without padding, e.g. month 1, day 12, minute 5
-        ' and month 11, day 2, minute 5 both give "1125". File.CreateText overwrites an existing
-        ' file with the same name.
-        Dim sw As StreamWriter = File.CreateText(_exportFolder + "\lista_publicaciones_ml_" & _dtNow.Month & _dtNow.Day & _dtNow.Minute & ".txt")
+        ' The name uses the zero-padded year, month, day, hour, minute and second. File.CreateText
+        ' overwrites an existing file with the same name.
+        Dim sw As StreamWriter = File.CreateText(_exportFolder + "\lista_publicaciones_ml_" & _dtNow.ToString("yyyyMMddHHmmss") & ".txt")
         separator = ";"
         columnCount = DataGridView1.Columns.Count - 1
         datarow = ""
