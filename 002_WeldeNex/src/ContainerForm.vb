@@ -133,7 +133,7 @@ Public Class ContainerForm
                 .DataSource = ds_kindCont.Tables(0)
                 .DisplayMember = "description"
                 .ValueMember = "container_type_id"
-                .SelectedIndex = kindContId
+                .SelectedValue = kindContId.ToString()
             End With
 
             cmd.CommandText = "SELECT '0' AS status_id, '--Elige una opcion--' AS status_name " &
@@ -144,7 +144,7 @@ Public Class ContainerForm
                 .DataSource = ds_statusCont.Tables(0)
                 .DisplayMember = "status_name"
                 .ValueMember = "status_id"
-                .SelectedIndex = statusId
+                .SelectedValue = statusId.ToString()
             End With
 
             cmd.CommandText =
@@ -170,7 +170,7 @@ Public Class ContainerForm
                 .DataSource = ds_company.Tables(0)
                 .DisplayMember = "company_name"
                 .ValueMember = "company_id"
-                .SelectedIndex = company_id
+                .SelectedValue = company_id.ToString()
             End With
 
             ' The dates pass through ToString and are parsed back with the current culture (through
@@ -495,11 +495,12 @@ Public Class ContainerForm
     ''' </summary>
     Private Function _ConvertBase64(ruta) As String
         Dim b64 As String
-        Dim fs As New FileStream(ruta, FileMode.Open)
-        Dim img(fs.Length - 1) As Byte
-        fs.Read(img, 0, fs.Length)
-        fs.Close()
-        b64 = Convert.ToBase64String(img)
+        Using fs As New FileStream(ruta, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            Dim img(fs.Length - 1) As Byte
+            fs.Read(img, 0, fs.Length)
+            fs.Close()
+            b64 = Convert.ToBase64String(img)
+        End Using
         Return b64
     End Function
 
@@ -595,6 +596,7 @@ Public Class ContainerForm
 
         Else
             MsgBox("Revisa la informacion ingresada", vbInformation, "Aviso")
+            Exit Sub
         End If
 
         ' This refresh runs after the save attempt whatever its result.
@@ -756,6 +758,11 @@ Public Class ContainerForm
         Me.OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Me.OpenFileDialog1.Filter = "All Files (*.*)|*.*"
         Me.OpenFileDialog1.Multiselect = True
+
+        If nbrContainerTxt.Text = "0" Then
+            MsgBox("Guarda el contenedor antes de cargar documentos", vbInformation, "Aviso")
+            Return
+        End If
 
         _cmd.CommandText = "SELECT nbr_pediment FROM container WHERE container_id = @container_id"
         _cmd.Parameters.AddWithValue("@container_id", nbrContainerTxt.Text)
