@@ -12,7 +12,6 @@ Public Class ContainerList
         Dim kindContainer As Integer = KindContainerCbx.SelectedValue
         Dim statusArrival As Integer = ArrivalStatusCbx.SelectedValue
         Dim countReg As Integer
-        Dim textSplit As String
         Dim selectDatePick As Date = Convert.ToDateTime(DateTimePicker1.Text)
         Dim date1 As String = String.Format("{0:yyyy-MM-dd}", selectDatePick)
 
@@ -67,7 +66,6 @@ Public Class ContainerList
                             LEFT JOIN company g ON g.company_id = a.company_id
                             WHERE 1 = 1"
 
-        textSplit = search.Replace(",", "','")
         ' Searches of 3 characters or fewer add no text filter at all. A comma-separated search
         ' becomes one parameter per piece for the IN list, e.g. "101,102" gives @searchId0 = "101"
         ' and @searchId1 = "102".
@@ -78,7 +76,7 @@ Public Class ContainerList
                 idParams.Add("@searchId" & n)
                 cmd.Parameters.AddWithValue("@searchId" & n, idValues(n))
             Next
-            cmd.Parameters.AddWithValue("@searchLike", "%" & textSplit & "%")
+            cmd.Parameters.AddWithValue("@searchLike", "%" & search & "%")
             cmd.CommandText &= " AND (a.container_id in (" & String.Join(",", idParams) & ") OR a.container_name  like @searchLike OR a.departure_city like @searchLike )"
         End If
         ' 0 is the placeholder row added by the UNION in ContainerList_Load, so it means every
@@ -92,11 +90,11 @@ Public Class ContainerList
 
         If date1 <> "0" And date2 <> "0" Then
             ' When both dates match, LIKE on the date text matches any time of that day. Otherwise
-            ' BETWEEN is used with date-only bounds.
+            ' the range runs from the start date through the whole end date.
             If date1 = date2 Then
                 cmd.CommandText &= " AND (a.date_created like '%" & date1 & "%')"
             Else
-                cmd.CommandText &= " AND (a.date_created between '" & date1 & "' AND '" & date2 & "')"
+                cmd.CommandText &= " AND (a.date_created >= '" & date1 & "' AND a.date_created < DATE_ADD('" & date2 & "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -110,6 +108,7 @@ Public Class ContainerList
 
         If countReg = 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & countReg & " registros"
@@ -331,6 +330,10 @@ Public Class ContainerList
             Exit Sub
         Else
             statusContainer = ActionMerchantCB.SelectedValue
+            If statusContainer = 0 Then
+                MsgBox("Esa accion no puede ejecutarse", MsgBoxStyle.Critical, "Aviso")
+                Exit Sub
+            End If
             For i As Integer = 0 To DataGridView1.Rows.Count - 1
                 If Convert.ToBoolean(DataGridView1.Item("chk", i).Value) Then
                     currentStatusID = Convert.ToInt32(DataGridView1.Rows(i).Cells("status_id").Value)
@@ -345,7 +348,7 @@ Public Class ContainerList
                     Else
                         'If is same action, don't execute
                         If currentStatusID = statusContainer Then
-                            Exit Sub
+                            Continue For
                             'If(Advanced to current status, need authorization)
                         ElseIf currentStatusID > statusContainer Then
                             If MessageBox.Show("Requiere autorizacion nivel alfa para desbloquear, ¿desea continuar?", "Atención", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
