@@ -8,7 +8,10 @@ Public Class ContainerPayment
         ' last result. Example: 100.50 × 17.25 gives 1733.625.
         If amountUSDtxt.Text <> "0.00" And amountUSDtxt.Text.Length <> 0 Then
             If exchangeTypeTxt.Text <> "0.00" And exchangeTypeTxt.Text.Length <> 0 Then
-                CalculatorTxt.Text = Convert.ToDecimal(Me.amountUSDtxt.Text) * Convert.ToDecimal(Me.exchangeTypeTxt.Text)
+                Dim amount, rate As Decimal
+                If Decimal.TryParse(Me.amountUSDtxt.Text, amount) And Decimal.TryParse(Me.exchangeTypeTxt.Text, rate) Then
+                    CalculatorTxt.Text = amount * rate
+                End If
             End If
         End If
     End Sub
@@ -46,8 +49,11 @@ Public Class ContainerPayment
             exchangeTypeTxt.Text = "0.00"
         End If
 
+        Dim amountVal, rateVal As Decimal
+        Decimal.TryParse(amountUSDtxt.Text, amountVal)
+        Decimal.TryParse(exchangeTypeTxt.Text, rateVal)
         If containerConceptCBX.SelectedValue = 0 Or paymentTypeCBX.SelectedValue = 0 Or
-           Convert.ToDecimal(amountUSDtxt.Text) = 0 Or Convert.ToDecimal(exchangeTypeTxt.Text) = 0 Or
+           amountVal = 0 Or rateVal = 0 Or
            rutaFile.Text.Length = 0 Or bankIdCbx.SelectedValue = 0 Then
             MsgBox("CALMA CALMA CALMA!!!" + vbCrLf + "***Recuerda: " + vbCrLf + "Ningun campo debe estar vacio (n_n)Y", vbInformation + vbOKOnly, "Aviso")
         Else
