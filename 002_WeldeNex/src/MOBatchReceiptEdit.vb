@@ -84,10 +84,10 @@ Public Class MOBatchReceiptEdit
         If ds_count = 0 Then
             Me.GroupBox5.Text = "Resultado: 0"
         Else
-            Me.GroupBox5.Text = "Resultado: " & ds_count & " registros"
-
             DataGridView1.Columns.Clear()
             DataGridView1.Rows.Clear()
+
+            Me.GroupBox5.Text = "Resultado: " & ds_count & " registros"
 
             DataGridView1.AutoGenerateColumns = False
             DataGridView1.ColumnCount = 5
@@ -165,10 +165,10 @@ Public Class MOBatchReceiptEdit
         If ds_count = 0 Then
             Me.GroupBox6.Text = "Resultado: 0"
         Else
-            Me.GroupBox6.Text = "Resultado: " & ds_count & " registros"
-
             DataGridView2.Columns.Clear()
             DataGridView2.Rows.Clear()
+
+            Me.GroupBox6.Text = "Resultado: " & ds_count & " registros"
 
             DataGridView2.AutoGenerateColumns = False
             DataGridView2.ColumnCount = 4
@@ -501,7 +501,7 @@ Public Class MOBatchReceiptEdit
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' The id comes from the last confirmed list selection. Typing in TxtContFixed without
         ' confirming does not change it.
-        Dim poid As Integer = LblSelectedPOID.Text
+        Dim poid As Integer
 
         If Not Integer.TryParse(LblSelectedPOID.Text, poid) Then
             MessageBox.Show("El ID de orden de compra no es válido.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -556,7 +556,7 @@ Public Class MOBatchReceiptEdit
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' The id comes from the last confirmed SKU selection, not from the current text of
         ' TxtSkuFixed.
-        Dim pid As Integer = LblSelectedProductID.Text
+        Dim pid As Integer
 
         If Not Integer.TryParse(LblSelectedProductID.Text, pid) Then
             MessageBox.Show("Seleccione un producto valido.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
