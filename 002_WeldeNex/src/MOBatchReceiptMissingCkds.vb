@@ -130,9 +130,9 @@ Public Class MOBatchReceiptMissingCkds
         For Each row As DataGridViewRow In DataGridView1.Rows
             If row.IsNewRow Then Continue For
 
-            ' Only the first three columns are searched: checkbox, CKD ID and SKU. Math.Min keeps
+            ' Only the CKD ID and SKU columns are searched; the checkbox column at 0 is skipped. Math.Min keeps
             ' the loop inside a grid with fewer columns, and with no columns it runs zero times.
-            For i As Integer = 0 To Math.Min(2, DataGridView1.Columns.Count - 1)
+            For i As Integer = 1 To Math.Min(2, DataGridView1.Columns.Count - 1)
                 ' Cells holding Nothing become an empty string, so ToString never runs on Nothing.
                 Dim value As String = If(row.Cells(i).Value, "").ToString().ToLower()
                 If value.Contains(searchTerm) Then
