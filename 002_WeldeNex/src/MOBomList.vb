@@ -86,8 +86,8 @@ Public Class MOBomList
         column8.Name = "quantity"
         column8.HeaderText = "Cantidad Req"
         column8.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
-        ' Grid edits are parsed as Integer, but CSV rows store a Decimal here. Save reads both
-        ' kinds through CDec.
+        ' Grid edits are parsed as Integer, but loaded rows store a Double and CSV rows a Decimal
+        ' here. Save reads every kind through CDec.
         column8.ValueType = GetType(Integer)
         column8.ReadOnly = False
         column8.SortMode = DataGridViewColumnSortMode.Automatic
@@ -99,7 +99,7 @@ Public Class MOBomList
             Dim _ckd_id As Integer = CInt(row("ckd_id"))
             Dim _seller_sku_ckd As String = row("seller_sku_ckd").ToString()
             Dim _product_name As String = row("product_name").ToString()
-            Dim _quantity As Integer = CInt(row("quantity"))
+            Dim _quantity As Double = CDbl(row("quantity"))
 
             Dim rowIndex As Integer = Me.DataGridView1.Rows.Add(New Object() {
                                                             _ckd_id,
@@ -157,7 +157,7 @@ Public Class MOBomList
         ElseIf e.KeyCode = Keys.Enter Then
             ConfirmarSeleccion()
         ElseIf e.KeyCode = Keys.Escape Then
-            TxtSkuFixed.Visible = False
+            TxtSkuFixed.Visible = True
             LstSkuFixed.Visible = False
         End If
     End Sub
