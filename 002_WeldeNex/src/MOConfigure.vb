@@ -337,7 +337,7 @@ Public Class MOConfigure
         ElseIf e.KeyCode = Keys.Enter Then
             ConfirmarSeleccion()
         ElseIf e.KeyCode = Keys.Escape Then
-            TxtSkuFixed.Visible = False
+            TxtSkuFixed.Visible = True
             LstSkuFixed.Visible = False
         End If
     End Sub
@@ -389,12 +389,11 @@ Public Class MOConfigure
         ' the product id sent is 0, which passes ValidarCostos.
         Dim productId As Integer = CInt(Val(LbLProductId.Text))
         Dim period As String = ObtenerPeriodo()
-        ' Val ignores the current culture and stops at the first character it cannot read.
-        ' Val("12.5") is 12.5 but Val("1,5") is 1, while IsNumeric in ValidarCostos follows the
-        ' culture.
-        Dim warehouseCost As Double = Val(TxtWarehouseCost.Text)
-        Dim indirectCost As Double = Val(TxtIndirectCost.Text)
-        Dim shippingCost As Double = Val(TxtShippingCost.Text)
+        ' CDbl follows the current culture, as IsNumeric in ValidarCostos does, so separators
+        ' are read the same way the validation accepted them.
+        Dim warehouseCost As Double = CDbl(TxtWarehouseCost.Text)
+        Dim indirectCost As Double = CDbl(TxtIndirectCost.Text)
+        Dim shippingCost As Double = CDbl(TxtShippingCost.Text)
         Dim userId As Integer = MDIParent1.UserID_lbl.Text
 
         Dim cmd As New MySqlCommand
@@ -438,9 +437,8 @@ Public Class MOConfigure
                 Return False
             End If
 
-            ' Zero and negatives are refused. Because of Val, "0,5" reads as 0 and is refused as
-            ' well.
-            If Val(txt.Text) <= 0 Then
+            ' Zero and negatives are refused.
+            If CDbl(txt.Text) <= 0 Then
                 MsgBox("Los valores deben ser mayores a cero.", MsgBoxStyle.Exclamation, "Validación")
                 txt.Focus()
                 Return False
