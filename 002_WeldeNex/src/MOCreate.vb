@@ -77,9 +77,10 @@ Public Class MOCreate
         Dim ds_DataResult = ModelMain._GetDataSet(sqlCmd, "ds_dataresult")
         Dim countResults = ds_DataResult.Tables(0).Rows.Count
 
-        ' With no bill-of-materials rows the grid is left as it is; only the count and a message
+        ' With no bill-of-materials rows the grid rows are cleared, and the count and a message
         ' change.
         If countResults <= 0 Then
+            DataGridView1.Rows.Clear()
             Me.GroupBox2.Text = "Resultado: 0"
             MsgBox("Sin resultados en la búsqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
@@ -142,13 +143,13 @@ Public Class MOCreate
                 Dim ckdID As String = row("ckd_id").ToString()
                 Dim sellerSkuCkd As String = row("seller_sku_ckd").ToString()
                 Dim productName As String = row("product_name").ToString()
-                Dim quantity As Integer = CInt(row("quantity"))
+                Dim quantity As Double = CDbl(row("quantity"))
                 ' The LEFT JOIN leaves stock_disponible NULL for a component with no stock at that
                 ' location, and that NULL is shown as 0.
                 Dim stockDisponible As Integer = If(IsDBNull(row("stock_disponible")), 0, CInt(row("stock_disponible")))
                 ' The per-unit quantity times the quantity to produce. For example, 3 × 100 = 300.
                 ' Stock equal to the total counts as available.
-                Dim totalRequerido As Integer = quantity * cantidadProducir
+                Dim totalRequerido As Double = quantity * cantidadProducir
                 Dim alerta As String = If(stockDisponible >= totalRequerido, "Disponible", "NO Disponible")
 
                 Dim rowIndex As Integer = DataGridView1.Rows.Add(False, ckdID, sellerSkuCkd, productName, quantity, stockDisponible, totalRequerido, alerta)
@@ -190,9 +191,9 @@ Public Class MOCreate
             ' if that setting changes.
             If row.IsNewRow Then Continue For
 
-            Dim cantidadReq As Integer = CInt(row.Cells("quantity").Value)
+            Dim cantidadReq As Double = CDbl(row.Cells("quantity").Value)
             Dim stockDisp As Integer = CInt(row.Cells("stock_disponible").Value)
-            Dim nuevoTotal As Integer = cantidadReq * cantidadProducir
+            Dim nuevoTotal As Double = cantidadReq * cantidadProducir
             Dim nuevaAlerta As String = If(stockDisp >= nuevoTotal, "Disponible", "NO Disponible")
 
             ' Actualizar celdas
@@ -282,8 +283,8 @@ Public Class MOCreate
 
         ' Recalcular Stock disponible, total requerido y alerta
         row.Cells("stock_disponible").Value = GetStockDisponible(ckdId)
-        Dim cantidadReq As Integer = CInt(row.Cells("quantity").Value)
-        Dim nuevoTotal As Integer = cantidadReq * CInt(QuantityManTxt.Text)
+        Dim cantidadReq As Double = CDbl(row.Cells("quantity").Value)
+        Dim nuevoTotal As Double = cantidadReq * CInt(QuantityManTxt.Text)
         row.Cells("total_requerido").Value = nuevoTotal
 
         Dim alerta As String = If(CInt(row.Cells("stock_disponible").Value) >= nuevoTotal, "Disponible", "NO Disponible")
@@ -306,10 +307,9 @@ Public Class MOCreate
 
     Private Function GetStockDisponible(productId As Integer) As Integer
         Dim cmd As New MySqlCommand()
-        ' This sums product_location over every location and includes zero rows. _LoadGrid counts
-        ' only location 4196 and non-zero rows, so a swapped row's stock is measured over a
-        ' different scope than the rows loaded with the product.
-        cmd.CommandText = "SELECT SUM(quantity) FROM product_location WHERE product_id = " & productId
+        ' This sums product_location at location 4196 only, as _LoadGrid does, so a swapped row's
+        ' stock is measured over the same scope as the rows loaded with the product.
+        cmd.CommandText = "SELECT SUM(quantity) FROM product_location WHERE product_id = " & productId & " AND location_id = 4196"
         Dim ds = ModelMain._GetDataSet(cmd, "stock_result")
 
         ' SUM over no matching rows still returns one row holding NULL, which is reported as 0.
@@ -369,6 +369,10 @@ Public Class MOCreate
             Dim productId As Integer = CInt(LbLProductId.Text)
             ' While the placeholder is selected this gives 0.
             Dim workCenterId As Integer = CInt(WorkCenterIDCB.SelectedValue)
+            If workCenterId <= 0 Then
+                MessageBox.Show("Selecciona un centro de trabajo.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             Dim quantity As Integer = CInt(QuantityManTxt.Text)
             Dim plannedStart As String = DateTimePicker1.Value.ToString("yyyy-MM-dd HH:mm:ss")
             Dim plannedEnd As String = DateTimePicker2.Value.ToString("yyyy-MM-dd HH:mm:ss")
@@ -420,7 +424,7 @@ Public Class MOCreate
 
                 ' Obtener datos de cada fila del grid
                 Dim ckdId As Integer = CInt(row.Cells("ckd_id").Value)
-                Dim cantidadReq As Integer = CInt(row.Cells("quantity").Value)
+                Dim cantidadReq As Double = CDbl(row.Cells("quantity").Value)
 
                 detailCmd.CommandText = $"
                 INSERT INTO manufacture_order_detail (
@@ -430,7 +434,7 @@ Public Class MOCreate
                     notes,
                     date_created
                 ) VALUES (
-                    {manufacturingOrderID}, {ckdId}, {cantidadReq}, NULL, NOW());"
+                    {manufacturingOrderID}, {ckdId}, {cantidadReq.ToString(Globalization.CultureInfo.InvariantCulture)}, NULL, NOW());"
 
                 Dim ok = ModelMain._InsertUpdateData(detailCmd)
                 ' A failed line does not stop the loop. Only successful inserts are counted in the
@@ -441,7 +445,11 @@ Public Class MOCreate
             ' Llamar procedimiento para asignar CKD
             Dim spCmd As New MySqlCommand()
             spCmd.CommandText = $"CALL SP_MO_TransferProduction({manufacturingOrderID});"
-            ModelMain._InsertUpdateData(spCmd)
+            Dim spOk = ModelMain._InsertUpdateData(spCmd)
+            If Not spOk Then
+                MessageBox.Show($"Orden #{manufacturingOrderID} creada, pero no se pudo transferir los componentes CKD.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
 
             ' Imprimir doc si se desea
             _PrintMODoc(manufacturingOrderID)
