@@ -13,9 +13,9 @@ Public Class MOEdit
             .DataSource = _ds_work_centers.Tables(0)
             .DisplayMember = "work_center_name"
             .ValueMember = "work_center_id"
-            ' Setting index 0 throws when no work center is active, because the bound table is
-            ' then empty.
-            .SelectedIndex = 0
+            ' Index 0 is set only when some work center is active, because the bound table is
+            ' otherwise empty.
+            If .Items.Count > 0 Then .SelectedIndex = 0
         End With
 
         If Me.Tag IsNot Nothing Then
@@ -164,10 +164,10 @@ Public Class MOEdit
                 Dim _seller_sku_id As String = dr("seller_sku_ckd").ToString
                 Dim _nombre_item As String = dr("product_name").ToString
 
-                ' A fractional unit quantity or total is rounded to an integer for display and
-                ' printing. c2_bom keeps the unrounded value from the query.
-                Dim _cant_unit As Integer = CType(dr("ckd_unit_quantity"), Integer)
-                Dim _total_requerido As Integer = CType(dr("total_requerido"), Integer)
+                ' Read as Double, a fractional unit quantity or total keeps its fraction for display
+                ' and printing, and a whole one shows no decimals. c2_bom keeps the unrounded value.
+                Dim _cant_unit As Double = CType(dr("ckd_unit_quantity"), Double)
+                Dim _total_requerido As Double = CType(dr("total_requerido"), Double)
                 Dim _c2_bom As Decimal = CType(dr("c2_bom"), Decimal)
 
 
