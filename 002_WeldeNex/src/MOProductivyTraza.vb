@@ -89,12 +89,13 @@ Public Class MOProductivyTraza
 
         If Date1 <> "0" And Date2 <> "0" Then
 
-            ' A single-day range matches by the date text appearing in production_date instead of
-            ' BETWEEN, so any time part stored with the date still matches that day.
+            ' A single-day range matches by the date text appearing in production_date, so any
+            ' time part stored with the date still matches that day. A wider range runs up to, but
+            ' not including, midnight after the end day, so the whole end day is included.
             If Date1 = Date2 Then
                 MySqlCmd.CommandText = MySqlCmd.CommandText & " AND (mdp.production_date like '%" + Date1 + "%')"
             Else
-                MySqlCmd.CommandText = MySqlCmd.CommandText & " AND (mdp.production_date between '" + Date1 + "' AND '" + Date2 + "')"
+                MySqlCmd.CommandText = MySqlCmd.CommandText & " AND (mdp.production_date >= '" + Date1 + "' AND mdp.production_date < DATE_ADD('" + Date2 + "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -105,8 +106,9 @@ Public Class MOProductivyTraza
         Dim Query_count As Integer = ds.Tables(0).Rows.Count
 
         ' This reads as (Query_count > 0) = False, so it is true only for zero rows. In that case
-        ' the grid is not cleared and the previous result stays on screen.
+        ' the previous rows are removed from the grid.
         If Query_count > 0 = False Then
+            Me.DataGridView1.Rows.Clear()
             Me.GroupBox2.Text = "Resultado: 0"
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
