@@ -344,11 +344,15 @@ Public Class MOSalesOrderCreate
         ' Only customer ID 1 may save. Any other customer is stopped here.
         If Customer = 1 Then
             Try
-                CustomerCheckID = CustomerIDCB.SelectedValue
+                CustomerCheckID = CustomerWarehouseIDCB.SelectedValue
             Catch ex As Exception
                 MsgBox("Debe de selecionar un almacen", MsgBoxStyle.OkOnly)
                 Return
             End Try
+            If CustomerCheckID = 0 Then
+                MsgBox("Debe de selecionar un almacen", MsgBoxStyle.OkOnly)
+                Return
+            End If
         Else
             MsgBox("Solo puede hacer ventas de MO en MX-Lormelix", MsgBoxStyle.OkOnly)
             Return
@@ -369,13 +373,12 @@ Public Class MOSalesOrderCreate
 
         Dim customer_warehouse_txt As String
         If Customer = 1 Then
-            ' With the placeholder still chosen, this is "0".
             customer_warehouse_txt = CustomerWarehouseIDCB.SelectedValue.ToString()
         End If
 
         ' With an empty grid, nothing is written, yet the success message still appears.
         For i As Integer = 0 To DataGridView1.Rows.Count - 1
-            SalesOrderOut = _addSaleOrderHeader(Customer, payment_mode, 1, "", shipping_terms, warehouse_dispatch, customer_warehouse_txt)
+            If i = 0 Then SalesOrderOut = _addSaleOrderHeader(Customer, payment_mode, 1, "", shipping_terms, warehouse_dispatch, customer_warehouse_txt)
 
             Dim itemSkuQuantity As Integer
             ' The quantity cell is typed Integer and defaults to 0 when the row is added.
@@ -385,7 +388,7 @@ Public Class MOSalesOrderCreate
             ' añade este producto (col 1 del DataGridView)
 
             l_shipment_cost = "0.00"
-            l_sale_price = "0.00"
+            l_sale_price = DataGridView1.Rows(i).Cells("sale_price").Value
             l_handling_fee = "0.00"
             l_commission_fee = "0.00"
             l_gateway_fee = "0.00"
@@ -393,7 +396,8 @@ Public Class MOSalesOrderCreate
             warehouseout = "0"
             l_shipment_service = "0"
 
-            _addSaleOrderDetail(SalesOrderOut, selected_Sku, itemSkuQuantity, l_shipment_cost, l_sale_price, l_handling_fee, l_commission_fee, l_gateway_fee, l_other_fee, l_local_tax, 1, "0.00", "0.00", warehouseout, l_shipment_service)
+            ' The price typed in the grid is the line's price with tax, as on the sale order form.
+            _addSaleOrderDetail(SalesOrderOut, selected_Sku, itemSkuQuantity, l_shipment_cost, "0.00", l_handling_fee, l_commission_fee, l_gateway_fee, l_other_fee, l_local_tax, 1, l_sale_price, l_sale_price / 1.16, warehouseout, l_shipment_service)
 
         Next
         MsgBox("Se crearon las extracciones correctamente", MsgBoxStyle.OkOnly)
