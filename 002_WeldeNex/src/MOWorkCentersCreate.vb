@@ -42,6 +42,14 @@ Public Class MOWorkCentersCreate
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim warehouse_id As Integer = WarehouseIDListCB.SelectedValue
+        If warehouse_id = 0 Then
+            MsgBox("Selecciona un almacén", MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
+        If Not IsNumeric(WorkCenterCapacityTxt.Text) Then
+            MsgBox("La capacidad debe ser un número", MsgBoxStyle.Exclamation, "Error")
+            Exit Sub
+        End If
         Dim capacity As Integer = WorkCenterCapacityTxt.Text
         Dim is_active As Integer
         Dim work_center_name As String = WorkCenterNameTxt.Text
