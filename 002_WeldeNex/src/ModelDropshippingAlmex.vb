@@ -8,9 +8,9 @@ Module ModelDropshippingAlmex
 
     Public Function _sendAlmex(ByVal sale_order_id, ByVal seller_sku, ByVal quantity, ByVal tracking_number, ByVal base64_tracking_number, ByVal carrier_name, ByVal is_kit, ByVal KitItems, ByVal zpl_code) As Boolean
         Dim request As WebRequest
-        Dim response As WebResponse
-        Dim dataStream As Stream
-        Dim reader As StreamReader
+        Dim response As WebResponse = Nothing
+        Dim dataStream As Stream = Nothing
+        Dim reader As StreamReader = Nothing
         Dim xmlReply As New XmlDocument()
         Dim dataArray As Byte()
         Dim _status As Boolean
@@ -116,8 +116,13 @@ Module ModelDropshippingAlmex
         Catch webExc As WebException
             _addRequestTrack(_str, webExc.ToString(), "0", sale_order_id, "Almex")
             MsgBox("Ocurrio un error al enviar WS Almex: " & webExc.ToString())
+            If webExc.Response IsNot Nothing Then webExc.Response.Close()
             _status = False
             Return _status
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If dataStream IsNot Nothing Then dataStream.Close()
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
     Private Function ValidateServerCertificate(
