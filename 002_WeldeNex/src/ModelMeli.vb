@@ -58,14 +58,18 @@ Module ModelMeli
         Try
             sku_request.Method = "PUT"
             sku_request.ContentType = "application/json"
-            sku_request.ContentLength = Len(restring)
+            sku_request.ContentLength = System.Text.Encoding.UTF8.GetByteCount(restring)
 
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(restring)
-            sku_request.GetRequestStream().Write(byteArray, 0, System.Text.Encoding.UTF8.GetByteCount(restring))
+            Using reqStream As Stream = sku_request.GetRequestStream()
+                reqStream.Write(byteArray, 0, System.Text.Encoding.UTF8.GetByteCount(restring))
+            End Using
 
             sku_response = DirectCast(sku_request.GetResponse(), HttpWebResponse)
-            Dim sr As New StreamReader(sku_response.GetResponseStream())
-            sku_msg = sr.ReadToEnd()
+            Using sr As New StreamReader(sku_response.GetResponseStream())
+                sku_msg = sr.ReadToEnd()
+            End Using
+            sku_response.Close()
 
             'Log de registro
             _ProductChangeLog(product_id, restring, sku_msg, 1, MDIParent1.UserID_lbl.Text)
@@ -103,14 +107,18 @@ Module ModelMeli
         Try
             sku_request.Method = "PUT"
             sku_request.ContentType = "application/json"
-            sku_request.ContentLength = Len(restring)
+            sku_request.ContentLength = System.Text.Encoding.UTF8.GetByteCount(restring)
 
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(restring)
-            sku_request.GetRequestStream().Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            Using reqStream As Stream = sku_request.GetRequestStream()
+                reqStream.Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            End Using
 
             sku_response = DirectCast(sku_request.GetResponse(), HttpWebResponse)
-            Dim sr As New StreamReader(sku_response.GetResponseStream())
-            sku_msg = sr.ReadToEnd()
+            Using sr As New StreamReader(sku_response.GetResponseStream())
+                sku_msg = sr.ReadToEnd()
+            End Using
+            sku_response.Close()
 
             'Log de registro
             _ProductChangeLog(product_id, restring, sku_msg, 1, MDIParent1.UserID_lbl.Text)
@@ -150,14 +158,18 @@ Module ModelMeli
         Try
             sku_request.Method = "PUT"
             sku_request.ContentType = "application/json"
-            sku_request.ContentLength = Len(restring)
+            sku_request.ContentLength = System.Text.Encoding.UTF8.GetByteCount(restring)
 
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(restring)
-            sku_request.GetRequestStream().Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            Using reqStream As Stream = sku_request.GetRequestStream()
+                reqStream.Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            End Using
 
             sku_response = DirectCast(sku_request.GetResponse(), HttpWebResponse)
-            Dim sr As New StreamReader(sku_response.GetResponseStream())
-            sku_msg = sr.ReadToEnd()
+            Using sr As New StreamReader(sku_response.GetResponseStream())
+                sku_msg = sr.ReadToEnd()
+            End Using
+            sku_response.Close()
 
             'Log de registro
             _ProductChangeLog(product_id, restring, sku_msg, 1, MDIParent1.UserID_lbl.Text)
@@ -206,14 +218,18 @@ Module ModelMeli
         Try
             sku_request.Method = "PUT"
             sku_request.ContentType = "application/json"
-            sku_request.ContentLength = Len(restring)
+            sku_request.ContentLength = System.Text.Encoding.UTF8.GetByteCount(restring)
 
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(restring)
-            sku_request.GetRequestStream().Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            Using reqStream As Stream = sku_request.GetRequestStream()
+                reqStream.Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            End Using
 
             sku_response = DirectCast(sku_request.GetResponse(), HttpWebResponse)
-            Dim sr As New StreamReader(sku_response.GetResponseStream())
-            sku_msg = sr.ReadToEnd()
+            Using sr As New StreamReader(sku_response.GetResponseStream())
+                sku_msg = sr.ReadToEnd()
+            End Using
+            sku_response.Close()
 
         Catch ex As Exception
             sku_msg = ex.Message
@@ -248,15 +264,19 @@ Module ModelMeli
         Try
             sku_request.Method = "POST"
             sku_request.ContentType = "application/json"
-            sku_request.ContentLength = Len(restring)
+            sku_request.ContentLength = System.Text.Encoding.UTF8.GetByteCount(restring)
 
             Dim byteArray As Byte() = System.Text.Encoding.UTF8.GetBytes(restring)
-            sku_request.GetRequestStream().Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            Using reqStream As Stream = sku_request.GetRequestStream()
+                reqStream.Write(byteArray, 0, System.Text.Encoding.UTF8.GetBytes(restring).Count)
+            End Using
 
             sku_response = DirectCast(sku_request.GetResponse(), HttpWebResponse)
             Dim temp_json As JSON_result
-            Dim sr As New StreamReader(sku_response.GetResponseStream())
-            sku_msg = sr.ReadToEnd()
+            Using sr As New StreamReader(sku_response.GetResponseStream())
+                sku_msg = sr.ReadToEnd()
+            End Using
+            sku_response.Close()
 
             ' Newtonsoft maps the response keys to the JSON_result fields by name.
             temp_json = JsonConvert.DeserializeObject(Of JSON_result)(sku_msg)
