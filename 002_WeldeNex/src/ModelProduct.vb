@@ -122,7 +122,8 @@ Module ModelProduct
                             `height`, 
                             `width`, 
                             `length`, 
-                            `upc`
+                            `upc`,
+                            `is_kit`
                             ) 
                             VALUES (
                             @supplier_id,
@@ -148,7 +149,8 @@ Module ModelProduct
                             @height,
                             @width,
                             @length,
-                            @upc
+                            @upc,
+                            @is_kit
                             ); SELECT LAST_INSERT_ID()"
 
         cmd.Parameters.AddWithValue("@supplier_id", supplier_id)
@@ -174,6 +176,7 @@ Module ModelProduct
         cmd.Parameters.AddWithValue("@length", lenght)
         cmd.Parameters.AddWithValue("@upc", upc)
 
+        cmd.Parameters.AddWithValue("@is_kit", is_kit)
         Dim prod_id As Integer
         prod_id = _execScalar(cmd)
         Return prod_id
