@@ -7,15 +7,18 @@ Module ModelSrEnvios
         req.Method = "POST"
         req.ContentType = "application/json"
         Try
-            Dim myStream As IO.Stream = req.GetRequestStream
-            Dim byteData() As Byte = System.Text.Encoding.UTF8.GetBytes(strParams)
-            ' Length is in UTF-8 bytes: "ñ" is one character but two bytes.
-            myStream.Write(byteData, 0, System.Text.Encoding.UTF8.GetByteCount(strParams))
+            Using myStream As IO.Stream = req.GetRequestStream
+                Dim byteData() As Byte = System.Text.Encoding.UTF8.GetBytes(strParams)
+                ' Length is in UTF-8 bytes: "ñ" is one character but two bytes.
+                myStream.Write(byteData, 0, System.Text.Encoding.UTF8.GetByteCount(strParams))
+            End Using
 
-            Dim response As System.Net.HttpWebResponse = req.GetResponse()
-            Dim reader As New IO.StreamReader(response.GetResponseStream)
-            Dim respuesta As String = reader.ReadToEnd()
-            Return respuesta
+            Using response As System.Net.HttpWebResponse = req.GetResponse()
+                Using reader As New IO.StreamReader(response.GetResponseStream)
+                    Dim respuesta As String = reader.ReadToEnd()
+                    Return respuesta
+                End Using
+            End Using
         Catch ex As Exception
             ' Any failure, including an HTTP error status, returns the message text where the
             ' quote JSON would otherwise be.
