@@ -75,10 +75,11 @@ Module ModelStock
                 quantity_location = dto.Tables(0).Rows(0).Item("quantity")
 
                 If move_type_id = 1 Then
-
+                    command1.CommandText = "UPDATE `product_location` SET `quantity` = @quantity, `date_updated` = NOW() WHERE location_id = @location_id AND product_id = @product_id;"
                 ElseIf move_type_id = 2 Then
-
+                    command1.CommandText = "UPDATE `product_location` SET `quantity` = @quantity, `date_updated` = NOW() WHERE location_id = @location_id AND product_id = @product_id;"
                 ElseIf move_type_id = 3 Then
+                    command1.CommandText = "UPDATE `product_location` SET `quantity` = @quantity, `date_updated` = NOW() WHERE location_id = @location_id AND product_id = @product_id;"
 
                 ElseIf move_type_id = 4 Then
                     ' Move 4 overwrites with the counted quantity; move 5 adds to it.
@@ -102,8 +103,9 @@ Module ModelStock
         Try
             ' The logged change is the new count minus the previous count at the destination.
             ' Example: a row holding 7 set to 10 logs +3. With no prior row, quantity_location is
-            ' 0 and the whole 10 is logged.
+            ' 0 and the whole 10 is logged. Move 5 adds, so it logs the quantity added.
             adjusted_qty = qty_onhand - quantity_location
+            If move_type_id = 5 Then adjusted_qty = qty_onhand
             ' Runs after the location write because it sums the view. If the first block fails, it
             ' returns before this, so nothing is recalculated or logged. Example: two type-1
             ' locations holding 4 and 6 give qty_onhand 10. With no type-1 rows, SUM yields NULL.
@@ -203,7 +205,7 @@ Module ModelStock
                 adjusted_qty = quantity
 
                 'add to stock move
-                _AddStockMove(MDIParent1.UserID_lbl.Text, product_id, source_location_id, destination_location_id, source_type, move_type, source_id, adjusted_qty, comments, c1, c2, c3, c4, c5, c6, pedimento_org, pedimento_g1, tasa_interco)
+                _AddStockMove(MDIParent1.UserID_lbl.Text, product_id, source_location_id, destination_location_id, source_type, move_type, source_id, adjusted_qty, comments, c1, c2, c3, c4, c5, c6, pedimento_org, pedimento_g1, tasa_interco:=tasa_interco)
 
             ElseIf move_type = 2 Then
                 ' Move 2 transfers stock. It subtracts at the source and logs -quantity, then adds
@@ -285,7 +287,7 @@ Module ModelStock
 
                 adjusted_qty = quantity * -1
                 ' add to stock move
-                _AddStockMove(MDIParent1.UserID_lbl.Text, product_id, source_location_id, destination_location_id, source_type, move_type, source_id, adjusted_qty, comments, c1, c2, c3, c4, 0.00, 0.00, pedimento_org, pedimento_g1, cpp1, cpp2, cpp3, cpp4, tasa_interco, "0.00", "0.00")
+                _AddStockMove(MDIParent1.UserID_lbl.Text, product_id, source_location_id, destination_location_id, source_type, move_type, source_id, adjusted_qty, comments, c1, c2, c3, c4, 0.00, 0.00, pedimento_org, pedimento_g1, cpp1, cpp2, cpp3, cpp4, dof, "0.00", tasa_interco)
 
             ElseIf move_type = 4 Then
                 ' Move 4 sets the destination count to quantity instead of adding to it.
