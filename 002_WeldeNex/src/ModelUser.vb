@@ -47,6 +47,7 @@ Module ModelUser
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message, vbCritical, "Error")
             Return False
         End Try
     End Function
