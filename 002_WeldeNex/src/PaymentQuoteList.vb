@@ -86,15 +86,12 @@ Public Class PaymentQuoteList
         Dim lista_items As String
         'Validando keywords
         If Len(_quoteid) > 3 Then
-            ' Each comma-separated piece becomes its own parameter, and the % goes only on the
-            ' first and last piece. For example, "1234,5678" gives @item0 = "%1234" and @item1 =
-            ' "5678%", while a single "12345" gives "%12345%".
+            ' Each comma-separated piece becomes its own parameter, used as an exact value. For
+            ' example, "1234,5678" gives @item0 = "1234" and @item1 = "5678".
             Dim quote_items As String() = _quoteid.Split(","c)
             Dim quote_params As New List(Of String)
             For item_index As Integer = 0 To quote_items.Length - 1
                 Dim item_value As String = quote_items(item_index)
-                If item_index = 0 Then item_value = "%" & item_value
-                If item_index = quote_items.Length - 1 Then item_value &= "%"
                 cmd.Parameters.AddWithValue("@item" & item_index, item_value)
                 quote_params.Add("@item" & item_index)
             Next
@@ -113,6 +110,7 @@ Public Class PaymentQuoteList
             If ffromXX > fbis Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -132,21 +130,23 @@ Public Class PaymentQuoteList
 
         If ffromXX <> "0" And fbis <> "0" Then
             ' When both dates are equal, a single day is matched by LIKE on its yyyy-MM-dd text.
-            ' Otherwise BETWEEN includes both end dates.
+            ' Otherwise the range runs up to, but not including, midnight after the end date, so
+            ' the whole end day is included.
             If ffromXX = fbis Then
                 cmd.CommandText &= " AND (date_production like '%" & ffromXX & "%')"
             Else
-                cmd.CommandText &= " AND (date_production between '" & ffromXX & "' AND '" & fbis & "')"
+                cmd.CommandText &= " AND (date_production >= '" & ffromXX & "' AND date_production < DATE_ADD('" & fbis & "', INTERVAL 1 DAY))"
             End If
         End If
 
         Dim ds = _GetDataSet(cmd, "ds_quotelist")
 
         Dim _rowsfound As Integer = ds.Tables(0).Rows.Count
-        ' With no rows, _getTotals is not called, so the total boxes keep the values from the
-        ' previous search.
+        ' With no rows, _getTotals runs over the empty grid, so the total boxes show zero.
         If _rowsfound <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            _getTotals()
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & _rowsfound & " registros"
@@ -449,10 +449,9 @@ Public Class PaymentQuoteList
             IO.Directory.CreateDirectory(chromedir)
         End If
         Dim swFile As System.IO.StreamWriter
-        ' The file name joins month, day and minute without padding or hour. For example, March 5
-        ' at minute 7 gives quote_list_357.txt. A later export that produces the same name
-        ' overwrites the earlier file.
-        swFile = System.IO.File.CreateText(chromedir & "\quote_list_" & today_date.Month & today_date.Day & today_date.Minute & ".txt")
+        ' The file name holds the padded date and time to the second. A later export that produces
+        ' the same name overwrites the earlier file.
+        swFile = System.IO.File.CreateText(chromedir & "\quote_list_" & today_date.ToString("yyyyMMddHHmmss") & ".txt")
         Dim sep As String = ";"
         Dim cell_txt_string As String
         ' This is the last column index; it is used to leave the separator off the end of each
