@@ -348,6 +348,7 @@ Public Class ProductFormfrm
 
         'Check if the click was "no" 
         If result = DialogResult.No Then
+            e.Cancel = True
             Return
         End If
 
@@ -443,6 +444,14 @@ Public Class ProductFormfrm
                 ' before it are already saved, and is_kit is not updated.
                 If ModelProduct._existKit(product_id, kit_product_id) = False Then
                     ModelProduct._addKitProduct(product_id, kit_product_id, kit_quantity)
+                    Dim cmdKit As New MySqlCommand
+                    cmdKit.CommandText = "SELECT kit_id FROM product_kit WHERE product_id = @product_id AND kit_product_id = @kit_product_id"
+                    cmdKit.Parameters.AddWithValue("@product_id", product_id)
+                    cmdKit.Parameters.AddWithValue("@kit_product_id", kit_product_id)
+                    Dim dsKit As DataSet = ModelMain._GetDataSet(cmdKit, "ds_kit_id")
+                    If dsKit.Tables(0).Rows.Count > 0 Then
+                        DataGridView3.Rows(i).Cells("kit_id").Value = dsKit.Tables(0).Rows(0)("kit_id").ToString
+                    End If
                 Else
                     MsgBox("Este item ya se encuentra en la lista: " & kit_seller_sku & "", Nothing, vbNullString)
                     Return
