@@ -142,92 +142,94 @@ Public Class ProductStockUpdateCSVfrm
                 Return
             End If
 
-            Dim sr As System.IO.StreamReader = New System.IO.StreamReader(FilePath)
+            Using sr As System.IO.StreamReader = New System.IO.StreamReader(FilePath)
 
-            Dim oneLine As String = ""
-            If System.IO.File.Exists(FilePath) Then
+                Dim oneLine As String = ""
+                If System.IO.File.Exists(FilePath) Then
 
-                MDIParent1.MDIMessage_lbl.Text = "Cargando informacion..."
-                Dim lineNumber As Integer = 1
-                Dim k As Integer
-                While sr.Peek <> -1
-                    oneLine = sr.ReadLine
-                    ' Field 0 is the product code and field 2 the new quantity. Field 1 is never
-                    ' read. A data line with fewer than three fields fails on columns(2).
-                    Dim columns As String() = Split(oneLine, separatorValue)
-                    ' The first line is always treated as a header and skipped, even if it holds
-                    ' data.
-                    If lineNumber = 1 Then
-                        'IGNORE HEADER
-                    Else
-                        Dim cmd As New MySqlCommand
-                        ' With the wrong separator the whole line stays in field 0. A value longer
-                        ' than 40 characters is taken as that sign. Rows already added before this
-                        ' line stay in the grid.
-                        If Len(columns(0)) > 40 Then
-                            MsgBox("No se pudo cargar su archivo, verifique y cambie el separador")
-                            CSVFileNameTxt.Text = ""
-                            Exit Sub
-                        End If
-                        ' The match is always limited to the selected supplier. supplier_id is an
-                        ' Integer, so only digits are concatenated into the query.
-                        If ByProductIDRB.Checked = True Then
-                            cmd.CommandText = "SELECT * FROM mu_v_productinfo WHERE product_id = @sku AND supplier_id = " & supplier_id
+                    MDIParent1.MDIMessage_lbl.Text = "Cargando informacion..."
+                    Dim lineNumber As Integer = 1
+                    Dim k As Integer
+                    While sr.Peek <> -1
+                        oneLine = sr.ReadLine
+                        ' Field 0 is the product code and field 2 the new quantity. Field 1 is never
+                        ' read. A line with fewer than three fields is skipped, unless its field 0 is
+                        ' long enough to be taken below as a wrong separator.
+                        Dim columns As String() = Split(oneLine, separatorValue)
+                        ' The first line is always treated as a header and skipped, even if it holds
+                        ' data.
+                        If lineNumber = 1 OrElse (columns.Length < 3 AndAlso Len(columns(0)) <= 40) Then
+                            'IGNORE HEADER
                         Else
-                            cmd.CommandText = "SELECT * FROM mu_v_productinfo WHERE seller_sku = @sku AND supplier_id = " & supplier_id
-                        End If
-                        ' The code is trimmed, so spaces around the separator do not prevent a
-                        ' match.
-                        cmd.Parameters.AddWithValue("@sku", columns(0).Trim)
-
-                        Dim ds_productInfo As DataSet
-                        ds_productInfo = _GetDataSet(cmd, "ds_productInfo")
-
-                        Dim rowCount As Integer = ds_productInfo.Tables(0).Rows.Count
-                        Dim product_id As Integer
-                        Dim product_name As String
-                        Dim product_sellersku As String
-                        Dim qty_onhand As Integer
-                        Dim inventory_qty As Integer
-                        'NOT FOUND
-                        If rowCount <= 0 Then
-                            ' Unmatched lines still go into the grid with product id 0, and the
-                            ' apply step marks those rows IGNORED.
-                            product_id = 0
-                            product_name = "NOT FOUND"
-                            product_sellersku = "NA"
-                        Else
-                            ' When several products match, only the first returned row is used.
-                            product_id = ds_productInfo.Tables(0).Rows(0).Item("product_id")
-                            product_name = ds_productInfo.Tables(0).Rows(0).Item("product_name")
-                            product_sellersku = ds_productInfo.Tables(0).Rows(0).Item("seller_sku")
-                            inventory_qty = ds_productInfo.Tables(0).Rows(0).Item("inventory_qty")
-                            ' A missing on-hand total is shown as 0.
-                            If IsDBNull(ds_productInfo.Tables(0).Rows(0).Item("qty_onhand")) Then
-                                qty_onhand = 0
-                            Else
-                                qty_onhand = ds_productInfo.Tables(0).Rows(0).Item("qty_onhand")
+                            Dim cmd As New MySqlCommand
+                            ' With the wrong separator the whole line stays in field 0. A value longer
+                            ' than 40 characters is taken as that sign. Rows already added before this
+                            ' line stay in the grid.
+                            If Len(columns(0)) > 40 Then
+                                MsgBox("No se pudo cargar su archivo, verifique y cambie el separador")
+                                CSVFileNameTxt.Text = ""
+                                Exit Sub
                             End If
-                        End If
-                        ' k counts matched lines only, and it is shown as "Items OK".
-                        If product_id <> 0 Then
-                            k += 1
-                        End If
-                        ' The cells are filled in column order. The response cell stays empty
-                        ' until applied.
-                        Dim row As String() = New String() {product_id, product_sellersku, product_name, columns(2), inventory_qty, qty_onhand}
-                        DataGridView1.Rows.Add(row)
-                    End If
-                    lineNumber += 1
-                End While
-                MDIParent1.MDIMessage_lbl.Text = "..."
+                            ' The match is always limited to the selected supplier. supplier_id is an
+                            ' Integer, so only digits are concatenated into the query.
+                            If ByProductIDRB.Checked = True Then
+                                cmd.CommandText = "SELECT * FROM mu_v_productinfo WHERE product_id = @sku AND supplier_id = " & supplier_id
+                            Else
+                                cmd.CommandText = "SELECT * FROM mu_v_productinfo WHERE seller_sku = @sku AND supplier_id = " & supplier_id
+                            End If
+                            ' The code is trimmed, so spaces around the separator do not prevent a
+                            ' match.
+                            cmd.Parameters.AddWithValue("@sku", columns(0).Trim)
 
-                GroupBox1.Text = "Items OK: " & k
-            Else
-                MsgBox("Ocurrio un error al abrir archivo.", MsgBoxStyle.Critical, "Error")
+                            Dim ds_productInfo As DataSet
+                            ds_productInfo = _GetDataSet(cmd, "ds_productInfo")
 
-                Return
-            End If
+                            Dim rowCount As Integer = ds_productInfo.Tables(0).Rows.Count
+                            Dim product_id As Integer
+                            Dim product_name As String
+                            Dim product_sellersku As String
+                            Dim qty_onhand As Integer = 0
+                            Dim inventory_qty As Integer = 0
+                            'NOT FOUND
+                            If rowCount <= 0 Then
+                                ' Unmatched lines still go into the grid with product id 0, and the
+                                ' apply step marks those rows IGNORED.
+                                product_id = 0
+                                product_name = "NOT FOUND"
+                                product_sellersku = "NA"
+                            Else
+                                ' When several products match, only the first returned row is used.
+                                product_id = ds_productInfo.Tables(0).Rows(0).Item("product_id")
+                                product_name = ds_productInfo.Tables(0).Rows(0).Item("product_name")
+                                product_sellersku = ds_productInfo.Tables(0).Rows(0).Item("seller_sku")
+                                inventory_qty = ds_productInfo.Tables(0).Rows(0).Item("inventory_qty")
+                                ' A missing on-hand total is shown as 0.
+                                If IsDBNull(ds_productInfo.Tables(0).Rows(0).Item("qty_onhand")) Then
+                                    qty_onhand = 0
+                                Else
+                                    qty_onhand = ds_productInfo.Tables(0).Rows(0).Item("qty_onhand")
+                                End If
+                            End If
+                            ' k counts matched lines only, and it is shown as "Items OK".
+                            If product_id <> 0 Then
+                                k += 1
+                            End If
+                            ' The cells are filled in column order. The response cell stays empty
+                            ' until applied.
+                            Dim row As String() = New String() {product_id, product_sellersku, product_name, columns(2), inventory_qty, qty_onhand}
+                            DataGridView1.Rows.Add(row)
+                        End If
+                        lineNumber += 1
+                    End While
+                    MDIParent1.MDIMessage_lbl.Text = "..."
+
+                    GroupBox1.Text = "Items OK: " & k
+                Else
+                    MsgBox("Ocurrio un error al abrir archivo.", MsgBoxStyle.Critical, "Error")
+
+                    Return
+                End If
+            End Using
         End If
 
     End Sub
