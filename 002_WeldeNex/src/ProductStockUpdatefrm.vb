@@ -59,7 +59,12 @@ Public Class ProductStockUpdatefrm
         productid = CType(ProductIDLBL.Text, Integer)
 
         Dim new_quantity As Integer
-        new_quantity = CType(NewStockOnHandTXT.Text, Integer)
+        Try
+            new_quantity = CType(NewStockOnHandTXT.Text, Integer)
+        Catch ex As InvalidCastException
+            MsgBox("Escriba una cantidad valida", MsgBoxStyle.Critical, "Error")
+            Exit Sub
+        End Try
 
         Dim move_location_to_id As Integer
         move_location_to_id = CType(LocationNameCB.SelectedValue.ToString, Integer)
