@@ -170,13 +170,15 @@ Public Class PurchaseAssignContainer
                     command.Parameters.AddWithValue("@container_id", arregloIdContenedores(iac).ToString)
 
                     Dim espacioxContenedor As Decimal = ModelMain._execScalar(command)
+                    If m3Insuf <= 0 OrElse espacioxContenedor = 0 Then Continue For
 
-                    ' While 68 or more remains, a container with free space takes all of it. A
-                    ' container reporting exactly 0 free is still charged a fixed 68.
+                    ' While 68 or more remains, a container with free space takes as much of it as
+                    ' fits. A container reporting exactly 0 free, or visited once nothing remains, is skipped.
                     If m3Insuf >= 68 Then
 
-                        ' The rows inserted here record the container's whole free space, whatever
-                        ' the line's own volume.
+                        ' The rows inserted here record the container's free space, capped at what
+                        ' remains to place, whatever the line's own volume.
+                        espacioxContenedor = Math.Min(espacioxContenedor, m3Insuf)
                         If espacioxContenedor <> 0 Then
                             For i = 0 To PurchaseOrderFormOLD.DataGridView1.Rows.Count - 1
                                 If Convert.ToBoolean(PurchaseOrderFormOLD.DataGridView1.Item("chk", i).Value) Then
@@ -250,7 +252,7 @@ Public Class PurchaseAssignContainer
 
                                     ModelMain._InsertUpdateData(command)
                                     ' This drops the remainder to 0, so any container visited
-                                    ' after this one takes this branch and records a row of 0.
+                                    ' after this one is skipped.
                                     m3Insuf = m3Insuf - m3Insuf
                                 End If
                             Next
