@@ -157,7 +157,7 @@ Public Class PurchaseOrderFormOLD
         DataGridView1.Columns(13).DataPropertyName = "date_payment_advance"
         DataGridView1.Columns(13).ReadOnly = True
         DataGridView1.Columns(13).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-        DataGridView1.Columns(13).DefaultCellStyle.Format = "0,0.00"
+        DataGridView1.Columns(13).DefaultCellStyle.Format = "d"
 
         'StatusAnticipo
         DataGridView1.Columns(14).Name = "status_advance_payment"
@@ -197,7 +197,7 @@ Public Class PurchaseOrderFormOLD
         DataGridView1.Columns(18).DataPropertyName = "date_payment_final"
         DataGridView1.Columns(18).ReadOnly = True
         DataGridView1.Columns(18).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-        DataGridView1.Columns(18).DefaultCellStyle.Format = "0,0.00"
+        DataGridView1.Columns(18).DefaultCellStyle.Format = "d"
 
         'StatusPagoFinal
         DataGridView1.Columns(19).Name = "status_final_payment"
@@ -237,7 +237,7 @@ Public Class PurchaseOrderFormOLD
         DataGridView1.Columns(23).DataPropertyName = "date_payment_sub"
         DataGridView1.Columns(23).ReadOnly = True
         DataGridView1.Columns(23).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-        DataGridView1.Columns(23).DefaultCellStyle.Format = "0,0.00"
+        DataGridView1.Columns(23).DefaultCellStyle.Format = "d"
 
         'StatusPagoSub
         DataGridView1.Columns(24).Name = "status_special_payment"
@@ -377,9 +377,13 @@ Public Class PurchaseOrderFormOLD
         ds = ModelMain._GetDataSet(cmd, "ds_OCheader")
 
         ' The query starts from the detail table, so an order with no detail lines returns no row
-        ' and Rows(0) throws. A missing header or supplier still returns a row. Through the LEFT
+        ' and the name is left blank. A missing header or supplier still returns a row. Through the LEFT
         ' JOINs supplier_name is then DBNull, which ToString shows as a blank name.
-        supplierNameTxt.Text = ds.Tables(0).Rows(0)("supplier_name").ToString
+        If ds.Tables(0).Rows.Count > 0 Then
+            supplierNameTxt.Text = ds.Tables(0).Rows(0)("supplier_name").ToString
+        Else
+            supplierNameTxt.Text = ""
+        End If
 
     End Sub
     ''' <summary>
@@ -529,8 +533,10 @@ Public Class PurchaseOrderFormOLD
                 If Convert.ToBoolean(DataGridView1.Item("chk", rowIndex).Value) Then
                     ' The volumes of all ticked rows are added up. For example, ticked rows with
                     ' m3 1.2500 and 0.7500 give totalM3 = 2.0000. A ticked row whose m3 is DBNull
-                    ' cannot be added and raises an error.
-                    totalM3 = totalM3 + DataGridView1.Rows(rowIndex).Cells("m3").Value
+                    ' adds nothing to the total.
+                    If Not IsDBNull(DataGridView1.Rows(rowIndex).Cells("m3").Value) Then
+                        totalM3 = totalM3 + DataGridView1.Rows(rowIndex).Cells("m3").Value
+                    End If
                 End If
             Next
             ' The total is placed on the dialog's default instance before ShowDialog, so it is
