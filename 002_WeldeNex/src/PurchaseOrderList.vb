@@ -79,6 +79,7 @@ Public Class PurchaseOrderList
             If _date_prounded_string > _date_prounded_string2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -90,8 +91,6 @@ Public Class PurchaseOrderList
         End If
 
         cmd.CommandText = "SELECT * FROM ralvenor_v_purchase_order_header_list WHERE 1=1 "
-
-        _searched_word = _searched_word.Replace(",", "','")
 
         If Len(_searched_word) > 0 Then
             cmd.CommandText = cmd.CommandText & "AND (purchase_order_id LIKE @searched_word OR 
@@ -109,12 +108,12 @@ Public Class PurchaseOrderList
 
         If _date_prounded_string <> "0" And _date_prounded_string2 <> "0" Then
             ' A one-day range matches date_created whose text contains that date. A wider range
-            ' uses BETWEEN, and if date_created holds a time, the upper bound is midnight of the
-            ' end date. That is why the default range of today to tomorrow covers all of today.
+            ' runs up to, but not including, midnight after the end date, so the whole end day is
+            ' included.
             If _date_prounded_string = _date_prounded_string2 Then
                 cmd.CommandText = cmd.CommandText & " AND date_created like '%" & _date_prounded_string & "%'"
             Else
-                cmd.CommandText = cmd.CommandText & " AND date_created between '" & _date_prounded_string & "' AND '" & _date_prounded_string2 & "'"
+                cmd.CommandText = cmd.CommandText & " AND date_created >= '" & _date_prounded_string & "' AND date_created < DATE_ADD('" & _date_prounded_string2 & "', INTERVAL 1 DAY)"
             End If
         End If
 
@@ -192,6 +191,7 @@ Public Class PurchaseOrderList
         Else
 
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
 
         End If
@@ -314,10 +314,9 @@ Public Class PurchaseOrderList
         End If
 
         Dim fic As StreamWriter
-        ' The name holds only month, day and minute with no separators. For example, March 5 at
-        ' minute 7 gives "ralvenor_purchase_list357.txt". The same name recurs, and CreateText
-        ' overwrites an existing file.
-        fic = File.CreateText(_direccion & "\ralvenor_purchase_list" & today.Month & today.Day & today.Minute & ".txt")
+        ' The name holds the padded month, day, hour and minute. For example, March 5 at 14:07
+        ' gives "ralvenor_purchase_list03051407.txt". CreateText overwrites an existing file.
+        fic = File.CreateText(_direccion & "\ralvenor_purchase_list" & today.ToString("MMddHHmm") & ".txt")
         Dim strDelimitador As String = ";"
         Dim strTexto As String
         ' This is the last column index; every column but the last is followed by the delimiter.
