@@ -251,7 +251,7 @@ Public Class PurchaseOrderModPayment
     End Sub
 
     Private Sub CloseBtn_Click(sender As Object, e As EventArgs) Handles CloseBtn.Click
-        Dispose()
+        Me.Close()
     End Sub
 
     Private Sub PurchaseOrderModPayment_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -274,7 +274,7 @@ Public Class PurchaseOrderModPayment
         Dim _cmd As New MySqlCommand
         Dim _ds As New DataSet
 
-        If e.ColumnIndex = 15 Then
+        If e.ColumnIndex = 15 AndAlso e.RowIndex >= 0 Then
             If MessageBox.Show("Descargar archivo... ¿desea continuar?" & vbNewLine, "Atención", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' The merged grid id does not say which table a row came from. Rows with payment
                 ' type 3 are looked up in payment_special and all others in payment, so that type
