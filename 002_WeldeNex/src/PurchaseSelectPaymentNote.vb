@@ -28,7 +28,7 @@ Public Class PurchaseSelectPaymentNote
             .SelectedIndex = 0
         End With
 
-        If (_ds.Tables.Item(0).Rows.Count > 0) Then
+        If (_ds.Tables.Item(0).Rows.Count > 1) Then
             Btn1.Enabled = True
             DataGridView1.Enabled = True
 
