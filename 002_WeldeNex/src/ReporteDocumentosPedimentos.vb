@@ -42,6 +42,7 @@ Public Class ReporteDocumentosPedimentos
         If ms_dtfrom > ms_dtuntil Then
             DateTimePicker1.Value = Today()
             DateTimePicker2.Value = Today()
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("La fecha final debe ser posterior a la inicial.")
             Return
         End If
@@ -59,7 +60,7 @@ Public Class ReporteDocumentosPedimentos
         ' turning their counts into 0. The c subquery groups first so each
         ' order/reference/declaration counts once, however many detail lines it has. In i, each
         ' expense row with no received invoice folio counts once, and a declaration with no
-        ' expense rows counts once too. Only a count of exactly 1 shows 'FALTAN DOCS'.
+        ' expense rows counts once too. Any count of 1 or more shows 'FALTAN DOCS'.
         MyCmd.CommandText = "SELECT a.pedimento AS 'pedimento',
 				                    a.clave AS 'tipo_importacion',
 				                    a.fecha_entrada AS 'fecha_entrada',
@@ -69,7 +70,7 @@ Public Class ReporteDocumentosPedimentos
 				                    IFNULL(f.contador_gastos,0) as 'contador_gastos',
 				                    IFNULL(g.contador_maritimo,0) as 'contador_maritimo',
 				                    IFNULL(h.contador_terrestre,0) as 'contador_terrestre',
-				                    IF(i.contador_listo = 1,'FALTAN DOCS', 'OK') as 'contador_listo',
+				                    IF(i.contador_listo >= 1,'FALTAN DOCS', 'OK') as 'contador_listo',
 				                    IFNULL(d.contador_contenedor,0) AS 'contador_contenedor'
                              FROM pedimentos_ana AS a
                              LEFT JOIN (SELECT COUNT(customs_declaration_number) AS 'contador_gastos',
@@ -138,6 +139,7 @@ Public Class ReporteDocumentosPedimentos
         ' On zero rows the grid stays empty because it was already cleared above.
         If records <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Return
         End If
@@ -256,7 +258,7 @@ Public Class ReporteDocumentosPedimentos
             System.IO.Directory.CreateDirectory(MyDocPath)
         End If
 
-        Dim sfilename As String = $"documentosFaltantes_{timespan:MMddmm}.txt"
+        Dim sfilename As String = $"documentosFaltantes_{timespan:MMddHHmm}.txt"
         Dim FILE_NAME As String = System.IO.Path.Combine(MyDocPath, sfilename)
         Dim objWriter As IO.StreamWriter = System.IO.File.CreateText(FILE_NAME)
 
