@@ -183,6 +183,7 @@ Public Class ReturnList
             If strDate > strDate2 Then
                 DateTimePicker1.Value = Today()
                 DateTimePicker2.Value = Today()
+                WeldeNex.MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 ' The grid was already cleared above, so it stays empty after this message.
                 Exit Sub
@@ -222,7 +223,7 @@ Public Class ReturnList
             If (strDate = strDate2) Then
                 TxtCommand.CommandText = TxtCommand.CommandText + " AND (date_created like '%" + strDate + "%')"
             Else
-                TxtCommand.CommandText = TxtCommand.CommandText + " AND (date_created between '" + strDate + "' AND '" + strDate2 + "')"
+                TxtCommand.CommandText = TxtCommand.CommandText + " AND (DATE(date_created) between '" + strDate + "' AND '" + strDate2 + "')"
             End If
         End If
 
@@ -233,6 +234,7 @@ Public Class ReturnList
 
         If ItemCount <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            WeldeNex.MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & ItemCount & " registros"
@@ -445,9 +447,9 @@ Public Class ReturnList
             System.IO.Directory.CreateDirectory(destDirectory)
         End If
 
-        ' The name is built from month, day and minute with no separators, e.g. month 1, day 23,
-        ' minute 4 gives returns_1234.txt. CreateText overwrites any file already under that name.
-        Dim sw As IO.StreamWriter = IO.File.CreateText(destDirectory & "\returns_" & fecha.Month & fecha.Day & fecha.Minute & ".txt")
+        ' The name joins padded month, day, hour and minute, e.g. 23 Jan at 14:04 gives
+        ' returns_01231404.txt. CreateText overwrites any file already under that name.
+        Dim sw As IO.StreamWriter = IO.File.CreateText(destDirectory & "\returns_" & fecha.ToString("MMddHHmm") & ".txt")
         Dim columnSeparator As String = ";"
         Dim rowSeparator As String
         Dim countColumn As Integer = DataGridView1.Columns.Count - 1
@@ -541,11 +543,11 @@ Public Class ReturnList
                     If DataGridView1.Rows(i).Cells("chk").Value Then
                         id_return = DataGridView1.Rows(i).Cells("id_return").Value
                         product_id = DataGridView1.Rows(i).Cells("product_id").Value
-                        seller_sku = DataGridView1.Rows(i).Cells("seller_sku").Value
-                        reference_order_number = DataGridView1.Rows(i).Cells("reference_order_number").Value
+                        seller_sku = DataGridView1.Rows(i).Cells("seller_sku").Value.ToString
+                        reference_order_number = DataGridView1.Rows(i).Cells("reference_order_number").Value.ToString
                         channel_id = DataGridView1.Rows(i).Cells("channel_id").Value
                         quantity = DataGridView1.Rows(i).Cells("quantity").Value
-                        tracking_number = DataGridView1.Rows(i).Cells("tracking_number").Value
+                        tracking_number = DataGridView1.Rows(i).Cells("tracking_number").Value.ToString
                         merchandise_state = DataGridView1.Rows(i).Cells("merchandise_state_id").Value
 
                         ' Rows with merchandise state 7 get a message and are skipped. The
@@ -656,9 +658,11 @@ Public Class ReturnList
         ElseIf e.ColumnIndex = 11 Then
 
             Dim TextCommand As New MySql.Data.MySqlClient.MySqlCommand
+            If IsDBNull(DataGridView1.CurrentRow.Cells("sale_order_id").Value) Then Exit Sub
             Dim so_id As Integer = DataGridView1.CurrentRow.Cells("sale_order_id").Value
             TextCommand.CommandText = "SELECT * FROM mu_v_bitacoraventas_light WHERE sale_order_id = " + so_id.ToString
             Dim DS As DataSet = _GetDataSet(TextCommand, "sale_order_detail_info")
+            If DS.Tables(0).Rows.Count = 0 Then Exit Sub
 
             ' Only the first row returned for the sale order fills the form, and at least one row
             ' is needed.
