@@ -242,6 +242,10 @@ Public Class ReturnSearchbyTrackingNumber
 
                 ' These conversions assume the row came from a matched sale. NULL product_id or
                 ' quantity cannot become Integer.
+                If IsDBNull(DataGridView1.CurrentRow.Cells("product_id").Value) Then
+                    MessageBox.Show("Este pedido no tiene venta asociada", "Aviso")
+                    Return
+                End If
                 Dim _productId As Integer = DataGridView1.CurrentRow.Cells("product_id").Value
                 Dim _sellerSku As String = DataGridView1.CurrentRow.Cells("seller_sku").Value
                 Dim _referenceOrderNumber As String = DataGridView1.CurrentRow.Cells("reference_order_number").Value
@@ -313,7 +317,10 @@ Public Class ReturnSearchbyTrackingNumber
             Dim cmd As MySqlCommand = New MySqlCommand
 
             ' A row from a LEFT JOIN part with no matching sale has a NULL sale_order_id.
-            ' Converting that to Integer throws before any query runs.
+            ' Such a row has no sale to show, so nothing is opened for it.
+            If IsDBNull(DataGridView1.CurrentRow.Cells("sale_order_id").Value) Then
+                Exit Sub
+            End If
             _sale_order_id = DataGridView1.CurrentRow.Cells("sale_order_id").Value
             ' sale_order_id is an Integer, so only digits are concatenated into the SQL text.
             cmd.CommandText = "SELECT * FROM mu_v_bitacoraventas_light WHERE sale_order_id = " & _sale_order_id
@@ -414,7 +421,7 @@ Public Class ReturnSearchbyTrackingNumber
                 ' Only the #SOiD cell is coloured. Opened claims or disputes show red, closed ones
                 ' yellow, and any return state blue. Every other value, including an empty one,
                 ' shows white.
-                Dim _val As String = DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value
+                Dim _val As String = Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("mediation_status").Value)
                 If _val = "claim_opened" Or _val = "dispute_opened" Then
                     DataGridView1.Rows(e.RowIndex).Cells("sale_order_id").Style.BackColor = Color.IndianRed
                 ElseIf _val = "claim_closed" Or _val = "dispute_closed" Then
