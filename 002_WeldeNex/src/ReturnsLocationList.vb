@@ -26,7 +26,7 @@ Public Class ReturnsLocationList
             .ValueMember = "location_id"
             ' An empty result leaves no item at index 0, and setting SelectedIndex then throws
             ' ArgumentOutOfRangeException.
-            .SelectedIndex = 0
+            If .Items.Count > 0 Then .SelectedIndex = 0
         End With
     End Sub
 
