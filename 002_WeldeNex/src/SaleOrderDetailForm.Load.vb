@@ -559,7 +559,7 @@ Partial Public Class SaleOrderDetailForm
 
             WarrantyDatecreatedTxt.Text = ds.Tables(0).Rows(0).Item("date_created").ToString
 
-            WarrantyCommentsTxt.Text = ds.Tables(0).Rows(0).Item("comments")
+            WarrantyCommentsTxt.Text = ds.Tables(0).Rows(0).Item("comments").ToString
 
             ' The warranty type id is kept on a label so that other handlers can read it after
             ' load.
