@@ -375,10 +375,12 @@ Partial Class SaleOrderDetailForm
                     If MovementsDataGridView.Rows(row).Cells("type_operation").Value = "Comisión" Then
                         Comisiones = Comisiones + MovementsDataGridView.Rows(row).Cells("amount").Value
                     End If
-                    Comisiones = Comisiones * -1
                 End If
 
             Next
+            If CustomerId = 23 Then
+                Comisiones = Comisiones * -1
+            End If
             If Cobros <> 0 Then
                 ' Commission is the charges' share of the collections, with the sign flipped. For
                 ' example, Cobros 1000 and Comisiones -150 give (-150 / 1000) * -100 = 15, shown
@@ -475,7 +477,7 @@ Partial Class SaleOrderDetailForm
 
         'Read the pdf file and convert it into a Base64 string
         Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
-        Dim b(CInt(fs.Length)) As Byte
+        Dim b(CInt(fs.Length) - 1) As Byte
         fs.Read(b, 0, fs.Length)
         fs.Close()
 
@@ -491,6 +493,9 @@ Partial Class SaleOrderDetailForm
             Do
                 trackingNumber = InputBox("Ingresar el numero de seguimiento (sin espacio ni guiones)", "Numero de Seguimiento", "")
             Loop While IsNothing(trackingNumber)
+            If String.IsNullOrEmpty(trackingNumber) Then
+                Return
+            End If
         End If
 
 
