@@ -272,22 +272,22 @@ Partial Public Class SaleOrderDetailForm
                     ""length"":""" & shipper_length & """, 
                     ""width"":""" & shipper_width & """, 
                     ""height"":""" & shipper_height & """, 
-                    ""shipper_name"":""" & shipper_name & """, 
-                    ""shipper_phone"":""" & shipper_phone & """, 
-                    ""shipper_streetlines"":""" & shipper_street_lines & """, 
-                    ""shipper_city"":""" & shipper_city & """, 
-                    ""shipper_statecode"":""" & shipper_state_code & """,
-                    ""shipper_zipcode"":""" & shipper_zipcode & """,
-                    ""shipping_recipient"":""" & info_from.Tables(0).Rows(0).Item("contact_name") & """,
-                    ""shipping_company"":""" & info_from.Tables(0).Rows(0).Item("company") & """,
-                    ""shipping_phone"":""" & info_from.Tables(0).Rows(0).Item("contact_phone") & """,
-                    ""shipping_address1"":""" & info_from.Tables(0).Rows(0).Item("address_1") & """,
+                    ""shipper_name"":""" & JsonText(shipper_name) & """, 
+                    ""shipper_phone"":""" & JsonText(shipper_phone) & """, 
+                    ""shipper_streetlines"":""" & JsonText(shipper_street_lines) & """, 
+                    ""shipper_city"":""" & JsonText(shipper_city) & """, 
+                    ""shipper_statecode"":""" & JsonText(shipper_state_code) & """,
+                    ""shipper_zipcode"":""" & JsonText(shipper_zipcode) & """,
+                    ""shipping_recipient"":""" & JsonText(info_from.Tables(0).Rows(0).Item("contact_name")) & """,
+                    ""shipping_company"":""" & JsonText(info_from.Tables(0).Rows(0).Item("company")) & """,
+                    ""shipping_phone"":""" & JsonText(info_from.Tables(0).Rows(0).Item("contact_phone")) & """,
+                    ""shipping_address1"":""" & JsonText(info_from.Tables(0).Rows(0).Item("address_1")) & """,
                     ""shipping_address2"":"" "",
-                    ""comments"":""" & info_from.Tables(0).Rows(0).Item("address_2") & """,
-                    ""shipping_city"":""" & info_from.Tables(0).Rows(0).Item("city") & """,
+                    ""comments"":""" & JsonText(info_from.Tables(0).Rows(0).Item("address_2")) & """,
+                    ""shipping_city"":""" & JsonText(info_from.Tables(0).Rows(0).Item("city")) & """,
                     ""shippinig_statecode"":""DF"",
-                    ""shipping_zipcode"":""" & info_from.Tables(0).Rows(0).Item("zipcode") & """,
-                    ""reference_order_number"":""" & ReferenceOrderTxt.Text & """,
+                    ""shipping_zipcode"":""" & JsonText(info_from.Tables(0).Rows(0).Item("zipcode")) & """,
+                    ""reference_order_number"":""" & JsonText(ReferenceOrderTxt.Text) & """,
                     ""sale_order_id"":""" & SaleOrderIdTxt.Text & """,
                     ""user_id"":""" & MDIParent1.UserID_lbl.Text & """                  
                     }"
@@ -299,12 +299,16 @@ Partial Public Class SaleOrderDetailForm
                 ' UTF8.GetBytes runs twice so the length passed is the byte count, not the
                 ' character count. For example, "Peña" is 4 characters but 5 bytes, and a
                 ' character count would cut the body short.
-                req.GetRequestStream().Write(System.Text.Encoding.UTF8.GetBytes(_postData), 0, Enumerable.Count(System.Text.Encoding.UTF8.GetBytes(_postData)))
-                Dim response As HttpWebResponse = req.GetResponse()
-                Dim sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
+                Using reqStream As System.IO.Stream = req.GetRequestStream()
+                    reqStream.Write(System.Text.Encoding.UTF8.GetBytes(_postData), 0, Enumerable.Count(System.Text.Encoding.UTF8.GetBytes(_postData)))
+                End Using
                 Dim result As String
 
-                result = sr.ReadToEnd()
+                Using response As HttpWebResponse = req.GetResponse()
+                    Using sr As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
+                        result = sr.ReadToEnd()
+                    End Using
+                End Using
                 Dim responseString As String = result
                 Dim json As JObject = JObject.Parse(responseString)
                 ' The error flag is compared as the text "1". Any other value, or no flag at all,
@@ -338,6 +342,11 @@ Partial Public Class SaleOrderDetailForm
 
     End Sub
 
+
+    Friend Shared Function JsonText(value As Object) As String
+        Dim quoted As String = JsonConvert.ToString(Convert.ToString(value))
+        Return quoted.Substring(1, quoted.Length - 2)
+    End Function
 
     Private Sub BtnFedexRate_Click(sender As Object, e As EventArgs) Handles BtnShippmentReturnList.Click
         ShippmentReturnList.ShowDialog()
@@ -419,9 +428,9 @@ Partial Public Class SaleOrderDetailForm
             Loop While IsNothing(new_tracking_number)
         End If
 
-        ' Only an answer of exactly "0" stops the save. Any other answer, an empty one included,
-        ' is written to sale_order_header.
-        If new_tracking_number = "0" Then
+        ' An answer of exactly "0" or an empty answer stops the save. Any other answer is written
+        ' to sale_order_header.
+        If new_tracking_number = "0" OrElse new_tracking_number = "" Then
             Exit Sub
         Else
             ' The text box is updated before the database write, so it shows the new number even
