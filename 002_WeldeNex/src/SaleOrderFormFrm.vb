@@ -13,7 +13,7 @@ Public Class SaleOrderFormFrm
             ' Cells hold strings from Rows.Add and are converted implicitly. Non-numeric text
             ' throws. An empty cell adds 0.
             TotalQty += DataGridView1.Rows(i).Cells("quantity").Value
-            TotalPrice += DataGridView1.Rows(i).Cells("total").Value 'No traer la columna de Precio Unitario Tax Inc sino la columna de Precio Total
+            TotalPrice += DataGridView1.Rows(i).Cells("quantity").Value * DataGridView1.Rows(i).Cells("suggested_price").Value 'Cantidad por Precio Unitario Tax Inc, la columna de Precio Total no se llena
             TotalCost += DataGridView1.Rows(i).Cells("cost").Value
         Next
         '1. Precio total extendido tax inc
@@ -62,8 +62,7 @@ Public Class SaleOrderFormFrm
             rowp(3) = CStr(ds.Tables(0).Rows(i).Item("quantity"))
             rowp(4) = CStr(ds.Tables(0).Rows(i).Item("product_unit_cost_tax_inc"))
             rowp(5) = CStr(ds.Tables(0).Rows(i).Item("sale_unit_price_tax_inc"))
-            ' Margin and total load as 0, so loaded lines add nothing to the price total in
-            ' _Totals.
+            ' Margin and total load as 0.
             rowp(6) = CStr(0)
             rowp(7) = CStr(0)
             rowp(8) = CStr(ds.Tables(0).Rows(i).Item("sale_order_detail_id"))
@@ -291,9 +290,9 @@ Public Class SaleOrderFormFrm
             Dim Quantityx As Integer
             ' The text must come from the SKU suggestions, "product_id *seller_sku -> name". For
             ' "123 *AB-1 -> Pen", ex is 4 and valor is "123". Text without " *" gives ex 0, and
-            ' Substring(0, -1) throws.
+            ' the whole text is taken as the id.
             Dim ex As Integer = InStr(1, TxtSearchSKU.Text, " *") ' Encotrar el espaciador de la ProductID y el Nombre de Producto
-            Dim valor As String = TxtSearchSKU.Text.Substring(0, ex - 1) ' Corte de la obtencion del ID de producto .substring(3x,2x)
+            Dim valor As String = If(ex > 0, TxtSearchSKU.Text.Substring(0, ex - 1), TxtSearchSKU.Text) ' Corte de la obtencion del ID de producto .substring(3x,2x)
             Quantityx = CInt(valor)
             cmd.CommandText = "SELECT" &
                           vbCrLf & Chr(9) & "                            a.product_id," &
@@ -310,8 +309,7 @@ Public Class SaleOrderFormFrm
                 Exit Sub
             End If
 
-            ' Six values fill up to suggested_price, which starts at "0". Total stays empty, so a
-            ' new line adds nothing to the price total.
+            ' Six values fill up to suggested_price, which starts at "0". Total stays empty.
             Dim rowp(5) As String
             rowp(0) = CStr(ds.Tables(0).Rows(0).Item("product_id"))
             rowp(1) = CStr(ds.Tables(0).Rows(0).Item("seller_sku"))
@@ -340,7 +338,7 @@ Public Class SaleOrderFormFrm
                                     vbCrLf & "                                FROM" &
                                     vbCrLf & Chr(9) & "                            product AS a" &
                                     vbCrLf & "                                WHERE" &
-                                    vbCrLf & Chr(9) & "                            a.product_id LIKE " & Chr(39) & "%" & Linea & "%" & Chr(39)
+                                    vbCrLf & Chr(9) & "                            a.product_id = " & Chr(39) & Linea & Chr(39)
             ds = _GetDataSet(cmd, "ds_product")
             Dim Total As Integer = ds.Tables(0).Rows.Count
             If Total = 0 Then
@@ -348,7 +346,7 @@ Public Class SaleOrderFormFrm
                 Exit Sub
             End If
 
-            ' LIKE '%id%' can match several products. Only the first row returned is added. Total,
+            ' The id is matched exactly. Only the first row returned is added. Total,
             ' margin and Linea stay empty.
             Dim row(4) As String
             row(0) = CStr(ds.Tables(0).Rows(0).Item("product_id"))
