@@ -133,6 +133,7 @@ Public Class SaleOrderListfrm
         ' find nothing to work on.
         If rows <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & rows & " registros"
@@ -377,8 +378,8 @@ Public Class SaleOrderListfrm
 
             DataGridView1.DataSource = ds_data.Tables(0)
             DataGridView1.AutoResizeColumns() ' Mono leaves the columns sized before the rows arrive a few pixels wide
-            ' The status text is set back only when rows were found. After an empty result it
-            ' keeps "Ejecutando query...".
+            ' The status text is set back here when rows were found, and in the branch above
+            ' after an empty result.
             MDIParent1.MDIMessage_lbl.Text = "..."
         End If
     End Sub
@@ -438,10 +439,11 @@ Public Class SaleOrderListfrm
         End If
 
         Dim objWriter2 As System.IO.StreamWriter
-        ' The name joins month, day and minute with no padding or hour, e.g. 12 Dec at 14:05 gives
-        ' "SOlisting_12125.txt". CreateText overwrites a file of the same name, so exports in the
+        ' The name joins padded month, day, hour and minute, e.g. 12 Dec at 14:05 gives
+        ' "SOlisting_12121405.txt". CreateText overwrites a file of the same name, so exports in the
         ' same minute on the same day replace each other.
-        objWriter2 = System.IO.File.CreateText(daypath & "\SOlisting_" & dr.Month & dr.Day & dr.Minute & ".txt")
+        objWriter2 = System.IO.File.CreateText(daypath & "\SOlisting_" & dr.ToString("MMddHHmm") & ".txt")
+        Try
 
         'data exporting
         Dim separator As String = ";"
@@ -479,7 +481,9 @@ Public Class SaleOrderListfrm
         Next
         ' The writer must be closed before the folder is opened, so the buffered lines are on
         ' disk.
-        objWriter2.Close()
+        Finally
+            objWriter2.Close()
+        End Try
         MsgBox("Se exporto correctamente")
         ' Opens the export folder in the shell so the new file can be picked up.
         If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & "\MerchantExportRALVENOR".Replace("\", "/") & """") Else Process.Start("\MerchantExportRALVENOR")
