@@ -171,7 +171,11 @@ Public Class SupplierListfrm
             End If
 
         Next
-        Me.RadioButton3.Checked = True
+        If Me.RadioButton3.Checked Then
+            LoadDataGridViewSupplierList("Todos")
+        Else
+            Me.RadioButton3.Checked = True
+        End If
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
