@@ -105,9 +105,9 @@ Public Class WarehouseBitacora
             ' column: the id, or status_name for the marketplace list.
             customerText += x.Row.ItemArray(0) & ","
         Next
-        ' Removes the trailing comma, so items 4 and 9 give "4,9". At least one item must be
-        ' selected, because Substring with an empty string gets length -1.
-        customerText = customerText.Substring(0, customerText.Length - 1)
+        ' Removes the trailing comma, so items 4 and 9 give "4,9". With no item selected the text
+        ' stays empty.
+        If customerText.Length > 0 Then customerText = customerText.Substring(0, customerText.Length - 1)
 
         Dim supplierText As String = ""
         For Each x As Object In SupplierIdLB.SelectedItems
@@ -204,6 +204,7 @@ Public Class WarehouseBitacora
                 ' both pickers are reset to today.
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -245,9 +246,9 @@ Public Class WarehouseBitacora
             If selfdatefrom2 = selfdatefrom1 Then
                 mycommand.CommandText = mycommand.CommandText + " AND (a.date_created like '%" + CStr(selfdatefrom2) + "%')"
             Else
-                ' BETWEEN compares against midnight of the end date. A range from D to D+1 covers
-                ' all of D but only the first instant of D+1.
-                mycommand.CommandText = mycommand.CommandText + " AND (a.date_created between '" + CStr(selfdatefrom2) + "' AND '" + CStr(selfdatefrom1) + "')"
+                ' The range runs up to, but not including, midnight after the end date, so the
+                ' whole end day is included.
+                mycommand.CommandText = mycommand.CommandText + " AND (a.date_created >= '" + CStr(selfdatefrom2) + "' AND a.date_created < DATE_ADD('" + CStr(selfdatefrom1) + "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -467,6 +468,7 @@ Public Class WarehouseBitacora
             MDIParent1.MDIMessage_lbl.Text = "..."
         Else
             GroupBox2.Text = "Resultado: " + "0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
             ' The grid was cleared earlier, so it stays empty when there are no results.
             Return
@@ -504,10 +506,9 @@ Public Class WarehouseBitacora
             Directory.CreateDirectory(ruta)
         End If
 
-        ' Month, day and minute are not zero-padded. For example, month 3, day 5, minute 7 gives
-        ' bitacora_ventas_357.txt. File.CreateText overwrites any file that already has the same
-        ' name.
-        Dim nombreArchivo As String = "bitacora_ventas_" & datoFecha.Month & datoFecha.Day & datoFecha.Minute & ".txt"
+        ' The name holds the padded date and time to the second. File.CreateText overwrites any
+        ' file that already has the same name.
+        Dim nombreArchivo As String = "bitacora_ventas_" & datoFecha.ToString("yyyyMMddHHmmss") & ".txt"
 
         Dim sw As StreamWriter = File.CreateText(ruta + "\" + nombreArchivo)
         Dim separador As String = ";"
