@@ -263,6 +263,16 @@ Public Class WarehouseEmpaque
                 End If
 
                 If validateGuia <> "0" Then
+                    If shippingGuia = validateGuia Then
+                        TrackingNumberTXT.BackColor = Color.Green
+                        ErrorLbl.Text = ""
+                    Else
+                        My.Computer.Audio.Play(My.Resources.IndustrialAlarm, AudioPlayMode.Background)
+                        TrackingNumberTXT.BackColor = Color.Red
+                        TrackingNumberLBL.Select()
+                        ErrorLbl.Text = "Guia Invalida"
+                        Exit Sub
+                    End If
                 End If
             Else
                 ' Other lengths are accepted as scanned, with no duplicate check and no comparison
