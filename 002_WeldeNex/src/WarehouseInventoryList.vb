@@ -100,7 +100,7 @@ Public Class WarehouseInventoryList
 
         ElseIf Inventory0RB.Checked = True Then
 
-            cmd.CommandText += " AND (fiscal.InvFiscal_CTI+fiscal.InvFiscal_ALMEX+fiscal.InvFiscal_ALMEX2+fiscal.Toluca_Partes+fiscal.Toluca_Stock)<=0"
+            cmd.CommandText += " AND IFNULL(fiscal.InvFiscal_CTI+fiscal.InvFiscal_ALMEX+fiscal.InvFiscal_ALMEX2+fiscal.Toluca_Partes+fiscal.Toluca_Stock, 0)<=0"
         End If
 
         If isManufacturing.Checked = True Then
@@ -118,6 +118,7 @@ Public Class WarehouseInventoryList
 
         If max <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbOKOnly + vbCritical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & max & " registros"
@@ -326,14 +327,14 @@ Public Class WarehouseInventoryList
                         Dim product_name As String = DataGridView1.Rows(row).Cells("product_name").Value
 
                         Dim inventory_qty As Integer
-                        If IsDBNull(DataGridView1.Rows(row).Cells("inventory_qty").Value) Or IsNothing(DataGridView1.Rows(row).Cells("inventory_qty").Value) Then
+                        If Not DataGridView1.Columns.Contains("inventory_qty") OrElse IsDBNull(DataGridView1.Rows(row).Cells("inventory_qty").Value) OrElse IsNothing(DataGridView1.Rows(row).Cells("inventory_qty").Value) Then
                             inventory_qty = 0
                         Else
                             inventory_qty = DataGridView1.Rows(row).Cells("inventory_qty").Value
                         End If
 
                         Dim inv_new As Integer
-                        If IsDBNull(DataGridView1.Rows(row).Cells("inv_new").Value) Or IsNothing(DataGridView1.Rows(row).Cells("inv_new").Value) Then
+                        If Not DataGridView1.Columns.Contains("inv_new") OrElse IsDBNull(DataGridView1.Rows(row).Cells("inv_new").Value) OrElse IsNothing(DataGridView1.Rows(row).Cells("inv_new").Value) Then
                             inv_new = 0
                         Else
                             inv_new = DataGridView1.Rows(row).Cells("inv_new").Value
@@ -345,6 +346,7 @@ Public Class WarehouseInventoryList
 
                     End If
                 Next
+                Exit Sub
             Else
                 MsgBox("No tiene privilegios para modificar el inventario")
                 Exit Sub
@@ -373,6 +375,8 @@ Public Class WarehouseInventoryList
 
             Next
 
+        Else
+            Exit Sub
         End If
 
         ' Reloading rebuilds the grid, which clears every checkbox.
@@ -404,10 +408,9 @@ Public Class WarehouseInventoryList
         If Not System.IO.Directory.Exists(mondir) Then
             System.IO.Directory.CreateDirectory(mondir)
         End If
-        ' The name joins month, day and minute with no separators or hour. Month 1, day 12, minute
-        ' 5 and month 11, day 2, minute 5 both give "inv_1125.txt", and File.CreateText overwrites
-        ' an existing file of that name.
-        Dim sw As StreamWriter = File.CreateText(mondir & "\inv_" & dateTimeNow.Month & dateTimeNow.Day & dateTimeNow.Minute & ".txt")
+        ' The name joins month, day, hour and minute, two digits each. File.CreateText overwrites
+        ' an existing file of that name, so only exports within the same minute share it.
+        Dim sw As StreamWriter = File.CreateText(mondir & "\inv_" & dateTimeNow.ToString("MMddHHmm") & ".txt")
         Dim delimiter As String = ";"
 
         Dim _tmpBuffer As String
