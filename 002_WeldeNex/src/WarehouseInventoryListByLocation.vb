@@ -48,16 +48,23 @@ Public Class WarehouseInventoryListByLocation
             command.CommandText = "SELECT warehouse_id, reference FROM warehouse WHERE warehouse_type_id = " & warehouse_type_id & " ORDER BY 2"
             ds_warehouse = _GetDataSet(command, "ds_warehouse_list")
             ' Cleared while the warehouse list is rebound, so selecting its first row does not run
-            ' the location query. The location list is reloaded only when the user then picks a
-            ' warehouse.
+            ' the location query. The location list is then reloaded for the selected warehouse,
+            ' or emptied when the type has no warehouses.
             LoadFlagLbl.Text = 0
             With WarehouseIdCB
                 .DataSource = ds_warehouse.Tables(0)
                 .DisplayMember = "reference"
                 .ValueMember = "warehouse_id"
-                .SelectedIndex = 0
+                If .Items.Count > 0 Then
+                    .SelectedIndex = 0
+                End If
             End With
             LoadFlagLbl.Text = 1
+            If WarehouseIdCB.Items.Count > 0 Then
+                WarehouseIdCB_SelectedValueChanged(WarehouseIdCB, EventArgs.Empty)
+            Else
+                LocationIdCB.DataSource = Nothing
+            End If
         End If
     End Sub
     ''' <summary>
@@ -232,6 +239,7 @@ Public Class WarehouseInventoryListByLocation
 
         If countrows <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Exit Sub
         Else
@@ -332,10 +340,9 @@ Public Class WarehouseInventoryListByLocation
             System.IO.Directory.CreateDirectory(wrkdir)
         End If
 
-        ' Month, day and minute are not padded, so March 5 at minute 7 gives "inv_loc_357.txt".
-        ' The same name recurs at that minute every hour of the day, and CreateText overwrites an
-        ' existing file.
-        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(wrkdir & "\inv_loc_" & d.Month & d.Day & d.Minute & ".txt")
+        ' The name holds the padded date and time to the second, so March 5 2024 at 14:30:07 gives
+        ' "inv_loc_20240305143007.txt". CreateText overwrites an existing file.
+        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(wrkdir & "\inv_loc_" & d.ToString("yyyyMMddHHmmss") & ".txt")
         Dim delimiter = ";"
         Dim columncount = DataGridView1.Columns.Count - 1
         Dim row = ""
