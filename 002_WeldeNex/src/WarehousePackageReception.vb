@@ -155,6 +155,9 @@ Public Class WarehousePackageReception
                     ' and no new return is created.
                     Command.CommandText = "UPDATE return_package_reception SET reception_status = 2 WHERE tracking_number = @trackingNumber"
                     _InsertUpdateData(Command)
+                ElseIf IsDBNull(reader.Tables(0).Rows(0).Item("product_id")) Then
+                    ' Without a sales-log row there is no order data, so the reception row is kept
+                    ' as inserted and no return is created.
                 Else
                     Dim productId As Integer
                     productId = reader.Tables(0).Rows(0).Item("product_id")
