@@ -47,6 +47,7 @@ Public Class WarehousePickingList
         If _qty <= 0 Then
             '// Si no tiene resultados mostrar mensaje
             GroupBox2.Text = "Resultado: 0"
+            mdiparent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", vbCritical, "Sin resultados")
             Exit Sub
         End If
@@ -238,8 +239,8 @@ Public Class WarehousePickingList
             WarehousePickingForm.GroupBox3.Text = kit_items & " Items"
             WarehousePickingForm.QuantityLeftTxt.Text = _total_items
         Else
-            _location_id = DataGridView1.CurrentRow.Cells("location_id").Value
-            _location_name = DataGridView1.CurrentRow.Cells("location_name").Value
+            If Not IsDBNull(DataGridView1.CurrentRow.Cells("location_id").Value) Then _location_id = DataGridView1.CurrentRow.Cells("location_id").Value
+            If Not IsDBNull(DataGridView1.CurrentRow.Cells("location_name").Value) Then _location_name = DataGridView1.CurrentRow.Cells("location_name").Value
             WarehousePickingForm.is_kitLbl.Text = 0
 
             _ds = Nothing
