@@ -50,8 +50,7 @@ Public Class WarehousePurchaseOrderList
         End With
 
         DateTimePicker1.Value = DateTime.Now.AddDays(0)
-        ' By default the range runs from today to tomorrow, so today's orders fall inside the
-        ' BETWEEN range.
+        ' By default the range runs from today to tomorrow.
         DateTimePicker2.Value = DateTime.Now.AddDays(+1)
 
 
@@ -122,6 +121,7 @@ Public Class WarehousePurchaseOrderList
             If date1 > date2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -241,9 +241,9 @@ Public Class WarehousePurchaseOrderList
             If date1 = date2 Then
                 qry.CommandText += " AND a.date_created like '%" & date1 & "%'"
             Else
-                ' BETWEEN compares against midnight of the end date, so orders later on that day
-                ' are left out. A range from D to D+1 covers all of D.
-                qry.CommandText += " AND a.date_created between '" & date1 & "' AND '" & date2 & "'"
+                ' The range runs up to, but not including, midnight after the end date, so the
+                ' whole end day is included.
+                qry.CommandText += " AND a.date_created >= '" & date1 & "' AND a.date_created < DATE_ADD('" & date2 & "', INTERVAL 1 DAY)"
             End If
         End If
 
@@ -255,6 +255,7 @@ Public Class WarehousePurchaseOrderList
         ' With no rows, no columns are built and the grid stays empty.
         If total_resultados <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & total_resultados & " registros"
