@@ -37,15 +37,16 @@ Public Class WarehouseTransferList
 
         If _Total <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & CStr(_Total) & " registros"
 
             DataGridView1.AutoGenerateColumns = False 'debe ser antes del ColumnCount
 
-            ' ColumnCount creates 9 text columns; inserting the checkbox at index 0 shifts them to
-            ' 1..9, so Columns(9) exists only after that insert.
-            DataGridView1.ColumnCount = 9
+            ' ColumnCount creates 10 text columns; inserting the checkbox at index 0 shifts them to
+            ' 1..10, so Columns(10) exists only after that insert.
+            DataGridView1.ColumnCount = 10
 
             'variable para mappear la celda del checkbox
             _column_parent = New DataGridViewCheckBoxColumn
@@ -92,35 +93,35 @@ Public Class WarehouseTransferList
             DataGridView1.Columns(5).Width = 70
             DataGridView1.Columns(5).ReadOnly = True
 
-            DataGridView1.Columns(5).Name = "source_location_reference"
-            DataGridView1.Columns(5).HeaderText = "Origen"
-            DataGridView1.Columns(5).DataPropertyName = "source_location_reference"
-            DataGridView1.Columns(5).Width = 70
-            DataGridView1.Columns(5).ReadOnly = True
-
-            DataGridView1.Columns(6).Name = "destination_location_reference"
-            DataGridView1.Columns(6).HeaderText = "Destino"
-            DataGridView1.Columns(6).DataPropertyName = "destination_location_reference"
+            DataGridView1.Columns(6).Name = "source_location_reference"
+            DataGridView1.Columns(6).HeaderText = "Origen"
+            DataGridView1.Columns(6).DataPropertyName = "source_location_reference"
             DataGridView1.Columns(6).Width = 70
             DataGridView1.Columns(6).ReadOnly = True
 
-            DataGridView1.Columns(7).Name = "date_created"
-            DataGridView1.Columns(7).HeaderText = "Creacion"
-            DataGridView1.Columns(7).DataPropertyName = "date_created"
+            DataGridView1.Columns(7).Name = "destination_location_reference"
+            DataGridView1.Columns(7).HeaderText = "Destino"
+            DataGridView1.Columns(7).DataPropertyName = "destination_location_reference"
             DataGridView1.Columns(7).Width = 70
             DataGridView1.Columns(7).ReadOnly = True
 
-            DataGridView1.Columns(8).Name = "comments"
-            DataGridView1.Columns(8).HeaderText = "Comentarios"
-            DataGridView1.Columns(8).DataPropertyName = "comments"
+            DataGridView1.Columns(8).Name = "date_created"
+            DataGridView1.Columns(8).HeaderText = "Creacion"
+            DataGridView1.Columns(8).DataPropertyName = "date_created"
             DataGridView1.Columns(8).Width = 70
             DataGridView1.Columns(8).ReadOnly = True
 
-            DataGridView1.Columns(9).Name = "user_fullname"
-            DataGridView1.Columns(9).HeaderText = "CreadoPor"
-            DataGridView1.Columns(9).DataPropertyName = "user_fullname"
+            DataGridView1.Columns(9).Name = "comments"
+            DataGridView1.Columns(9).HeaderText = "Comentarios"
+            DataGridView1.Columns(9).DataPropertyName = "comments"
             DataGridView1.Columns(9).Width = 70
             DataGridView1.Columns(9).ReadOnly = True
+
+            DataGridView1.Columns(10).Name = "user_fullname"
+            DataGridView1.Columns(10).HeaderText = "CreadoPor"
+            DataGridView1.Columns(10).DataPropertyName = "user_fullname"
+            DataGridView1.Columns(10).Width = 70
+            DataGridView1.Columns(10).ReadOnly = True
 
             ' Binding goes last so the columns fill by DataPropertyName instead of being
             ' generated.
