@@ -6,6 +6,7 @@ Imports System.Text
 Imports Newtonsoft.Json
 
 Module ModelZoho
+    Private _searchRetrying As Boolean = False
     ''' <summary>
     ''' Reads the token as stored and never renews it. Every request method calls this, so a token
     ''' saved by _RefreshZohoToken takes effect on the next call.
@@ -53,7 +54,9 @@ Module ModelZoho
             Dim byteData = UTF8Encoding.UTF8.GetBytes(urlParameters)
 
             ' Write the data to the request stream  
-            request.GetRequestStream().Write(byteData, 0, Encoding.UTF8.GetByteCount(urlParameters))
+            Using reqStream As Stream = request.GetRequestStream()
+                reqStream.Write(byteData, 0, Encoding.UTF8.GetByteCount(urlParameters))
+            End Using
 
             ' Get response  
             response = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -80,6 +83,8 @@ Module ModelZoho
             End If
         Catch ex As Exception
             Return "0"
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
@@ -122,13 +127,22 @@ Module ModelZoho
             Dim resultJson As JObject = JObject.Parse(resultStr)
 
             If CStr(resultJson.SelectToken("code")) = "1030" Then
-                _SearchInZohoForms(zoho_creator_app_name, zoho_creator_form_name, zoho_search_params)
+                If Not _searchRetrying AndAlso _RefreshZohoToken() <> "0" Then
+                    _searchRetrying = True
+                    Try
+                        Return _SearchInZohoForms(zoho_creator_app_name, zoho_creator_form_name, zoho_search_params)
+                    Finally
+                        _searchRetrying = False
+                    End Try
+                End If
                 Return "0"
             Else
                 Return resultStr
             End If
         Catch ex As Exception
             Return "0"
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
@@ -160,7 +174,9 @@ Module ModelZoho
             Dim byteData As Byte() = UTF8Encoding.UTF8.GetBytes(strParams)
 
             ' Write the data to the request stream  
-            request.GetRequestStream().Write(byteData, 0, Encoding.UTF8.GetByteCount(strParams))
+            Using reqStream As Stream = request.GetRequestStream()
+                reqStream.Write(byteData, 0, Encoding.UTF8.GetByteCount(strParams))
+            End Using
 
             ' Get response  
             response = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -184,6 +200,8 @@ Module ModelZoho
 
         Catch ex As Exception
             Return False
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
@@ -213,7 +231,9 @@ Module ModelZoho
             Dim byteData As Byte() = UTF8Encoding.UTF8.GetBytes(strParams)
 
             ' Write the data to the request stream  
-            request.GetRequestStream().Write(byteData, 0, Encoding.UTF8.GetByteCount(strParams))
+            Using reqStream As Stream = request.GetRequestStream()
+                reqStream.Write(byteData, 0, Encoding.UTF8.GetByteCount(strParams))
+            End Using
 
             ' Get response  
             response = DirectCast(request.GetResponse(), HttpWebResponse)
@@ -237,6 +257,8 @@ Module ModelZoho
 
         Catch ex As Exception
             Return False
+        Finally
+            If response IsNot Nothing Then response.Close()
         End Try
     End Function
 
