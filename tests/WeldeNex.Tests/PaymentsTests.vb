@@ -88,12 +88,21 @@ Public Class PaymentsTests
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.No)
         list.Button2.PerformClick()
         Assert.Equal({"F-PN-0001", "F-PN-0002"}, Db.Table("SELECT invoice_code FROM paynote_header WHERE supplier_id = @p0 AND extended_cost_tax_exc < 150 ORDER BY invoice_code", supplier).Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        ' With no line checked, the combined note is not made.
+        Dim notes = Db.Scalar("SELECT COUNT(*) FROM paynote_header")
+        Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
+        list.Button2.PerformClick()
+        Assert.Equal(notes, Db.Scalar("SELECT COUNT(*) FROM paynote_header"))
     End Sub
 
     <Fact>
     Public Sub PurchaseLinesMarkTheirSalesDelivered()
         Dim supplier = NewSupplier("Prov Entrega")
         NewPurchase(supplier, "PN-0101", 10D)
+        ' A line whose sale is gone is passed over.
+        NewPurchase(supplier, "PN-0102", 10D)
+        Db.Exec("DELETE FROM sale_order_header WHERE reference_order_number = 'PN-0102'")
+        Db.Exec("UPDATE purchase_order_detail SET date_add = NOW() + INTERVAL 1 MINUTE WHERE linio_order_number = 'PN-0102'")
         Dim list = SearchLines(Start(), supplier)
         list.ActionMerchantCB.SelectedItem = "->delivered"
         Ui.Answers.Enqueue(DialogResult.Yes) : Ui.Answers.Enqueue(DialogResult.Yes)
@@ -223,6 +232,16 @@ Public Class PaymentsTests
         list.StatusIdCB.SelectedValue = 2
         list.Button3.PerformClick()
         Assert.Equal({CStr(second)}, list.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("paynote_id").Value)))
+        ' A short id finds that note alone; a range of days takes in the whole end day.
+        list.StatusIdCB.SelectedValue = 0
+        list.SearchTxt.Text = CStr(first)
+        list.Button3.PerformClick()
+        Assert.Equal({CStr(first)}, list.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("paynote_id").Value)))
+        list.SearchTxt.Text = ""
+        list.chb_FilterByDate.Checked = True
+        list.DateTimePicker1.Value = Today.AddDays(-1) : list.DateTimePicker2.Value = Today
+        list.Button3.PerformClick()
+        Assert.Equal(2, list.DataGridView1.Rows.Count)
     End Sub
 
     <Fact>
@@ -253,6 +272,15 @@ Public Class PaymentsTests
                      {"payment_id", "invoice_nbr", "reference", "payment_form_name", "comments"}.Select(Function(c) CStr(f.DataGridView1.Rows(0).Cells(c).Value)))
         Assert.Equal(1, f.DataGridView2.Rows.Count)
         Assert.Equal(60D, CDec(f.DataGridView2.Rows(0).Cells("extended_cost_tax_exc").Value))
+        ' A payable without a pay note opens too, with no note lines.
+        f.Close()
+        list.StatusIdCB.SelectedValue = 3
+        list.Button3.PerformClick()
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(2)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(2, 0))
+        Pump()
+        f = Global.WeldeNex.My.MyProject.Forms.AccountingPoPayments
+        Assert.Equal({"X", "", 0}, {f.InvoiceNbrTXT.Text, f.PayNoteiDLBL.Text, f.DataGridView2.Rows.Count})
     End Sub
 
     <Fact>
@@ -298,6 +326,7 @@ Public Class PaymentsTests
                                    f.BtnSave2.PerformClick()
                                    seen.Add(f.BalanceTxt.Text)
                                    f.PaymentNoteAmuntTxt.Text = "1600"
+                                   f.DatePaymentTxt.Value = New Date(2026, 3, 2, 15, 30, 0)
                                    Ui.Answers.Enqueue(DialogResult.Yes)
                                    f.BtnSave1.PerformClick()
                                    seen.Add(f.BalanceTxt.Text)
@@ -309,9 +338,15 @@ Public Class PaymentsTests
         Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
         Assert.Equal({"1,500.00", "1,200.00", "300.00", "2", "350.00", "450.00"}, seen)
         Assert.Equal(150D, CDec(Db.Scalar("SELECT amount_payed_usd FROM payment_note_purchase WHERE payment_note_id = @p0 AND source_id = @p1", note, po2)))
-        Assert.Equal(1600D, CDec(Db.Scalar("SELECT amount_usd FROM payment_note WHERE payment_note_id = @p0", note)))
+        Assert.Equal({1600D, New Date(2026, 3, 2, 15, 30, 0)}, Db.Table("SELECT amount_usd, date_payment FROM payment_note WHERE payment_note_id = @p0", note).Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v), v)))
         Handler(list, "LinkSelectAll_LinkClicked", list.LinkSelectAll, Nothing)
         Assert.StartsWith("True;" & note & ";", Export(list.Button5, "paynotes_list_")(1))
+        ' An empty amount is refused with a message.
+        Dim form As New AccountingPaymentNoteForm()
+        form.Show()
+        form.amountUsdTxt.Text = ""
+        form.savePaymentNoteBtn.PerformClick()
+        Assert.StartsWith("CALMA", Ui.Messages.Last())
     End Sub
 
     <Fact>
