@@ -317,6 +317,15 @@ Public Class PurchasingTests
         Assert.Equal(CStr(Db.Scalar("SELECT user_id FROM `user` WHERE email = 'jefe@test.local'")), main.AlphaLevelLBL.Text)
         Assert.Equal(1, ContainerStatus(c))
         Assert.Equal({"LoginAlphaLevel", "LoginAlphaLevel"}, Ui.Seen)
+
+        ' The placeholder "--Elija una opcion--" (0) is no status, even for a supervisor.
+        OnDialog(Of LoginAlphaLevel)(Sub(l)
+                                         l.EmailTxt.Text = "jefe@test.local" : l.PasswordTxt.Text = "jefe"
+                                         l.Button1.PerformClick()
+                                     End Sub)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        SetStatus(cl, c, 0)
+        Assert.Equal(1, ContainerStatus(c))
     End Sub
 
     ''' <summary>ContainerList opens a container in ContainerForm: edit and save, then a payment (ContainerPayment).</summary>
