@@ -156,6 +156,10 @@ Public Class ManufacturingTests
         Run(f, "QuantityManTxt_KeyPress", f.QuantityManTxt, New KeyPressEventArgs(Chr(13)))
         Assert.Equal(10, CInt(f.DataGridView1.Rows(0).Cells("total_requerido").Value))
         Assert.Equal("Disponible", f.DataGridView1.Rows(0).Cells("alerta").Value)
+        ' With the placeholder work centre still selected nothing is written.
+        f.Button1.PerformClick()
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM manufacture_order_header WHERE product_id = @p0", ids(0))))
+        Ui.Messages.Clear()
         f.WorkCenterIDCB.SelectedValue = wc
         f.Button1.PerformClick()
 
@@ -335,6 +339,7 @@ Public Class ManufacturingTests
     Public Sub BomListSavesTheEditedBillOfMaterials()
         Dim ids = NewProduct()
         Dim batch = NewBatch(ids, 10, 25)
+        Db.Exec("UPDATE bom SET quantity = 2.5 WHERE product_id = @p0 AND ckd_id = @p1", ids(0), ids(2))
         Dim edit As New MOBatchReceiptEdit With {.batch_id = batch, .batch_name = "Lote", .MdiParent = main}
         edit.Show()
         Pump()
@@ -344,6 +349,7 @@ Public Class ManufacturingTests
         bom.Button1.PerformClick()
         Assert.Equal("Lista de materiales guardada correctamente.", Ui.Messages.Last())
         Assert.Equal(4D, CDec(Db.Scalar("SELECT quantity FROM bom WHERE product_id = @p0 AND ckd_id = @p1", ids(0), ids(1))))
+        Assert.Equal(2.5D, CDec(Db.Scalar("SELECT quantity FROM bom WHERE product_id = @p0 AND ckd_id = @p1", ids(0), ids(2))))
         Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM bom WHERE product_id = @p0", ids(0))))
     End Sub
 
@@ -370,6 +376,9 @@ Public Class ManufacturingTests
         f.TxtWarehouseCost.Text = "4"
         f.Button2.PerformClick()
         Assert.Equal(4D, CDec(Db.Scalar("SELECT warehouse_cost FROM manufacture_monthly_costs WHERE product_id = @p0 AND period = @p1", ids(0), period)))
+        f.TxtWarehouseCost.Text = "1,250"
+        f.Button2.PerformClick()
+        Assert.Equal(1250D, CDec(Db.Scalar("SELECT warehouse_cost FROM manufacture_monthly_costs WHERE product_id = @p0 AND period = @p1", ids(0), period)))
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM manufacture_monthly_costs WHERE product_id = @p0", ids(0))))
     End Sub
 
