@@ -208,6 +208,7 @@ Public Class ManufacturingTests
     <Fact>
     Public Sub ProductionTraceRecostsAndOpensTheOrderToPrint()
         Dim ids = NewProduct()
+        Db.Exec("UPDATE bom SET quantity = 0.5 WHERE product_id = @p0 AND ckd_id = @p1", ids(0), ids(2))
         Dim mo = NewOrder(ids(0), 10)
         Dim row = Produce(mo, 5)
         Db.Exec("DELETE FROM manufacture_daily_costs WHERE production_id = @p0", row)
@@ -227,6 +228,8 @@ Public Class ManufacturingTests
         Assert.Equal("10", edit.QuantityManTxt.Text)
         Assert.Equal(2, edit.DataGridView1.Rows.Count)
         Assert.Equal("20", CStr(edit.DataGridView1.Rows(0).Cells("total_requerido").Value))
+        Assert.Equal("0.5", CStr(edit.DataGridView1.Rows(1).Cells("ckd_unit_quantity").Value))
+        Assert.Equal("5", CStr(edit.DataGridView1.Rows(1).Cells("total_requerido").Value))
         Ui.Answers.Enqueue(DialogResult.Yes)
         edit.Button1.PerformClick()
         Assert.Equal({Sheet(mo)}, Opened())

@@ -231,6 +231,9 @@ Public Class OutsideServersTests
         Assert.Equal({404, 400, 401}, Sent("meli").Select(Function(r) CInt(r("status"))).ToArray())
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM product_change_log WHERE product_id BETWEEN 990101 AND 990199")))
         SetConfig("MLM_ACCESS_TOKEN_TOML", "local-token")
+        ' A product with no stock rows at all has no stock either.
+        Db.Exec("DELETE FROM product_location WHERE product_id = 990104")
+        Assert.Contains("(400)", RunListingAction(main, "OUTSIDE-ESP", "Activar").Single()(3))
     End Sub
 
     <Fact>

@@ -352,8 +352,11 @@ Public Class PurchasingTests
                                           Pick(cp.containerConceptCBX, 2)
                                           Pick(cp.paymentTypeCBX, 5)
                                           Pick(cp.bankIdCbx, 1)
-                                          cp.amountUSDtxt.Text = "1500" : cp.exchangeTypeTxt.Text = "18.5"
                                           cp.rutaFile.Text = pdf
+                                          cp.amountUSDtxt.Text = "1500 USD" : cp.exchangeTypeTxt.Text = "18.5"
+                                          cp.SavePayBTN.PerformClick()
+                                          Assert.StartsWith("CALMA", Ui.Messages.Last())
+                                          cp.amountUSDtxt.Text = "1500"
                                           cp.SavePayBTN.PerformClick()
                                       End Sub)
         Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
