@@ -223,6 +223,10 @@ Public Class PurchasingTests
                                pac.saveAssingContainerBtn.PerformClick()
                            End Sub)
         OnDialog(Of ContainerForm)(Sub(cf)
+                               ' Documents need a saved container.
+                               cf.TabControl1.SelectedIndex = cf.TabControl1.TabPages.IndexOfKey("TabPage4")
+                               cf.upAttachBtn.PerformClick()
+                               cf.TabControl1.SelectedIndex = 0
                                cf.nameContainerTxt.Text = "NUEVO-" & tag
                                cf.DepartureCityTxt.Text = "Ningbo"
                                Pick(cf.KindContainerCbx, 3)
@@ -235,6 +239,7 @@ Public Class PurchasingTests
         Assert.Equal({"PurchaseOrderFormOLD", "PurchaseAssignContainer", "ContainerForm"}, Ui.Seen)
         Assert.Contains(Ui.Messages, Function(m) m.StartsWith("Espacio insuficiente"))
         Assert.Contains("Contenedor Guardado", Ui.Messages)
+        Assert.Contains("Guarda el contenedor antes de cargar documentos", Ui.Messages)
         Dim created = Db.Table("SELECT container_id, CBM, nbr_pediment FROM container WHERE container_name = @p0", "NUEVO-" & tag)
         Assert.Equal(68D, CDec(created.Rows(0)("CBM")))
         Assert.Equal("0", CStr(created.Rows(0)("nbr_pediment")))
