@@ -276,11 +276,15 @@ Public Class SaleOrderExtraction
         ' carries a warehouseId.
         If customerid = 1 Then
             Try
-                warehouse = CustomerIDCB.SelectedValue
+                warehouse = CustomerWarehouseIDCB.SelectedValue
             Catch ex As Exception
                 MsgBox("Debe de selecionar un almacen")
                 Exit Sub
             End Try
+            If warehouse = 0 Then
+                MsgBox("Debe de selecionar un almacen")
+                Exit Sub
+            End If
         Else
             MsgBox("Solo puede hacer extracciones de G1 en MX-Lormelix")
             Exit Sub
@@ -292,7 +296,6 @@ Public Class SaleOrderExtraction
         Dim tme As Decimal = TasaInterCoTXT.Text
         Dim warehouseId As String = Nothing
         If customerid = 1 Then
-            ' With the placeholder still selected, this value is "0".
             warehouseId = CustomerWarehouseIDCB.SelectedValue.ToString()
         End If
 
