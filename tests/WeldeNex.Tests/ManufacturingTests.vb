@@ -126,8 +126,14 @@ Public Class ManufacturingTests
     <Fact>
     Public Sub WorkCenterIsCreatedWithItsCode()
         Dim f = CType(OpenMenu(main.MOWorkCentersCreateMenuItem), MOWorkCentersCreate)
-        f.WarehouseIDListCB.SelectedValue = 53
         f.WorkCenterNameTxt.Text = "Corte " & userId
+        ' Without a warehouse, or with no capacity, nothing is saved.
+        f.WorkCenterCapacityTxt.Text = "3"
+        f.Button1.PerformClick()
+        f.WarehouseIDListCB.SelectedValue = 53
+        f.WorkCenterCapacityTxt.Text = ""
+        f.Button1.PerformClick()
+        Assert.Equal({"Selecciona un almacén", "La capacidad debe ser un número"}, Ui.Messages)
         Run(f, "WorkCenterNameTxt_KeyUp", f.WorkCenterNameTxt, New KeyEventArgs(Keys.E))
         Assert.Equal("Planta Toluca/Corte " & userId, f.WorkCenterCodeTxt.Text)
         f.WorkCenterCapacityTxt.Text = "3"
@@ -233,6 +239,10 @@ Public Class ManufacturingTests
         Ui.Answers.Enqueue(DialogResult.Yes)
         edit.Button1.PerformClick()
         Assert.Equal({Sheet(mo)}, Opened())
+        ' A search that finds nothing leaves no earlier row to recost.
+        f.SearchTxt.Text = "NADA-" & Sku(ids(0))
+        f.Button3.PerformClick()
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
     End Sub
 
     ''' <summary>A receipt batch planning qty of the product, with one purchase order bringing po of each CKD.</summary>
@@ -388,26 +398,35 @@ Public Class ManufacturingTests
     <Fact>
     Public Sub SaleOrderOfManufacturedGoodsForTheInterCompanyCustomer()
         Dim ids = NewProduct()
+        Dim other = NewProduct()(0)
         Db.Exec("INSERT INTO product_location (location_id, product_id, quantity, date_creation) VALUES (4197, @p0, 7, NOW())", ids(0))
         Dim f = CType(OpenMenu(main.MOSalesOrderCreateMenuItem), MOSalesOrderCreate)
         f.CustomerIDCB.SelectedValue = 1
         Pump()
         ' The customer's receiving locations come from the second database (merchantmx).
         Assert.True(f.CustomerWarehouseIDCB.Visible)
-        f.CustomerWarehouseIDCB.SelectedValue = 398
-        f.TxtSkuFixed.Text = Sku(ids(0))
-        f.LstSkuFixed.SelectedIndex = 0
-        Run(f, "LstSkuFixed_KeyDown", f.LstSkuFixed, New KeyEventArgs(Keys.Enter))
-        f.Button3.PerformClick()
+        For Each p In {ids(0), other}
+            f.TxtSkuFixed.Text = Sku(p)
+            f.LstSkuFixed.SelectedIndex = 0
+            Run(f, "LstSkuFixed_KeyDown", f.LstSkuFixed, New KeyEventArgs(Keys.Enter))
+            f.Button3.PerformClick()
+        Next
         Assert.Equal(7, CInt(f.DataGridView1.Rows(0).Cells("stock_onhand").Value))
         f.DataGridView1.Rows(0).Cells("quantity").Value = 3
+        f.DataGridView1.Rows(0).Cells("sale_price").Value = 116D
+        ' The receiving location is still the placeholder: nothing is saved.
         f.Button1.PerformClick()
-        Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
-        Dim so = Db.Table("SELECT h.customer_id, h.sale_order_type_id, h.warehouse_id, d.quantity FROM sale_order_header AS h JOIN sale_order_detail AS d ON d.sale_order_id = h.sale_order_id WHERE d.product_id = @p0", ids(0))
-        Assert.Equal(1, so.Rows.Count)
+        f.CustomerWarehouseIDCB.SelectedValue = 398
+        f.Button1.PerformClick()
+        Assert.Equal({"Debe de selecionar un almacen", "Se crearon las extracciones correctamente"}, Ui.Messages)
+        ' One order with a line for each product; the typed price is the line's price.
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(DISTINCT sale_order_id) FROM sale_order_detail WHERE product_id IN (@p0, @p1)", ids(0), other)))
+        Dim so = Db.Table("SELECT h.customer_id, h.sale_order_type_id, h.warehouse_id, d.quantity, d.unit_price_tax_inc, d.c2 FROM sale_order_header AS h JOIN sale_order_detail AS d ON d.sale_order_id = h.sale_order_id WHERE d.product_id IN (@p0, @p1) ORDER BY d.product_id", ids(0), other)
+        Assert.Equal(2, so.Rows.Count)
         Assert.Equal(7, CInt(so.Rows(0)("sale_order_type_id")))
         Assert.Equal("398", so.Rows(0)("warehouse_id").ToString())
         Assert.Equal(3, CInt(so.Rows(0)("quantity")))
+        Assert.Equal({116D, 0D}, {CDec(so.Rows(0)("unit_price_tax_inc")), CDec(so.Rows(0)("c2"))})
     End Sub
 
     ' ---- production rules ----
