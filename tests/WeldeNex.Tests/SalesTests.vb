@@ -434,12 +434,14 @@ Public Class SalesTests
     Public Sub SaleOrderExtraction_SavesOneOrderPerLineAndPostsItToZoho()
         Dim ex = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
         ex.CustomerIDCB.SelectedValue = 1
-        ex.CustomerWarehouseIDCB.SelectedValue = 398
         ex.NoContenedorTxt.Text = "CONT" & tag
         ex.PedimentoOrigenTxt.Text = "PED" & tag
         ex.DataGridView1.Rows.Add(CStr(productId), "SKU-" & tag, "Silla", "10", "4", "0", "100", "110", "0.00", "CONT" & tag, "PED" & tag, "0.00", "R1", "QZ1", "PZ1")
+        ' The receiving location is still the placeholder: nothing is saved.
         ex.Button1.PerformClick()
-        Assert.Equal({"Se crearon las extracciones correctamente"}, Ui.Messages)
+        ex.CustomerWarehouseIDCB.SelectedValue = 398
+        ex.Button1.PerformClick()
+        Assert.Equal({"Debe de selecionar un almacen", "Se crearon las extracciones correctamente"}, Ui.Messages)
         Dim h = Db.Table("SELECT h.sale_order_type_id, h.num_contenedor, h.pedimento_original, h.warehouse_id, d.quantity, d.c2, d.zoho_quote_id, d.tasa_interco FROM sale_order_header AS h JOIN sale_order_detail AS d ON d.sale_order_id = h.sale_order_id WHERE d.product_id = @p0", productId).Rows(0)
         Assert.Equal({"4", "CONT" & tag, "PED" & tag, "398", "4", "110.0000", "QZ1", "0.0500"}, h.ItemArray.Select(Function(v) CStr(v)).ToArray())
     End Sub
