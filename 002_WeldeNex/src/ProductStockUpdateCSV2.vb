@@ -192,130 +192,132 @@ Public Class ProductStockUpdateCSV2
         End If
 
         reader = New StreamReader(DataString)
-        rowString = ""
+        Using reader
+            rowString = ""
 
-        If IO.File.Exists(DataString) Then
+            If IO.File.Exists(DataString) Then
 
-            MDIParent1.MDIMessage_lbl.Text = "Cargando informacion..."
+                MDIParent1.MDIMessage_lbl.Text = "Cargando informacion..."
 
-            i = 1
-            Do Until reader.Peek = -1
-                rowString = reader.ReadLine
+                i = 1
+                Do Until reader.Peek = -1
+                    rowString = reader.ReadLine
 
-                ' Split breaks on every separator, including one inside quotes, so such a field
-                ' shifts the ones after it.
-                list = Split(rowString, SeparatorString) 'Separador por coma o punto y coma para crear listas'
-                ' The first line is a header and is skipped.
-                If i = 1 Then
+                    ' Split breaks on every separator, including one inside quotes, so such a field
+                    ' shifts the ones after it.
+                    list = Split(rowString, SeparatorString) 'Separador por coma o punto y coma para crear listas'
+                    ' The first line is a header and is skipped.
+                    If i = 1 Then
 
-                Else
-                    sql_selectcommand = New MySqlCommand
-                    insertupdateparameters = New MySqlCommand
-
-
-                    ' With the wrong separator the whole line stays in list(0), so a key longer
-                    ' than 40 characters is taken as a wrong separator. Loading stops there, and
-                    ' rows already added stay in the grid.
-                    fieldLength = Len(list(0))
-
-                    If fieldLength > 40 Then
-                        MsgBox("No se pudo cargar su archivo, verifique y cambie el separador")
-                        CSVFileNameTxt.Text = ""
-                        Return
-                    End If
-
-
-                    If ByProductIDRB.Checked = True Then
-                        sql_selectcommand.CommandText = "SELECT
-                        a.product_id,
-                        a.product_name,
-                        a.supplier_id,
-                        a.seller_sku,
-                        b.supplier_name
-                        FROM
-                        product AS a
-                        INNER JOIN supplier AS b ON a.supplier_id = b.supplier_id
-                        where a.product_id = @search_key"
                     Else
-                        sql_selectcommand.CommandText = "SELECT
-                        a.product_id,
-                        a.product_name,
-                        a.supplier_id,
-                        a.seller_sku,
-                        b.supplier_name
-                        FROM
-                        product AS a
-                        INNER JOIN supplier AS b ON a.supplier_id = b.supplier_id
-                        where a.seller_sku = @search_key"
-                    End If
-                    sql_selectcommand.Parameters.AddWithValue("@search_key", list(0).Trim)
-                    ds_productInfo = _GetDataSet(sql_selectcommand, "ds_productInfo")
+                        sql_selectcommand = New MySqlCommand
+                        insertupdateparameters = New MySqlCommand
 
 
-                    rowCount = ds_productInfo.Tables(0).Rows.Count
+                        ' With the wrong separator the whole line stays in list(0), so a key longer
+                        ' than 40 characters is taken as a wrong separator. Loading stops there, and
+                        ' rows already added stay in the grid.
+                        fieldLength = Len(list(0))
 
-                    If rowCount > 0 Then
-
-                        productId = ds_productInfo.Tables(0).Rows(0)("product_id")
-                        productName = ds_productInfo.Tables(0).Rows(0)("product_name")
-                        sellerSku = ds_productInfo.Tables(0).Rows(0)("seller_sku")
-                        ' CSV fields used are list(0) as the match key, list(2) as the new
-                        ' quantity and list(3) as the bin name. A missing or non-numeric third
-                        ' field throws here and ends the load.
-                        qty_update = CInt(list(2))
-                        qty_onhand = 0
-                        qty_movement = 0
-                        supplierName = ds_productInfo.Tables(0).Rows(0)("supplier_name")
-                        supplierId = ds_productInfo.Tables(0).Rows(0)("supplier_id")
-
-                        locationName = Trim(list(3))
-
-                        ' The bin is matched by name only inside the warehouse chosen in
-                        ' LocationNameCB, so the same bin name in another warehouse is never
-                        ' picked.
-                        insertupdateparameters.CommandText = "SELECT * FROM location WHERE location_name = @location_name AND warehouse_id = " & locationId
-                        insertupdateparameters.Parameters.AddWithValue("@location_name", locationName)
-                        source = _execScalar(insertupdateparameters)
-
-                        ' No matching bin leaves 0 in destination_id, and Button1 marks such rows
-                        ' IGNORED.
-                        If (IsDBNull(source) Or IsNothing(source)) Then
-                            source = 0
+                        If fieldLength > 40 Then
+                            MsgBox("No se pudo cargar su archivo, verifique y cambie el separador")
+                            CSVFileNameTxt.Text = ""
+                            Return
                         End If
 
-                    Else
-                        productId = 0
-                        productName = "NOT FOUND"
-                        supplierName = "NA"
-                        sellerSku = "NA"
-                        source = 0
-                        locationName = "NA"
+
+                        If ByProductIDRB.Checked = True Then
+                            sql_selectcommand.CommandText = "SELECT
+                            a.product_id,
+                            a.product_name,
+                            a.supplier_id,
+                            a.seller_sku,
+                            b.supplier_name
+                            FROM
+                            product AS a
+                            INNER JOIN supplier AS b ON a.supplier_id = b.supplier_id
+                            where a.product_id = @search_key"
+                        Else
+                            sql_selectcommand.CommandText = "SELECT
+                            a.product_id,
+                            a.product_name,
+                            a.supplier_id,
+                            a.seller_sku,
+                            b.supplier_name
+                            FROM
+                            product AS a
+                            INNER JOIN supplier AS b ON a.supplier_id = b.supplier_id
+                            where a.seller_sku = @search_key"
+                        End If
+                        sql_selectcommand.Parameters.AddWithValue("@search_key", list(0).Trim)
+                        ds_productInfo = _GetDataSet(sql_selectcommand, "ds_productInfo")
+
+
+                        rowCount = ds_productInfo.Tables(0).Rows.Count
+
+                        If rowCount > 0 Then
+
+                            productId = ds_productInfo.Tables(0).Rows(0)("product_id")
+                            productName = ds_productInfo.Tables(0).Rows(0)("product_name")
+                            sellerSku = ds_productInfo.Tables(0).Rows(0)("seller_sku")
+                            ' CSV fields used are list(0) as the match key, list(2) as the new
+                            ' quantity and list(3) as the bin name. A missing or non-numeric third
+                            ' field throws here and ends the load.
+                            qty_update = CInt(list(2))
+                            qty_onhand = 0
+                            qty_movement = 0
+                            supplierName = ds_productInfo.Tables(0).Rows(0)("supplier_name")
+                            supplierId = ds_productInfo.Tables(0).Rows(0)("supplier_id")
+
+                            locationName = Trim(list(3))
+
+                            ' The bin is matched by name only inside the warehouse chosen in
+                            ' LocationNameCB, so the same bin name in another warehouse is never
+                            ' picked.
+                            insertupdateparameters.CommandText = "SELECT * FROM location WHERE location_name = @location_name AND warehouse_id = " & locationId
+                            insertupdateparameters.Parameters.AddWithValue("@location_name", locationName)
+                            source = _execScalar(insertupdateparameters)
+
+                            ' No matching bin leaves 0 in destination_id, and Button1 marks such rows
+                            ' IGNORED.
+                            If (IsDBNull(source) Or IsNothing(source)) Then
+                                source = 0
+                            End If
+
+                        Else
+                            productId = 0
+                            productName = "NOT FOUND"
+                            supplierName = "NA"
+                            sellerSku = "NA"
+                            source = 0
+                            locationName = "NA"
+
+
+                        End If
+
+                        ' This counts products found even when their bin was not, so Items OK can
+                        ' exceed the rows that will update.
+                        If productId <> 0 Then
+                            ItemsOK = ItemsOK + 1
+                        End If
+                        ' The array order must match the grid columns 0 to 9 built in Load. Column 4
+                        ' receives qty_movement, which is always 0, and column 9 (destination_id)
+                        ' receives the resolved bin id.
+                        Dim row As String() = {productId, sellerSku, productName, qty_update, qty_movement, supplierName, locationName, supplierId, "", source}
+                        DataGridView1.Rows.Add(row)
 
 
                     End If
 
-                    ' This counts products found even when their bin was not, so Items OK can
-                    ' exceed the rows that will update.
-                    If productId <> 0 Then
-                        ItemsOK = ItemsOK + 1
-                    End If
-                    ' The array order must match the grid columns 0 to 9 built in Load. Column 4
-                    ' receives qty_movement, which is always 0, and column 9 (destination_id)
-                    ' receives the resolved bin id.
-                    Dim row As String() = {productId, sellerSku, productName, qty_update, qty_movement, supplierName, locationName, supplierId, "", source}
-                    DataGridView1.Rows.Add(row)
+                    i = i + 1
 
-
-                End If
-
-                i = i + 1
-
-            Loop
-            MDIParent1.MDIMessage_lbl.Text = "..."
-            GroupBox1.Text = "Items OK: " & ItemsOK
-        Else
-            MsgBox("Ocurrio un error al abrir archivo.", vbCritical + vbOKOnly, "Error")
-        End If
+                Loop
+                MDIParent1.MDIMessage_lbl.Text = "..."
+                GroupBox1.Text = "Items OK: " & ItemsOK
+            Else
+                MsgBox("Ocurrio un error al abrir archivo.", vbCritical + vbOKOnly, "Error")
+            End If
+        End Using
 
     End Sub
 
