@@ -57,6 +57,10 @@ Public Class CatalogueTests
         Dim p = Product("UPD-" & Tag, 433, 5)
         Dim main = Start()
         Dim f = Card(main, p)
+        Dim empty As New ProductStockUpdatefrm
+        empty.Show()
+        empty.Button1.PerformClick()   ' no quantity typed: a message, nothing stored
+        empty.Dispose()
         Ui.Dialogs.Enqueue(Sub(d)
                                Dim upd = DirectCast(d, ProductStockUpdatefrm)
                                upd.LocationNameCB.SelectedValue = 433
@@ -71,6 +75,7 @@ Public Class CatalogueTests
         Assert.Equal(9, Stock(p, 433))
         Assert.Equal(4D, CDec(Db.Scalar("SELECT quantity FROM stock_move WHERE product_id = @p0 AND move_type_id = 4", p)))
         Assert.Equal("9", CStr(f.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("location_name").Value) = "A-01-01").Cells("quantity").Value))
+        Assert.Equal({"Escriba una cantidad valida"}, Ui.Messages)
     End Sub
 
     <Fact>

@@ -365,6 +365,12 @@ Public Class PaymentsTests
         Assert.Equal({"90.00", "210.00", "100.00"}, {list.AdvanceUSDTxt.Text, list.SubTotalUSDTxt.Text, list.PaymentFinalWOSubUSDTxt.Text})
         Handler(list, "LinkSelectAll_LinkClicked", list.LinkSelectAll, Nothing)
         Assert.Equal(3, Export(list.Button5, "quote_list_").Length)
+        ' A quote searched by its id.
+        Db.Exec("DELETE FROM quotation_items WHERE quote_id = 990301")
+        Db.Exec("INSERT INTO quotation_items (quote_id, supplier_id, product_id, quantity, unit_cost, current_status_id, date_production, date_created) VALUES (990301, @p0, @p1, 1, 5, 2, NOW(), NOW())", supplier, product)
+        list.SearchTxt.Text = "990301"
+        list.Button3.PerformClick()
+        Assert.Equal({"990301"}, list.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("quote_id").Value)))
     End Sub
 
     <Fact>
