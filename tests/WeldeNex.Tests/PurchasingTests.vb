@@ -250,6 +250,32 @@ Public Class PurchasingTests
         Assert.Equal("NUEVO-" & tag, CStr(containerShown))
     End Sub
 
+    ''' <summary>Above 71 CBM the line is spread over the containers picked in the list, none taking more than is left.</summary>
+    <Fact>
+    Public Sub PurchaseOrder_ALoadAbove71TakesOnlyWhatIsLeftFromTheListedContainers()
+        Dim po = AddPurchaseOrder(AddQuote(m3:=80))
+        Dim big = AddContainer(100)
+        Dim small = AddContainer(50)
+        Dim ql = SearchQuotes()
+        ql.DataGridView1.CurrentCell = RowOf(ql.DataGridView1, "purchase_order_id", po).Cells("purchase_order_id")
+        OnDialog(Of PurchaseOrderFormOLD)(Sub(pof)
+                               pof.DataGridView1.Rows(0).Cells("chk").Value = True
+                               pof.AssignContainerBtn.PerformClick()
+                           End Sub)
+        OnDialog(Of PurchaseAssignContainer)(Sub(pac)
+                               ' Each pick adds to the list's selection; the placeholder picked on load is let go.
+                               Pick(pac.containerIdLBL, small)
+                               Pick(pac.containerIdLBL, big)
+                               pac.containerIdLBL.SetSelected(0, False)
+                               pac.saveAssingContainerBtn.PerformClick()
+                           End Sub)
+        Invoke(ql, "DataGridView1_CellDoubleClick", ql.DataGridView1, New DataGridViewCellEventArgs(ql.DataGridView1.CurrentCell.ColumnIndex, ql.DataGridView1.CurrentCell.RowIndex))
+        Dim assigned = Db.Table("SELECT container_id, m3_used FROM container_oc_product WHERE purchase_order_id = @p0", po)
+        Assert.Equal(1, assigned.Rows.Count)
+        Assert.Equal(big, CInt(assigned.Rows(0)("container_id")))
+        Assert.Equal(80D, CDec(assigned.Rows(0)("m3_used")))
+    End Sub
+
     ''' <summary>QuoteList "->AsignarContenedor": the quote's order line goes into the picked container.</summary>
     <Fact>
     Public Sub QuoteList_AsignarContenedorPutsTheOrderLineInTheContainer()
@@ -525,6 +551,8 @@ Public Class PurchasingTests
     Public Sub CustomsReports_ListTheDeclarationPaidToday()
         Dim pedimento = "26473" & tag
         Db.Exec("INSERT INTO pedimentos_ana (clave, fecha_entrada, fecha_pago, pedimento) VALUES ('A1', NOW(), NOW(), @p0)", pedimento)
+        ' Two expense rows whose invoices were never received.
+        Db.Exec("INSERT INTO import_expense_breakdown (customs_declaration_number, document_type_id, uuid) VALUES (@p0, 96, @p1), (@p0, 84, @p2)", pedimento, "U1-" & tag, "U2-" & tag)
         Dim bp = DirectCast(OpenMenu(main.BitacoraPedimentosMenuItem), BitacoraPedimentos)
         bp.SearchTxt.Text = pedimento
         bp.Button3.PerformClick()
@@ -533,6 +561,7 @@ Public Class PurchasingTests
         rd.SearchTxt.Text = pedimento
         rd.Button3.PerformClick()
         Assert.Equal(pedimento, CStr(rd.DataGridView1.Rows(0).Cells("pedimento").Value))
+        Assert.Equal("FALTAN DOCS", CStr(rd.DataGridView1.Rows(0).Cells("contador_listo").Value))
         Assert.Empty(Ui.Messages)
     End Sub
 
