@@ -52,9 +52,14 @@ Public Class ReturnsTests
         Return id
     End Function
 
-    Private Function Search(main As MDIParent1, text As String) As ReturnList
+    Private Function Search(main As MDIParent1, text As String, Optional days As Integer = 0) As ReturnList
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.SearchTxt.Text = text
+        If days > 0 Then
+            list.chb_FilterByDate.Checked = True
+            list.DateTimePicker1.Value = Today.AddDays(-days)
+            list.DateTimePicker2.Value = Today
+        End If
         list.Button3.PerformClick()
         For Each row As DataGridViewRow In list.DataGridView1.Rows
             row.Cells("chk").Value = True
@@ -103,9 +108,13 @@ Public Class ReturnsTests
         Dim product = NewProduct("DEV-STOCK")
         Dim ok = AddReturn(product, "DEV-STOCK", "TRK-7101")
         Dim unreviewed = AddReturn(product, "DEV-STOCK", "TRK-7102", 1, 7)
+        ' A return without an order number is entered like the others.
+        Dim noOrder = AddReturn(product, "DEV-STOCK", "TRK-7103")
+        Db.Exec("UPDATE `return` SET reference_order_number = NULL WHERE id_return = @p0", noOrder)
         Dim main = Start()
-        Dim list = Search(main, "DEV-STOCK")
-        Assert.Equal(2, list.DataGridView1.Rows.Count)
+        ' Searched from yesterday through today: today's returns are listed.
+        Dim list = Search(main, "DEV-STOCK", 1)
+        Assert.Equal(3, list.DataGridView1.Rows.Count)
         Assert.Equal("", Unreadable(list.DataGridView1))
         list.ActionMerchantCB.SelectedItem = "IngresarInventario"
         Ui.Dialogs.Enqueue(Sub(d)
@@ -116,8 +125,9 @@ Public Class ReturnsTests
         Assert.Equal("ReturnsLocationList", Ui.Seen.Last())
         Assert.Contains("Esta devoucion: " & unreviewed & " no se puede procesar porque el estatus de la mercancia no se ha revisado.", Ui.Messages)
         Assert.Equal({5, 431}, Db.Table("SELECT current_status, location_id FROM `return` WHERE id_return = @p0", ok).Rows(0).ItemArray)
+        Assert.Equal({5, 431}, Db.Table("SELECT current_status, location_id FROM `return` WHERE id_return = @p0", noOrder).Rows(0).ItemArray)
         Assert.Equal(1, Db.Scalar("SELECT current_status FROM `return` WHERE id_return = @p0", unreviewed))
-        Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
+        Assert.Equal(4, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
     End Sub
 
     <Fact>
