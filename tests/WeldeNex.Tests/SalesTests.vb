@@ -90,6 +90,8 @@ Public Class SalesTests
     Public Sub BitacoraVentas_SearchListsTheOrderAndOpensItsDetail()
         Dim so = AddOrder("REF" & tag)
         Db.Exec("INSERT INTO sale_order_tracking (sale_order_id, sale_order_status_id, user_id, date_created) VALUES (@p0, 1, @p1, NOW())", so, userId)
+        ' A warranty recorded without comments.
+        Db.Exec("INSERT INTO sale_order_warranty (sale_order_id, warranty_type_id, user_id, date_created) VALUES (@p0, 2, @p1, NOW())", so, userId)
         Dim log = DirectCast(OpenMenu(main.BitacoraVentasMenuItem), BitacoraVentas)
         log.SearchTxt.Text = "REF" & tag
         log.Button3.PerformClick()
@@ -98,12 +100,12 @@ Public Class SalesTests
         Dim loaded As String = Nothing, cut As String = Nothing
         Dim closed = False
         OpenDetail(log, log.DataGridView1, so, Sub(d)
-                                                   loaded = d.SaleOrderIdTxt.Text & "/" & d.ProductIdTXT.Text & "/" & d.CommentTypeCB.Text
+                                                   loaded = d.SaleOrderIdTxt.Text & "/" & d.ProductIdTXT.Text & "/" & d.CommentTypeCB.Text & "/" & d.WarrantyTypeNameTxt.Text
                                                    cut = Unreadable(d.DataGridView1)
                                                    Press(d.BtnCloseForm)
                                                    closed = d.IsDisposed
                                                End Sub)
-        Assert.Equal(so & "/" & productId & "/General", loaded)
+        Assert.Equal(so & "/" & productId & "/General/Reparacion", loaded)
         Assert.Equal("", cut)
         Assert.True(closed And log.Enabled)
         Assert.Empty(Ui.Messages)
@@ -359,7 +361,7 @@ Public Class SalesTests
                            Press(d.BtnChangeSku)
                        End Sub, fromCS:=True)
         Assert.Equal("7777" & tag, CStr(Db.Scalar("SELECT tracking_number FROM sale_order_header WHERE sale_order_id = @p0", so)))
-        Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(pdf).Concat({CByte(0)}).ToArray()), CStr(Db.Scalar("SELECT tracking_base64 FROM sale_order_tracking_number WHERE sale_order_id = @p0", so)))
+        Assert.Equal(Convert.ToBase64String(IO.File.ReadAllBytes(pdf)), CStr(Db.Scalar("SELECT tracking_base64 FROM sale_order_tracking_number WHERE sale_order_id = @p0", so)))
         Assert.Equal(CStr(Db.Scalar("SELECT MAX(id_return) FROM `return` WHERE reference_order_number = @p0", "REF" & tag)), returnForm)
         Assert.Equal(other, CInt(Db.Scalar("SELECT product_id FROM sale_order_detail WHERE sale_order_id = @p0", so)))
         Assert.Equal(13, CInt(Db.Scalar("SELECT sale_order_status_id FROM sale_order_tracking WHERE sale_order_id = @p0", so)))
