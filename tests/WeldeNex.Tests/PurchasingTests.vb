@@ -446,6 +446,8 @@ Public Class PurchasingTests
         sl.ActionCB.SelectedItem = "Desactivar"
         sl.Button2.PerformClick()
         Assert.Equal(0, CInt(Db.Scalar("SELECT active FROM supplier WHERE supplier_id = @p0", id)))
+        ' The list (on "Todos") is loaded again and shows the change.
+        Assert.Equal(0, CInt(RowOf(sl.DataGridView1, "supplier_id", id).Cells("active").Value))
     End Sub
 
     ''' <summary>PurchaseOrderList finds the supplier's orders; AplicarPago hands the ticked ones to PurchaseSelectPaymentNote.</summary>
