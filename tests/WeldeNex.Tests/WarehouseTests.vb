@@ -321,6 +321,12 @@ Public Class WarehouseTests
         Dim byLocation = Application.OpenForms.OfType(Of WarehouseInventoryListStockLocation).Single()
         Assert.Equal(2, byLocation.DataGridView1.Rows.Count)
         Assert.Empty(Ui.Messages)
+        ' A product that never had stock is listed as out of stock.
+        Dim none = Product("INV0-" & Tag)
+        list.SearchTxt.Text = "INV0-" & Tag
+        list.Inventory0RB.Checked = True
+        list.Button3.PerformClick()
+        Assert.Equal(CStr(none), CStr(list.DataGridView1.Rows(0).Cells("product_id").Value))
     End Sub
 
     <Fact>
@@ -441,6 +447,17 @@ Public Class WarehouseTests
         DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 1, 1)
         Pump(300)
         Assert.Equal(p2 & "|...", scanned)
+        ' An order whose product lies in no bin opens with no location to scan.
+        Dim so3 = SaleOrder(Product(sku & "C"), 1)
+        list.Button3.PerformClick()
+        Ui.Dialogs.Enqueue(Sub(d)
+                               scanned = DirectCast(d, WarehousePickingForm).LocationIdLbl.Text
+                               d.Close()
+                           End Sub)
+        Dim row = list.DataGridView1.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("sale_order_id").Value) = CStr(so3)).Index
+        DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", row, 1)
+        Pump(300)
+        Assert.Equal("0", scanned)
     End Sub
     <Fact>
     Public Sub PickingAKitTicksEachComponentAtItsLocation()
@@ -501,6 +518,11 @@ Public Class WarehouseTests
         Fire(f, "txtbox_sale_order_1_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal({"1", guide}, {CStr(f.DataGridView1.Rows.Count), f.TrackingNumberLBL.Text})
         Assert.Equal("", Unreadable(f.DataGridView1))
+        ' A 22-character label that is not the order's is refused.
+        f.TrackingNumberTXT.Text = "E" & guide & "00000000000"
+        Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal("Guia Invalida", f.ErrorLbl.Text)
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM m_order_shipping WHERE sale_order_id = @p0", so))
         f.TrackingNumberTXT.Text = guide
         Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
         Assert.Equal("DHL", CStr(Db.Scalar("SELECT carrier_name FROM m_order_shipping WHERE sale_order_id = @p0 AND tracking_number = @p1", so, guide)))
@@ -533,6 +555,12 @@ Public Class WarehouseTests
         Assert.Equal({"Otro", "2"}, {CStr(reception(0)), CStr(reception(1))})
         Assert.Equal("", Unreadable(f.DataGridView1))
         Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM `return` WHERE reference_order_number = @p0", reference))
+        ' A label whose order has no sale lines is logged and opens no return.
+        Dim lone = "SLI" & (DateTime.Now.Ticks Mod 100000000L).ToString("00000000")
+        Db.Exec("INSERT INTO shipping_label_info (carrier_name, date_created, sale_order_id, tracking_number) VALUES ('DHL', NOW(), 0, @p0)", lone)
+        f.TrackingNumberTXT.Text = lone
+        Fire(f, "TrackingNumberTXT_KeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.Equal(1L, Db.Scalar("SELECT COUNT(*) FROM return_package_reception WHERE tracking_number = @p0", lone))
         Assert.Empty(Ui.Messages)
     End Sub
     Private Function Moves(productId As Integer) As String
