@@ -45,6 +45,7 @@ Public Class Binacle
             If FechaD > fechaH Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Return
             End If
@@ -79,11 +80,12 @@ Public Class Binacle
                                                                date_rest LIKE '%" & FechaD & "%' OR
                                                                date_tax LIKE '%" & FechaD & "%')"
             Else
-                ' BETWEEN includes both bounds.
-                cmd.CommandText += " AND (date_production between '" & FechaD & "' AND '" & fechaH & "' OR
-                                                               date_advance between '" & FechaD & "' AND '" & fechaH & "' OR
-                                                               date_rest between '" & FechaD & "' AND '" & fechaH & "' OR
-                                                               date_tax between '" & FechaD & "' AND '" & fechaH & "')"
+                ' Each range runs up to, but not including, midnight after the end day, so the
+                ' whole end day is included.
+                cmd.CommandText += " AND (date_production >= '" & FechaD & "' AND date_production < DATE_ADD('" & fechaH & "', INTERVAL 1 DAY) OR
+                                                               date_advance >= '" & FechaD & "' AND date_advance < DATE_ADD('" & fechaH & "', INTERVAL 1 DAY) OR
+                                                               date_rest >= '" & FechaD & "' AND date_rest < DATE_ADD('" & fechaH & "', INTERVAL 1 DAY) OR
+                                                               date_tax >= '" & FechaD & "' AND date_tax < DATE_ADD('" & fechaH & "', INTERVAL 1 DAY))"
             End If
         End If
         ' If only the placeholder row (id 0) is selected, the list is exactly "0" and no supplier
