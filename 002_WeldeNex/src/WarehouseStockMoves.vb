@@ -238,6 +238,7 @@ Public Class WarehouseStockMoves
             If datestart > dateend Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -273,15 +274,14 @@ Public Class WarehouseStockMoves
         End If
 
         ' "0" is the no-date marker set above. Equal dates match any date_created whose text
-        ' contains that day. Different dates go through BETWEEN, where MySQL reads the bare end
-        ' date as midnight: 2018-02-12 to 2018-02-13 covers the 12th plus 00:00:00 of the 13th
-        ' only, so the Load defaults of today and tomorrow cover today's moves. The filter and
-        ' ORDER BY use the raw a.date_created, not the dd/mm/yyyy text from the SELECT.
+        ' contains that day. Different dates run up to, but not including, midnight after the end
+        ' date, so the whole end day is included. The filter and ORDER BY use the raw
+        ' a.date_created, not the dd/mm/yyyy text from the SELECT.
         If datestart <> "0" And dateend <> "0" Then
             If datestart = dateend Then
                 Cmd.CommandText = Cmd.CommandText + " AND (a.date_created like '%" + datestart + "%')"
             Else
-                Cmd.CommandText = Cmd.CommandText + " AND (a.date_created between '" + datestart + "' AND '" + dateend + "')"
+                Cmd.CommandText = Cmd.CommandText + " AND (a.date_created >= '" + datestart + "' AND a.date_created < DATE_ADD('" + dateend + "', INTERVAL 1 DAY))"
             End If
         End If
         Cmd.CommandText = Cmd.CommandText + " ORDER BY a.date_created ASC"
@@ -491,6 +491,7 @@ Public Class WarehouseStockMoves
             MDIParent1.MDIMessage_lbl.Text = "..." 'Limpiando mensaje Query Ejecuta 
         Else
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         End If
 
@@ -523,10 +524,9 @@ Public Class WarehouseStockMoves
             System.IO.Directory.CreateDirectory(toDir)
         End If
 
-        ' The name joins month, day and minute without padding or separators. January 12 at minute
-        ' 5 and November 2 at minute 5 both give stockmoves_1125.txt, and CreateText overwrites an
+        ' The name holds the padded date and time to the second, and CreateText overwrites an
         ' existing file.
-        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(toDir & "\stockmoves_" & currenttime.Month & currenttime.Day & currenttime.Minute & ".txt")
+        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(toDir & "\stockmoves_" & currenttime.ToString("yyyyMMddHHmmss") & ".txt")
         Dim columnDelimeter As String = ";" 'Change ";" by any symbol you want to delimitate columns
         Dim totalcolscount = DataGridView1.Columns.Count - 1
         Dim st As String = ""
