@@ -167,6 +167,7 @@ Public Class BitacoraVentasBalance
             If Strstartdate > Strenddate Then
                 DateTimePicker1.Value = Today()
                 DateTimePicker2.Value = Today()
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -214,10 +215,9 @@ Public Class BitacoraVentasBalance
                 ' LIKE on the date text matches every row of that day, whatever its time part.
                 cmd.CommandText &= " AND (a.date_add like '%" & Strstartdate & "%')"
             Else
-                ' When date_add holds a time, BETWEEN with a bare date ends at midnight of the end
-                ' day. The load step sets the end picker to tomorrow, so today's orders fall
-                ' inside the default range.
-                cmd.CommandText &= " AND (a.date_add between '" & Strstartdate & "' AND '" & Strenddate & "')"
+                ' The range runs up to, but not including, midnight after the end day, so the
+                ' whole end day is included.
+                cmd.CommandText &= " AND (a.date_add >= '" & Strstartdate & "' AND a.date_add < DATE_ADD('" & Strenddate & "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -534,6 +534,8 @@ Public Class BitacoraVentasBalance
             _getTotals()
         Else
             GroupBox2.Text = "Resultado: 0"
+            TXTTotalAmount.Text = CDec(0).ToString("0,0.00")
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         End If
 
@@ -584,7 +586,7 @@ Public Class BitacoraVentasBalance
         End If
 
         'Concatenate a file Name
-        Dim SW As System.IO.StreamWriter = System.IO.File.CreateText(DirName & "\bitacora_ventas_balance_" & lbd_MoveDate.Month & lbd_MoveDate.Day & lbd_MoveDate.Minute & ".txt")
+        Dim SW As System.IO.StreamWriter = System.IO.File.CreateText(DirName & "\bitacora_ventas_balance_" & lbd_MoveDate.ToString("yyyyMMddHHmmss") & ".txt")
         'Change the delimetter according to what you use mine is ";" 
         Dim delim As String = ";"
         Dim l_ExportData As String
