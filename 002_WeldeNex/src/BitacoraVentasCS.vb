@@ -260,6 +260,7 @@ Public Class BitacoraVentasCS
             If str_date_1 > str_date_2 Then
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -309,10 +310,9 @@ Public Class BitacoraVentasCS
             If str_date_1 = str_date_2 Then
                 cmd.CommandText += " AND (a.date_add like '%" & str_date_1 & "%')"
             Else
-                ' Both ends are plain dates, which MySQL reads as midnight, so the range stops at
-                ' 00:00 of the To day. The default range of today to tomorrow therefore covers all
-                ' of today.
-                cmd.CommandText += " AND (a.date_add between '" & str_date_1 & "' AND '" & str_date_2 & "')"
+                ' The range runs up to, but not including, midnight after the To day, so the
+                ' whole To day is included.
+                cmd.CommandText += " AND (a.date_add >= '" & str_date_1 & "' AND a.date_add < DATE_ADD('" & str_date_2 & "', INTERVAL 1 DAY))"
             End If
         End If
 
@@ -616,6 +616,8 @@ Public Class BitacoraVentasCS
         Else
 
             GroupBox2.Text = "Resultado: 0"
+            TXTTotalAmount.Text = CDec(0).ToString("0,0.00")
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         End If
     End Sub
@@ -676,10 +678,9 @@ Public Class BitacoraVentasCS
 
         End If
 
-        ' Month, day and minute are joined without padding or the hour, so names repeat. Month 1
-        ' day 11 and month 11 day 1, both at minute 5, give "1115". CreateText overwrites an
+        ' The name holds the padded date and time to the second. CreateText overwrites an
         ' existing file of the same name.
-        file_temp_name = "cs_bitacora_ventas_" & date_now.Month & date_now.Day & date_now.Minute & ".txt"
+        file_temp_name = "cs_bitacora_ventas_" & date_now.ToString("yyyyMMddHHmmss") & ".txt"
         Dim outFile As StreamWriter = File.CreateText(strFolder & "\" & file_temp_name)
 
         ' NumColumns is the last column index. Only visible columns are written, and these include
