@@ -182,6 +182,7 @@ Public Class QuoteList
                 ' displays MsgBox if date condition fails
                 DateTimePicker1.Value = Today
                 DateTimePicker2.Value = Today
+                MDIParent1.MDIMessage_lbl.Text = "..."
                 MsgBox("La fecha final debe ser posterior a la inicial.")
                 Exit Sub
             End If
@@ -201,14 +202,12 @@ Public Class QuoteList
         End If
 
         If (dt_Start <> "0" And dt_End <> "0") Then
-            ' Equal dates match any time on that day by text. Otherwise BETWEEN compares against
-            ' midnight of the end date. A range from day D to day D+1 includes all of D and only
-            ' rows created at exactly midnight on D+1, so the default range of today to tomorrow
-            ' covers all of today.
+            ' Equal dates match any time on that day by text. Otherwise the range runs up to, but
+            ' not including, midnight after the end date, so the whole end day is included.
             If (dt_Start = dt_End) Then
                 cmd.CommandText += " AND a.date_created like '%" + dt_Start + "%'"
             Else
-                cmd.CommandText += " AND a.date_created between '" + dt_Start + "' AND '" + dt_End + "'"
+                cmd.CommandText += " AND a.date_created >= '" + dt_Start + "' AND a.date_created < DATE_ADD('" + dt_End + "', INTERVAL 1 DAY)"
             End If
         Else
             ' With the date filter off, results are still limited to quotes created in the last
@@ -224,6 +223,7 @@ Public Class QuoteList
         ' With no rows, the count label shows 0 and the grid stays empty.
         If DataNumber <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             GroupBox2.Text = "Resultado: " & DataNumber & " registros"
@@ -921,10 +921,9 @@ Public Class QuoteList
             System.IO.Directory.CreateDirectory(folderPath)
         End If
 
-        ' The name joins month, day and minute without padding or separators: month 3, day 14,
-        ' minute 5 gives ralvenor_quote_list3145.txt. Different times can yield the same name, and
-        ' CreateText overwrites an existing file.
-        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(folderPath & "\ralvenor_quote_list" & today.Month & today.Day & today.Minute & ".txt") ''crear el archivo
+        ' The name holds the padded date and time to the second, and CreateText overwrites an
+        ' existing file.
+        Dim objWriter As System.IO.StreamWriter = System.IO.File.CreateText(folderPath & "\ralvenor_quote_list" & today.ToString("yyyyMMddHHmmss") & ".txt") ''crear el archivo
         Dim delimitadorBDD As String = ";"
         Dim colmaxIndex As Integer
         Dim filmaxIndex As Integer
