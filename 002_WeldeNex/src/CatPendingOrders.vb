@@ -31,6 +31,7 @@ Public Class CatPendingOrders
         ' On zero rows the method exits before columns are built, so the grid stays empty.
         If records_number <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
             Exit Sub
         End If
