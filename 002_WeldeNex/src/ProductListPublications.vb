@@ -52,6 +52,7 @@ Public Class ProductListPublications
         ' own group box.
         If resultCount <= 0 Then
             Me.GroupBox2.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", MsgBoxStyle.Critical, "Sin resultados")
         Else
             ' For example, 3 rows gives the caption "Resultado: 3 registros".
@@ -168,6 +169,7 @@ Public Class ProductListPublications
 
         If resultCount <= 0 Then
             Me.GroupBox3.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
         Else
             Me.GroupBox3.Text = "Resultado: " & resultCount & " registros"
 
@@ -240,6 +242,7 @@ Public Class ProductListPublications
 
         If resultCount <= 0 Then
             Me.GroupBox7.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
         Else
             Me.GroupBox7.Text = "Resultado: " & resultCount & " registros"
 
@@ -313,6 +316,7 @@ Public Class ProductListPublications
 
         If resultCount <= 0 Then
             Me.GroupBox9.Text = "Resultado: 0"
+            MDIParent1.MDIMessage_lbl.Text = "..."
         Else
             Me.GroupBox9.Text = "Resultado: " & resultCount & " registros"
 
