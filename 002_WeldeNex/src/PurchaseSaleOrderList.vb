@@ -233,6 +233,7 @@ Public Class PurchaseSaleOrderList
         ' stay visible.
         If _num_reg <= 0 Then
             GroupBox2.Text = "Resultado: 0"
+            Mdiparent1.MDIMessage_lbl.Text = "..."
             MsgBox("Sin resultados en la busqueda", 0 + 16, "Sin resultados")
             Return
         End If
@@ -542,10 +543,9 @@ Public Class PurchaseSaleOrderList
             Directory.CreateDirectory(_folder)
         End If
 
-        ' The name joins month, day and minute with no padding or separators. For example, 12/1 at
-        ' minute 5 and 1/21 at minute 5 both give picking_1215.txt. File.CreateText overwrites an
+        ' The name holds the padded date and time to the second. File.CreateText overwrites an
         ' existing file of that name.
-        Dim _creatfile As StreamWriter = File.CreateText(_folder & "\picking_" & _datetime.Month & _datetime.Day & _datetime.Minute & ".txt")
+        Dim _creatfile As StreamWriter = File.CreateText(_folder & "\picking_" & _datetime.ToString("yyyyMMddHHmmss") & ".txt")
         Dim _Separator As String = ";"
 
         ' Every grid column is exported, including the checkbox column and the hidden ones. The
