@@ -152,6 +152,8 @@ Public Class ManufacturingTests
     <Fact>
     Public Sub CreateOrderTransfersTheCkdAndPrintsItsSheet()
         Dim ids = NewProduct()
+        ' CKD B takes 0.4 of a unit per product: 2 for the 5 made below.
+        Db.Exec("UPDATE bom SET quantity = 0.4 WHERE product_id = @p0 AND ckd_id = @p1", ids(0), ids(2))
         Dim wc = CInt(Db.Exec("INSERT INTO work_centers (work_center_name, code, capacity, is_active, warehouse_id, user_id, date_created) VALUES ('Linea', @p0, 1, 1, 53, @p1, NOW())", "LIN-" & ids(0), userId))
         Dim f = CType(OpenMenu(main.MOCreateMenuItem), MOCreate)
         f.TxtSkuFixed_1.Text = Sku(ids(0))
@@ -175,7 +177,7 @@ Public Class ManufacturingTests
         Assert.Equal(wc, CInt(Db.Scalar("SELECT work_center_id FROM manufacture_order_header WHERE manufacture_order_id = @p0", mo)))
         Assert.Equal(90D, Stock(ids(1), 4196))
         Assert.Equal(10D, Stock(ids(1), 4589))
-        Assert.Equal(15D, Stock(ids(2), 4589))
+        Assert.Equal(2D, Stock(ids(2), 4589))
         ' The sheet: a PDF with the order's barcode, handed to the PDF viewer.
         Dim pdf = Sheet(mo)
         Assert.True(File.Exists($"/MerchantExportRALVENOR/barcodes/bc_{mo}.jpg"))
