@@ -88,7 +88,7 @@ Public Class AccountingPayNotesList
             If FechaStrNew = FechaFStrNew Then
                 ReportesCmd.CommandText += " AND (a.date_created like '%" & FechaStrNew & "%')"
             Else
-                ReportesCmd.CommandText += " AND (a.date_created >= '" & FechaStrNew & "' AND a.date_created < '" & $"{Df.AddDays(1):yyyy-MM-dd}" & "')"
+                ReportesCmd.CommandText += " AND (a.date_created >= '" & FechaStrNew & "' AND a.date_created < DATE_ADD('" & FechaFStrNew & "', INTERVAL 1 DAY))"
             End If
         End If
         ReportesCmd.CommandText += " ORDER BY a.date_created"
