@@ -41,8 +41,8 @@ namespace MerchantBLLWPF.Tests
             Assert.True(lp.ConfirmShippingCoppel("CP20000002-A", "8302"));
             string referencia = "CP20000002-A", carrier = "", pedido = "8302";
             Assert.Equal("794699990000", lp._gettrackignumberCoppel(ref referencia, ref carrier, ref pedido));
-            // Shipped orders take no further tracking: the marketplace's refusal is logged.
-            lp.ConfirmShippingTrackingNumberCoppel("CP20000002-A", "1", "8302");
+            // Shipped orders take no further tracking: the marketplace's refusal is logged and reported.
+            Assert.False(lp.ConfirmShippingTrackingNumberCoppel("CP20000002-A", "1", "8302"));
             Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8302' AND request_str LIKE '%\"tracking_number\":\"1\"%' AND response_str LIKE '%is SHIPPED, not SHIPPING%'")));
         }
 
@@ -118,8 +118,9 @@ namespace MerchantBLLWPF.Tests
             TestDb.Exec("DELETE FROM sale_order_header WHERE sale_order_id = 8304; DELETE FROM sale_order_detail WHERE sale_order_id = 8304; DELETE FROM sale_order_comments WHERE sale_order_id = 8304; DELETE FROM product WHERE product_id = 8304; DELETE FROM warehouse WHERE warehouse_id = 83");
             TestDb.Exec("INSERT INTO product (product_id, seller_sku, product_name, weight, height, width, length, category_id) VALUES (8304, 'SOFA-1', 'Sofa', 25.00, 80.00, 90.00, 200.00, 1)");
             TestDb.Exec("INSERT INTO warehouse (warehouse_id, company, contact_name, address_1, address_2, city, state, zipcode) VALUES (83, 'Comercializadora', 'Almacen', 'Industria 1', 'Apodaca', 'Apodaca', 'Nuevo Leon', '66600')");
-            TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, shipping_recipient, shipping_address1, shipping_address2, shipping_city, shipping_state, shipping_zipcode, shipping_phone, reference_order_number) " +
-                        "VALUES (8304, 'Marta Solis', 'Insurgentes 300', '5', 'CDMX', 'CDMX', '03100', '5512345678', 'LP10000042-A')");
+            // The order's comments (sent as "entre_calles") hold quotes and a line break.
+            TestDb.Exec("INSERT INTO sale_order_header (sale_order_id, shipping_recipient, shipping_address1, shipping_address2, shipping_city, shipping_state, shipping_zipcode, shipping_phone, reference_order_number, comments) " +
+                        "VALUES (8304, 'Marta Solis', 'Insurgentes 300', '5', 'CDMX', 'CDMX', '03100', '5512345678', 'LP10000042-A', @p0)", "Entre \"Sur 1\" y Norte 2\nPorton azul");
             TestDb.Exec("INSERT INTO sale_order_detail (sale_order_id, product_id, quantity) VALUES (8304, 8304, 1)");
             string etiqueta = Convert.ToBase64String(PdfTests.Etiqueta(iTextSharp.text.PageSize.A6, "FEDEX 794600000042"));
             var lp = new mdlLiverpool();

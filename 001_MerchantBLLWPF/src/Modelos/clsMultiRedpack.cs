@@ -280,7 +280,7 @@ namespace MerchantBLLWPF.Modelos
         /// leaves just the escaped text. Example: a"b becomes a\"b. Null and DBNull give an empty
         /// string through Convert.ToString.
         /// </summary>
-        private static string EscapeJsonText(object value)
+        internal static string EscapeJsonText(object value)
         {
             string quoted = JsonConvert.ToString(Convert.ToString(value));
             return quoted.Substring(1, quoted.Length - 2);

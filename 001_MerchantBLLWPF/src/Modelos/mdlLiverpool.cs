@@ -50,9 +50,8 @@ namespace MerchantBLLWPF.Modelos
                     var requ = new RestRequest(Method.PUT);
                     requ.AddHeader("Authorization", "<LIVERPOOL_API_KEY>");
                     requ.AddJsonBody(request);
-                    // The HTTP status is not examined. A rejected request still reaches the
-                    // success log and returns true, with the rejection text stored in
-                    // response_str.
+                    // A rejected request still reaches the success log, with the rejection text
+                    // stored in response_str, and returns false.
                     IRestResponse response = client.Execute(requ);
                     conexion.EjecutaConsulta("INSERT INTO pcg_request (request_str, response_str, purchase_order_id, sale_order_id, date_created, source) VALUES (@request_str, @response_str, @purchase_order_id, @sale_order_id, @date_created, @source)",
                             new MySqlParameter[] {
@@ -63,9 +62,8 @@ namespace MerchantBLLWPF.Modelos
                             new MySqlParameter("@date_created", DateTime.Now),
                             new MySqlParameter("@source", "LiverPool") }, CommandType.Text);
 
-                    // True means a response arrived and was logged, not that the marketplace
-                    // accepted the tracking number.
-                    return true;
+                    // True means the marketplace accepted the tracking number (a 2xx status).
+                    return response.IsSuccessful;
                 }
                 catch (Exception ex)
                 {
@@ -118,7 +116,7 @@ namespace MerchantBLLWPF.Modelos
                             new MySqlParameter("@date_created", DateTime.Now),
                             new MySqlParameter("@source", "LiverPool") }, CommandType.Text);
 
-                    return true;
+                    return response.IsSuccessful;
                 }
                 catch (Exception ex)
                 {
@@ -178,7 +176,7 @@ namespace MerchantBLLWPF.Modelos
                                new MySqlParameter("@date_created", DateTime.Now),
                                new MySqlParameter("@source", "LiverPool") }, CommandType.Text);
 
-                    return true;
+                    return response.IsSuccessful;
                 }
                 catch (Exception ex)
                 {
@@ -228,7 +226,7 @@ namespace MerchantBLLWPF.Modelos
                             new MySqlParameter("@date_created", DateTime.Now),
                             new MySqlParameter("@source", "LiverPool") }, CommandType.Text);
 
-                    return true;
+                    return response.IsSuccessful;
                 }
                 catch (Exception ex)
                 {
@@ -287,7 +285,7 @@ namespace MerchantBLLWPF.Modelos
                         new MySqlParameter("@date_created", DateTime.Now),
                         new MySqlParameter("@source", "Coppel") }, CommandType.Text);
 
-                return true;
+                return response.IsSuccessful;
             }
             catch (Exception ex)
             {
@@ -337,7 +335,7 @@ namespace MerchantBLLWPF.Modelos
                         new MySqlParameter("@date_created", DateTime.Now),
                         new MySqlParameter("@source", "Coppel") }, CommandType.Text);
 
-                return true;
+                return response.IsSuccessful;
             }
             catch (Exception ex)
             {
@@ -389,7 +387,7 @@ namespace MerchantBLLWPF.Modelos
                         new MySqlParameter("@date_created", DateTime.Now),
                         new MySqlParameter("@source", "LiverPool") }, CommandType.Text);
 
-                return true;
+                return response.IsSuccessful;
             }
             catch (Exception ex)
             {
@@ -582,7 +580,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
 
@@ -601,7 +599,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
 
@@ -666,7 +664,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
                                     lstBase64.Add(Base64);
@@ -705,7 +703,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
 
@@ -791,7 +789,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
                                     lstBase64.Add(Base64);
@@ -823,7 +821,7 @@ namespace MerchantBLLWPF.Modelos
                                     var fsRead = entry.Open();
                                     var buffer = new byte[entry.Length];
 
-                                    int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                    fsRead.CopyTo(new MemoryStream(buffer));
 
                                     Base64 = Convert.ToBase64String(buffer);
 
@@ -1029,7 +1027,7 @@ namespace MerchantBLLWPF.Modelos
                                 var fsRead = entry.Open();
                                 var buffer = new byte[entry.Length];
 
-                                int readBytes = fsRead.Read(buffer, 0, buffer.Length);
+                                fsRead.CopyTo(new MemoryStream(buffer));
 
                                 Base64 = Convert.ToBase64String(buffer);
                                 File.WriteAllBytes(Properties.Settings.Default.ExportRoot + "\\guias\\" + sale_order_id + ".pdf", buffer);
@@ -1679,11 +1677,11 @@ namespace MerchantBLLWPF.Modelos
                 var request = new RestRequest(Method.POST);
                 request.AddHeader("apikey", keyliverpool);
                 request.AddHeader("Accept", "application/json");
-                // The JSON is assembled by string concatenation, so each value is inserted exactly
-                // as read from the database or the arguments. The base64 label goes into
-                // "etiqueta" unchanged.
-                var body = "{\n\"hdr\":{\n\"remitente\":{\n\"id_solicitante\":\"" + shippid + "\",\n\"id_peticion\":  \"" + id_peticion + "\",\n\"remision\":\"" + remision + "\",\n\"referencia\":\"" + referencia + "\",\n\"centro\": \"" + centerid + "\",\n\"empresa\": \"" + companyid + "\",\n\"usuario\":\"" + shippid + "\",\n\"empresaDesc\":\"" + dswarehouse["company"].ToString() + "\",\n\"nombre_contacto_centro\":\"" + dswarehouse["contact_name"].ToString() + "\",\n\"calle_centro\": \"" + dswarehouse["address_1"].ToString() + "\",\n\"num_ext_centro\":\"SN\",\n\"num_int_centro\": \"SN\",\n\"asentamiento_centro\":\"" + dswarehouse["city"].ToString() + "\",\n\"delegacion_municipio_centro\":\"" + dswarehouse["address_2"].ToString() + "\",\n\"estado_centro\":\"" + dswarehouse["state"].ToString() + "\",\n\"cp_centro\":\"" + dswarehouse["zipcode"].ToString() + "\"\n},\n"
-                    + "\"destinatario\": {\n\"nombre_cliente\":\"" + dsshipping["shipping_recipient"].ToString() + "\",\n\"email_cliente\":\"\",\n\"lada_cliente\":\"" + lada + "\",\n\"tel_cliente\":\"" + dsshipping["phone"].ToString() + "\",\n\"calle_cliente\":\"" + dsshipping["shipping_address1"].ToString() + "\",\n\"num_ext_cliente\":\"" + dsshipping["shipping_address2"].ToString() + "\",\n\"num_int_cliente\":\"SN\",\n\"edificio_cliente\":\"\",\n\"entre_calles\":\"" + dsshipping["comments"].ToString() + "\",\n\"colonia_cliente\":\"" + dsshipping["shipping_neighborhood"].ToString() + "\",\n\"delegacion_municipio_cliente\":\"" + dsshipping["shipping_municipality"].ToString() + "\",\n\"ciudad_client\":\"" + dsshipping["shipping_city"].ToString() + "\",\n\"estado_cliente\":\"" + dsshipping["shipping_state"].ToString() + "\",\n\"pais_cliente\":\"Mexico\",\n\"cp_cliente\":\"" + dsshipping["zipcode"].ToString() + "\",\n\"lat_cliente\":\"100\",\n\"lng_cliente\":\"100\"\n},\n"
+                // The JSON is assembled by string concatenation. The text read from the database
+                // is escaped as JSON string content; the arguments are inserted as given. The
+                // base64 label goes into "etiqueta" unchanged.
+                var body = "{\n\"hdr\":{\n\"remitente\":{\n\"id_solicitante\":\"" + shippid + "\",\n\"id_peticion\":  \"" + id_peticion + "\",\n\"remision\":\"" + remision + "\",\n\"referencia\":\"" + referencia + "\",\n\"centro\": \"" + centerid + "\",\n\"empresa\": \"" + companyid + "\",\n\"usuario\":\"" + shippid + "\",\n\"empresaDesc\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["company"]) + "\",\n\"nombre_contacto_centro\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["contact_name"]) + "\",\n\"calle_centro\": \"" + clsMultiRedpack.EscapeJsonText(dswarehouse["address_1"]) + "\",\n\"num_ext_centro\":\"SN\",\n\"num_int_centro\": \"SN\",\n\"asentamiento_centro\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["city"]) + "\",\n\"delegacion_municipio_centro\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["address_2"]) + "\",\n\"estado_centro\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["state"]) + "\",\n\"cp_centro\":\"" + clsMultiRedpack.EscapeJsonText(dswarehouse["zipcode"]) + "\"\n},\n"
+                    + "\"destinatario\": {\n\"nombre_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_recipient"]) + "\",\n\"email_cliente\":\"\",\n\"lada_cliente\":\"" + clsMultiRedpack.EscapeJsonText(lada) + "\",\n\"tel_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["phone"]) + "\",\n\"calle_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_address1"]) + "\",\n\"num_ext_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_address2"]) + "\",\n\"num_int_cliente\":\"SN\",\n\"edificio_cliente\":\"\",\n\"entre_calles\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["comments"]) + "\",\n\"colonia_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_neighborhood"]) + "\",\n\"delegacion_municipio_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_municipality"]) + "\",\n\"ciudad_client\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_city"]) + "\",\n\"estado_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["shipping_state"]) + "\",\n\"pais_cliente\":\"Mexico\",\n\"cp_cliente\":\"" + clsMultiRedpack.EscapeJsonText(dsshipping["zipcode"]) + "\",\n\"lat_cliente\":\"100\",\n\"lng_cliente\":\"100\"\n},\n"
                     + "\"totales\":{\n\"no_bultos\":\"" + quantity + "\",\n\"peso_total\": \"" + weight + "\"\n}\n" +
                     "},\n" +
                     "\"articulos\": [\n" +
@@ -1703,8 +1701,8 @@ namespace MerchantBLLWPF.Modelos
                     "\"token\": \"\"\n" +
                     "},\n" +
                     "\"pl3\": {\n" +
-                    "\"id\": \"" + dsstatus["status_code"].ToString() + "\",\n" +
-                    "\"alias\": \"" + dsstatus["status_code_name"].ToString() + "\"\n" +
+                    "\"id\": \"" + clsMultiRedpack.EscapeJsonText(dsstatus["status_code"]) + "\",\n" +
+                    "\"alias\": \"" + clsMultiRedpack.EscapeJsonText(dsstatus["status_code_name"]) + "\"\n" +
                     "} ,\n" +
                     "\"guiaid\": \"" + tracking_number + "\",\n" +
                     "\"etiqueta\": \"" + base64 + "\",\n" +
