@@ -74,19 +74,20 @@ namespace MerchantBLLWPF.Modelos
                 "}\n" +
                 "]\n" +
                 "}\n";
-                var stream = request.GetRequestStream();
                 // The count is postData.Length in characters, which equals the UTF-8 byte count
                 // only while the payload is ASCII.
-                stream.Write(UTF8Encoding.UTF8.GetBytes(postData), 0, postData.Length);
-                var response = (HttpWebResponse)request.GetResponse();
-                var reader = new StreamReader(response.GetResponseStream());
-
-                jsonResult = reader.ReadToEnd();
+                using (var stream = request.GetRequestStream())
+                    stream.Write(UTF8Encoding.UTF8.GetBytes(postData), 0, postData.Length);
+                using (var response = (HttpWebResponse)request.GetResponse())
+                using (var reader = new StreamReader(response.GetResponseStream()))
+                    jsonResult = reader.ReadToEnd();
 
                 return jsonResult;
             }
             catch (Exception e)
             {
+                // An error status comes as a WebException holding the response, which is closed too.
+                (e as WebException)?.Response?.Close();
                 return null;
             }
         }
