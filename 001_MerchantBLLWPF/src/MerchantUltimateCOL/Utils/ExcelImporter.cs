@@ -42,7 +42,7 @@ namespace MerchantUltimateCOL.Utils
             // flushed and closed when the bulk loader opens it.
             using (var stream = File.Open(excelPath, FileMode.Open, FileAccess.Read))
             using (var reader = ExcelReaderFactory.CreateReader(stream))
-            using (var csv = new StreamWriter(tempCsv, false, new UTF8Encoding(false))) // no byte order mark: LOAD DATA would take it into the first field
+            using (var csv = new StreamWriter(tempCsv, false, new UTF8Encoding(false)) { NewLine = "\n" }) // no byte order mark: LOAD DATA would take it into the first field; "\n" ends each line as LineTerminator does on every system
             {
                 // Saltar filas de encabezado
                 for (int i = 0; i < skipRows; i++)
