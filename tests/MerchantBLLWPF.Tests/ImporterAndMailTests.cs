@@ -96,5 +96,14 @@ namespace MerchantBLLWPF.Tests
             // A connection that cannot open leaves every value empty.
             Assert.Equal(("", "", ""), new cls_Api(new clsConexion.DataAccessLayer { connectionString = "Server=127.0.0.1;Port=1;Database=x" }).ObtenerApiNotaCredito());
         }
+
+        [Fact]
+        public void ACreditNoteResponseReadsAFractionalDiscount()
+        {
+            var nota = Newtonsoft.Json.JsonConvert.DeserializeObject<clsRes_Nota_Credito.Root_res_nota>(
+                "{\"id\":\"nc-1\",\"number\":7,\"items\":[{\"code\":\"SKU1\",\"quantity\":\"1\",\"price\":100.0,\"discount\":{\"percentage\":12.5,\"value\":12.5},\"total\":87.5}],\"total\":87.5}");
+            Assert.Equal(12.5m, nota.items[0].discount.percentage);
+            Assert.Equal(12.5m, nota.items[0].discount.value);
+        }
     }
 }

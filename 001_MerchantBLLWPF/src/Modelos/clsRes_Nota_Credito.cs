@@ -25,11 +25,10 @@ namespace MerchantBLLWPF.Modelos
         public class Discount
         {
             /// <summary>
-            /// Whole numbers only: a fractional percentage or value in the JSON such as 12.5 fails
-            /// here, unlike Discount_res which uses decimal.
+            /// decimal, like Discount_res, so a fractional percentage or value such as 12.5 is read.
             /// </summary>
-            public int percentage { get; set; }
-            public int value { get; set; }
+            public decimal percentage { get; set; }
+            public decimal value { get; set; }
         }
 
         public class Document_nota1_res
