@@ -28,6 +28,11 @@ namespace MerchantBLLWPF.Tests
             string b64 = lp.GetLabelCoppel("CP20000001-A", "8301");
             Assert.Equal(Convert.FromBase64String(b64), File.ReadAllBytes(Path.Combine(TestDb.Guias(), "8301.pdf")));
             Assert.Contains("Guia: 794611112222", PdfTests.Texto(Convert.FromBase64String(b64)));
+
+            // An order whose prices carry cents is read too, and logged with them.
+            referencia = "CP20000003-A";
+            Assert.Equal("794633334444", lp._gettrackignumberCoppel(ref referencia, ref carrier, ref pedido));
+            Assert.Equal(1L, Convert.ToInt64(TestDb.Scalar("SELECT COUNT(*) FROM pcg_request WHERE sale_order_id = '8301' AND request_str LIKE '%order_ids=CP20000003-A' AND response_str LIKE '%\"total_price\":1299.9%'")));
         }
 
         [Fact]

@@ -129,11 +129,10 @@ namespace MerchantBLLWPF.Modelos
         public string PaymentWorkflow { get; set; }
 
         /// <summary>
-        /// Whole-number amount: a fractional value in the JSON will not fit this long. The
-        /// commission fields below are double because they can carry fractions.
+        /// double, like the commission fields below, because prices can carry cents.
         /// </summary>
         [JsonProperty("price")]
-        public long Price { get; set; }
+        public double Price { get; set; }
 
         [JsonProperty("promotions")]
         public Promotions Promotions { get; set; }
@@ -182,7 +181,7 @@ namespace MerchantBLLWPF.Modelos
         public double TotalCommission { get; set; }
 
         [JsonProperty("total_price")]
-        public long TotalPrice { get; set; }
+        public double TotalPrice { get; set; }
     }
 
     public class Customer
@@ -344,7 +343,7 @@ namespace MerchantBLLWPF.Modelos
         public object OrderLineStateReasonLabel { get; set; }
 
         [JsonProperty("price")]
-        public long Price { get; set; }
+        public double Price { get; set; }
 
         [JsonProperty("price_additional_info")]
         public object PriceAdditionalInfo { get; set; }
@@ -354,7 +353,7 @@ namespace MerchantBLLWPF.Modelos
         /// and are not recomputed from PriceUnit and Quantity here.
         /// </summary>
         [JsonProperty("price_unit")]
-        public long PriceUnit { get; set; }
+        public double PriceUnit { get; set; }
 
         [JsonProperty("product_medias")]
         public List<ProductMedia> ProductMedias { get; set; }
@@ -399,7 +398,7 @@ namespace MerchantBLLWPF.Modelos
         public double TotalCommission { get; set; }
 
         [JsonProperty("total_price")]
-        public long TotalPrice { get; set; }
+        public double TotalPrice { get; set; }
     }
 
     public class ProductMedia
@@ -420,7 +419,7 @@ namespace MerchantBLLWPF.Modelos
         public List<object> AppliedPromotions { get; set; }
 
         /// <summary>
-        /// Whole-number total, held as a long like the other price fields.
+        /// Whole-number total, held as a long like the shipping prices.
         /// </summary>
         [JsonProperty("total_deduced_amount")]
         public long TotalDeducedAmount { get; set; }
