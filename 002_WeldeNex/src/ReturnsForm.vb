@@ -375,6 +375,15 @@ Public Class ReturnsForm
                                     MsgBox("Favor de verificar el estado de la mercancia")
                                     Exit Sub
                                 Else
+                                    ' A return already in status 5 has its stock entered: saving it
+                                    ' again keeps its location and moves no stock.
+                                    Dim scmd_entered As New MySqlCommand("SELECT location_id FROM `return` WHERE current_status = 5 AND id_return = @id_return")
+                                    scmd_entered.Parameters.AddWithValue("@id_return", return_id)
+                                    Dim entered_location_id = ModelMain._execScalar(scmd_entered)
+                                    If entered_location_id IsNot Nothing Then
+                                        _updReturn(return_id, row_id, product_id_replacement, reference_order_number, channel_id, tracking_number, carrier_id, return_status_id, reason_id, merchandise_state_id, quantity_id, comments, entered_location_id)
+                                        Continue For
+                                    End If
                                     ' The location dialog opens once for every grid row.
                                     ReturnsLocationList.ShowDialog()
                                     If selected_location_id = 0 Then

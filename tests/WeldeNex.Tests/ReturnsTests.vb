@@ -222,7 +222,17 @@ Public Class ReturnsTests
         Assert.Equal({5, 431}, Db.Table("SELECT current_status, location_id FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
         Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
         Pump()
-        Assert.False(open().DataGridView1.Enabled)
+        f = open()
+        Assert.False(f.DataGridView1.Enabled)
+        ' Saving the entered return again with a new comment keeps its stock and location.
+        f.CommentsTXT.Text = "revisada"
+        Ui.Dialogs.Enqueue(Sub(d)
+                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431
+                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
+                           End Sub)
+        f.Button1.PerformClick()
+        Assert.Equal({5, 431, "revisada"}, Db.Table("SELECT current_status, location_id, comments FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
+        Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
     End Sub
 
     <Fact>
