@@ -389,6 +389,11 @@ Public Class WarehouseTransferForm
             _line_id = DataGridView1.Rows(_rowinfo).Cells("line_id").Value
             _source_location_id = DataGridView1.Rows(_rowinfo).Cells("source_location_id").Value
             _destination_location_id = DataGridView1.Rows(_rowinfo).Cells("destination_location_id").Value
+            ' Earlier rows taking the same product from the same location draw on the same stock,
+            ' so this row is checked for its quantity and theirs together.
+            For _prev = 0 To _rowinfo - 1
+                If DataGridView1.Rows(_prev).Cells("product_id").Value = _productid And DataGridView1.Rows(_prev).Cells("source_location_id").Value = _source_location_id Then _qty += DataGridView1.Rows(_prev).Cells("quantity").Value
+            Next
 
             If ModelUser.ds_userinfo.Tables(0).Rows(0)("warehouse_changestock") = 1 Then
                 If ModelWarehouse._inStock(_productid, _source_location_id, _qty) Then

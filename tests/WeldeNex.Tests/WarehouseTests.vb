@@ -148,6 +148,29 @@ Public Class WarehouseTests
     End Sub
 
     <Fact>
+    Public Sub TransferWhoseLinesTogetherExceedTheStockMovesNone()
+        Dim p = Product("TR-4", 433, 5)
+        Dim main = Start()
+        Dim list = DirectCast(OpenMenu(main.WarehouseTransferListMenuItem), WarehouseTransferList)
+        list.Button1.PerformClick()
+        Pump()
+        Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
+        f.SourceLocationCB.SelectedValue = 433
+        f.DestinationLocationCB.SelectedValue = 434
+        For i = 0 To 1
+            f.TxtSearchSellerSku.Text = "TR-4 *" & p & " -> Producto TR-4"
+            PressEnter(f, "TxtSearchSellerSku_KeyDown")
+            f.DataGridView1.Rows(i).Cells("quantity").Value = 3
+        Next
+        f.TransReferenceTxt.Text = "TR-0004"
+        f.Button1.PerformClick()
+        Pump()
+        Assert.Contains("No se puede realizar esta transferencia porque no hay suficiente inventario en el origen: TR-4", Ui.Messages)
+        Assert.Equal(5, Stock(p, 433))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT current_status FROM transfer_header WHERE reference = 'TR-0004' ORDER BY transfer_id DESC LIMIT 1")))
+    End Sub
+
+    <Fact>
     Public Sub TransferListOpensASavedTransferWithItsLines()
         Dim p = Product("TR-3", 433, 5)
         Dim reference = "TR3-" & Tag
