@@ -18,6 +18,13 @@ Public Class WarehousePackageReception
             Dim mensajeria As String
 
             trackingNumber = TrackingNumberTXT.Text
+            ' A return's tracking number has at least 4 characters (as ReturnsForm asks). An empty
+            ' or shorter scan would be recorded and match any stored number containing it, so it
+            ' is cleared and nothing else is done.
+            If Len(trackingNumber) < 4 Then
+                Call _clearAlerts()
+                Exit Sub
+            End If
 
             ' A scan of 34 characters or more is taken as FedEx, and only characters 23 to 34 are
             ' kept as the tracking number. For a 34-character scan, that is its last 12

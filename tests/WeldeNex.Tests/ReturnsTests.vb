@@ -277,6 +277,11 @@ Public Class ReturnsTests
         NewSale(product, "ORD-7701", "7701000001")
         Dim main = Start()
         Dim f = DirectCast(OpenMenu(main.WarehousePackageReceptionMenuItem), WarehousePackageReception)
+        ' Enter on an empty box records nothing and creates no return.
+        Dim counts = Function() Db.Table("SELECT (SELECT COUNT(*) FROM `return`), (SELECT COUNT(*) FROM return_package_reception)").Rows(0).ItemArray
+        Dim before = counts()
+        Handler(f, "TrackingNumberTXT_KeyPress", f.TrackingNumberTXT, New KeyPressEventArgs(ChrW(Keys.Return)))
+        Assert.Equal(before, counts())
         For i = 1 To 2
             f.TrackingNumberTXT.Text = "7701000001"
             Handler(f, "TrackingNumberTXT_KeyPress", f.TrackingNumberTXT, New KeyPressEventArgs(ChrW(Keys.Return)))
