@@ -21,7 +21,8 @@ Public Class ReturnSearchbyTrackingNumber
         ' shipping labels. UNION drops rows that are identical across them. Rows from the first
         ' and third parts come from a LEFT JOIN, so their order columns can be NULL when no sale
         ' matches. id_return is the newest return for the order by date_created, or NULL if there
-        ' is none.
+        ' is none. return_shipment_provider is the carrier of a mediation's return shipment, NULL in
+        ' the other two parts.
         cmd.CommandText = "SELECT
 	                        b.sale_order_id,
 	                        b.reference_order_number,
@@ -46,7 +47,8 @@ Public Class ReturnSearchbyTrackingNumber
 		                            LIMIT 1
 	                            ) AS `id_return`,
                             a.tracking_number,
-                            b.mediation_status
+                            b.mediation_status,
+                            a.tracking_method AS return_shipment_provider
                             FROM
 	                            m_melimediations_shipping_details a
                             LEFT JOIN mu_v_bitacoraventas_light b ON a.meli_oid = b.reference_order_number
@@ -78,7 +80,8 @@ Public Class ReturnSearchbyTrackingNumber
 		                            LIMIT 1
 	                            ) AS `id_return`,
 	                            a.tracking_number,
-                            a.mediation_status
+                            a.mediation_status,
+                            NULL AS return_shipment_provider
                             FROM
 	                            mu_v_bitacoraventas_light a
                             WHERE
@@ -110,7 +113,8 @@ Public Class ReturnSearchbyTrackingNumber
 		                            LIMIT 1
 	                            ) AS `id_return`,
 	                            a.tracking_number,
-                            b.mediation_status
+                            b.mediation_status,
+                            NULL AS return_shipment_provider
                             FROM
 	                            shipping_label_info as a
                             LEFT JOIN mu_v_bitacoraventas_light as b on b.sale_order_id = a.sale_order_id
@@ -255,7 +259,7 @@ Public Class ReturnSearchbyTrackingNumber
                 Dim _trackingNumber As String = DataGridView1.CurrentRow.Cells("tracking_number").Value
                 Dim _shippingProviderType As Integer
 
-                Dim _returnReceivedStoreId As String = DataGridView1.CurrentRow.Cells("return_shipment_provider").Value
+                Dim _returnReceivedStoreId As String = DataGridView1.CurrentRow.Cells("return_shipment_provider").Value.ToString
 
                 ' Checks run in this order, so the first match wins. Text containing "FedEx" gives
                 ' 1 even if it also contains "DHL". "DHL" or "Express" gives 5, "UPS" gives 8, and

@@ -272,6 +272,21 @@ Public Class ReturnsTests
     End Sub
 
     <Fact>
+    Public Sub TrackingSearchOfAMediationReturnTakesItsCarrier()
+        Dim product = NewProduct("DEV-MED")
+        NewSale(product, "ORD-7651", "TRK-7651")
+        Db.Exec("DELETE FROM m_melimediations_shipping_details WHERE meli_oid = 'ORD-7651'")
+        Db.Exec("INSERT INTO m_melimediations_shipping_details (meli_oid, type, tracking_number, tracking_method, status, sub_status) VALUES ('ORD-7651', 'return', 'RET-7651', 'DHL Express', 'shipped', '')")
+        Dim f = DirectCast(OpenMenu(Start().ReturnSearchbyTrackingNumberMenuItem), ReturnSearchbyTrackingNumber)
+        f.TrackingNumberTxt.Text = "RET-7651"
+        f.Button1.PerformClick()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(7)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Handler(f, "DataGridView1_CellDoubleClick", f.DataGridView1, New DataGridViewCellEventArgs(7, 0))
+        Assert.Equal(5, Db.Scalar("SELECT carrier_id FROM `return` WHERE reference_order_number = 'ORD-7651'"))
+    End Sub
+
+    <Fact>
     Public Sub PackageReceptionCreatesTheReturnOnce()
         Dim product = NewProduct("DEV-PKG")
         NewSale(product, "ORD-7701", "7701000001")
