@@ -137,6 +137,7 @@ Public Class WarehousePickingProductSelection
                 Case Else
                     WarehousePickingForm.ScannedProductIdLbl.Text = dsrecords.Tables(0).Rows(0)("product_id")
                     WarehousePickingForm.ProductNameTxt.Text = dsrecords.Tables(0).Rows(0)("product_name")
+                    WarehousePickingForm._productSelected(dsrecords.Tables(0).Rows(0)("product_id"))
 
                     Me.Close()
                     Me.Dispose()

@@ -506,7 +506,15 @@ Public Class WarehouseTests
                                               Fire(f, "ProductCodeBarTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
                                           End Sub
                                scan(sku, sku & "A")
-                               scan("LOC0433", sku & "B")
+                               ' The second component is chosen by its name in the product picker.
+                               f.SourceLocationBarCodeTxt.Text = "LOC0433"
+                               Fire(f, "SourceLocationBarCodeTxt_KeyPress", New KeyPressEventArgs(ChrW(13)))
+                               Ui.Dialogs.Enqueue(Sub(d2)
+                                                      Dim pick = DirectCast(d2, WarehousePickingProductSelection)
+                                                      pick.TxtSearchProductName.Text = "Producto " & sku & "B *" & b & " -> " & sku & "B"
+                                                      PressEnter(pick, "TxtSearchProductName_KeyDown", False)
+                                                  End Sub)
+                               f.Button3.PerformClick()
                                f.Close()
                            End Sub)
         DoubleClickCell(list, list.DataGridView1, "DataGridView1_CellDoubleClick", 0, 1)
