@@ -114,6 +114,7 @@ CREATE TABLE `container_status` (
   PRIMARY KEY (`status_id`)
 );
 CREATE TABLE `container_status_tracking` (
+  `container_id` INT,
   `date_created` DATETIME,
   `status_id` INT,
   `user_id` INT

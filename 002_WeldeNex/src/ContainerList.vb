@@ -231,18 +231,21 @@ Public Class ContainerList
     End Sub
 
     'Funcion para insertar el status del contenedor, y quien hizo los cambios
-    Private Sub _trackingStatus()
+    Private Sub _trackingStatus(conID As Integer)
         Dim cmd As MySqlCommand = New MySqlCommand()
-        ' Stores the logged-in user, the status chosen in ActionMerchantCB and the server time.
-        ' Called once per container whose status was changed.
+        ' Stores the container, the logged-in user, the status chosen in ActionMerchantCB and the
+        ' server time. Called once per container whose status was changed.
         cmd.CommandText = "INSERT INTO container_status_tracking
-                            (user_id,
+                            (container_id,
+                            user_id,
                             status_id,
                             date_created
                             ) VALUES (
+                            @container_id,
                             '" & MDIParent1.UserID_lbl.Text & "',
                             '" & ActionMerchantCB.SelectedValue & "',
                             NOW());"
+        cmd.Parameters.AddWithValue("@container_id", conID)
         ModelMain._InsertUpdateData(cmd)
     End Sub
 
@@ -344,7 +347,7 @@ Public Class ContainerList
                             SET status_id = '" & statusContainer & "'
                             WHERE container_id = '" & conID & "'"
                         ModelMain._InsertUpdateData(cmd)
-                        _trackingStatus()
+                        _trackingStatus(conID)
                     Else
                         'If is same action, don't execute
                         If currentStatusID = statusContainer Then
@@ -363,7 +366,7 @@ Public Class ContainerList
                             SET status_id = '" & statusContainer & "'
                             WHERE container_id = '" & conID & "'"
                                     ModelMain._InsertUpdateData(cmd)
-                                    _trackingStatus()
+                                    _trackingStatus(conID)
                                 End If
                             End If
                             'Other process, don't execute

@@ -348,6 +348,8 @@ Public Class PurchasingTests
         Assert.Equal(CStr(Db.Scalar("SELECT user_id FROM `user` WHERE email = 'jefe@test.local'")), main.AlphaLevelLBL.Text)
         Assert.Equal(1, ContainerStatus(c))
         Assert.Equal({"LoginAlphaLevel", "LoginAlphaLevel"}, Ui.Seen)
+        ' Each change is logged against the container it moved.
+        Assert.Equal("2,1", CStr(Db.Scalar("SELECT GROUP_CONCAT(status_id ORDER BY status_id DESC) FROM container_status_tracking WHERE container_id = @p0", c)))
 
         ' The placeholder "--Elija una opcion--" (0) is no status, even for a supervisor.
         OnDialog(Of LoginAlphaLevel)(Sub(l)
