@@ -287,7 +287,7 @@ Public Class LocationListfrm
 
     ''' <summary>
     ''' Builds one ZPL label for the location and sends it raw to the named printer. Send failures
-    ''' are logged here, not raised.
+    ''' are logged here and raised, so the caller counts them.
     ''' </summary>
     Private Sub _PrintLocationLabel(var_location_name As String, printerName As String)
         ' Definir el salto de línea estándar para ZPL
@@ -328,11 +328,12 @@ Public Class LocationListfrm
 
             If Not success Then
                 ' Si no lanzó excepción pero devolvió False
-                LogPrintError(New Exception("WritePrinter devolvió False."), printerName, zplContent, var_location_name)
+                Throw New Exception("WritePrinter devolvió False.")
             End If
         Catch ex As Exception
             ' Captura de excepción si falla el envío a la impresora.
             LogPrintError(ex, printerName, sbZPLString.ToString(), var_location_name)
+            Throw
         End Try
     End Sub
 

@@ -321,6 +321,15 @@ Public Class WarehouseTests
         Dim zpl = String.Join("", IO.Directory.GetFiles(spool, "*.zpl").Select(Function(f) IO.File.ReadAllText(f)))
         Assert.Contains("^FD" & renamed & "^FS", zpl)
         Assert.EndsWith("^PQ1,0,1,Y^XZ", zpl)
+        ' With the printer offline (its spool cannot be written) the label counts as an error.
+        IO.Directory.Delete(spool, True) : IO.File.WriteAllText(spool, "")
+        LocationRow(list, renamed).Cells("chk").Value = True
+        Ui.Messages.Clear()
+        Ui.Dialogs.Enqueue(Sub(d) d.DialogResult = DialogResult.OK)
+        list.Button2.PerformClick()
+        Pump()
+        IO.File.Delete(spool)
+        Assert.Equal({"Proceso completado." & vbCrLf & "Impresiones exitosas: 0" & vbCrLf & "Errores de impresión: 1"}, Ui.Messages)
     End Sub
     Private Function Inventory(main As MDIParent1, search As String) As WarehouseInventoryList
         Dim list = DirectCast(OpenMenu(main.WarehouseInventoryListMenuItem), WarehouseInventoryList)
