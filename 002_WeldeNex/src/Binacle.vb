@@ -201,7 +201,7 @@ Public Class Binacle
             DataGridView1.Columns(15).DataPropertyName = "date_advance"
             DataGridView1.Columns(15).ReadOnly = True
             DataGridView1.Columns(15).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            DataGridView1.Columns(15).DefaultCellStyle.Format = "0,0.00"
+            DataGridView1.Columns(15).DefaultCellStyle.Format = "d"
             DataGridView1.Columns(16).Name = "status_payment_advance"
             DataGridView1.Columns(16).HeaderText = "Status"
             DataGridView1.Columns(16).DataPropertyName = "status_payment_advance"
@@ -233,7 +233,7 @@ Public Class Binacle
             DataGridView1.Columns(20).DataPropertyName = "date_rest"
             DataGridView1.Columns(20).ReadOnly = True
             DataGridView1.Columns(20).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            DataGridView1.Columns(20).DefaultCellStyle.Format = "0,0.00"
+            DataGridView1.Columns(20).DefaultCellStyle.Format = "d"
             DataGridView1.Columns(21).Name = "status_payment_rest"
             DataGridView1.Columns(21).HeaderText = "Status"
             DataGridView1.Columns(21).DataPropertyName = "status_payment_rest"
@@ -263,7 +263,7 @@ Public Class Binacle
             DataGridView1.Columns(25).DataPropertyName = "date_tax"
             DataGridView1.Columns(25).ReadOnly = True
             DataGridView1.Columns(25).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-            DataGridView1.Columns(25).DefaultCellStyle.Format = "0,0.00"
+            DataGridView1.Columns(25).DefaultCellStyle.Format = "d"
 
             DataGridView1.Columns(26).Name = "status_payment_tax"
             DataGridView1.Columns(26).HeaderText = "Status"

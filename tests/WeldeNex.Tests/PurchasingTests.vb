@@ -547,6 +547,9 @@ Public Class PurchasingTests
         Assert.Equal({25D, 10D}, {due(q), due(q2)})
         Assert.Equal({"3", "21.00", "49.00"}, {CStr(pq.DataGridView1.Rows.Count), pq.AdvanceUSDTxt.Text, pq.SubTotalUSDTxt.Text})
         Assert.Equal(35D, CDec(Db.Scalar("SELECT MIN(payment_usd) FROM ralvenor_v_container_oc_product WHERE purchase_order_id = @p0", po)))
+        ' Binacle shows the note's payment date in its final-payment date column as a date.
+        bn.Button3.PerformClick()
+        Assert.Equal(Today.ToString("d"), CStr(RowOf(bn.DataGridView1, "purchase_order_id", po).Cells("date_rest").FormattedValue))
         Assert.Empty(Ui.Messages)
     End Sub
 
