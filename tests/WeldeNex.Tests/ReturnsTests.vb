@@ -52,6 +52,14 @@ Public Class ReturnsTests
         Return id
     End Function
 
+    ''' <summary>Answers the next location dialog (ReturnsLocationList) with the location.</summary>
+    Private Sub ChooseLocation(location As Integer)
+        Ui.Dialogs.Enqueue(Sub(d)
+                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = location
+                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
+                           End Sub)
+    End Sub
+
     Private Function Search(main As MDIParent1, text As String, Optional days As Integer = 0) As ReturnList
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.SearchTxt.Text = text
@@ -117,10 +125,7 @@ Public Class ReturnsTests
         Assert.Equal(3, list.DataGridView1.Rows.Count)
         Assert.Equal("", Unreadable(list.DataGridView1))
         list.ActionMerchantCB.SelectedItem = "IngresarInventario"
-        Ui.Dialogs.Enqueue(Sub(d)
-                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431
-                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
-                           End Sub)
+        ChooseLocation(431)
         list.Button2.PerformClick()
         Assert.Equal("ReturnsLocationList", Ui.Seen.Last())
         Assert.Contains("Esta devoucion: " & unreviewed & " no se puede procesar porque el estatus de la mercancia no se ha revisado.", Ui.Messages)
@@ -214,10 +219,7 @@ Public Class ReturnsTests
         Assert.Equal(2, Db.Scalar("SELECT current_status FROM `return` WHERE id_return = @p0", id))
         f = open()
         f.ReturnStatusIdCB.SelectedValue = 5
-        Ui.Dialogs.Enqueue(Sub(d)
-                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431
-                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
-                           End Sub)
+        ChooseLocation(431)
         f.Button1.PerformClick()
         Assert.Equal({5, 431}, Db.Table("SELECT current_status, location_id FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
         Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))
@@ -226,10 +228,7 @@ Public Class ReturnsTests
         Assert.False(f.DataGridView1.Enabled)
         ' Saving the entered return again with a new comment keeps its stock and location.
         f.CommentsTXT.Text = "revisada"
-        Ui.Dialogs.Enqueue(Sub(d)
-                               DirectCast(d, ReturnsLocationList).WarehouseIdCB.SelectedValue = 431
-                               DirectCast(d, ReturnsLocationList).Button1.PerformClick()
-                           End Sub)
+        ChooseLocation(431)
         f.Button1.PerformClick()
         Assert.Equal({5, 431, "revisada"}, Db.Table("SELECT current_status, location_id, comments FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
         Assert.Equal(2, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", product))

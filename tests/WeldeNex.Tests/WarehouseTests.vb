@@ -102,13 +102,7 @@ Public Class WarehouseTests
     <Fact>
     Public Sub NewTransferMovesTheStockBetweenLocations()
         Dim p = Product("TR-1", 433, 10)
-        Dim main = Start()
-        Dim list = DirectCast(OpenMenu(main.WarehouseTransferListMenuItem), WarehouseTransferList)
-        list.Button1.PerformClick()
-        Pump()
-        Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
-        f.SourceLocationCB.SelectedValue = 433
-        f.DestinationLocationCB.SelectedValue = 434
+        Dim f = NewTransfer()
         f.TxtSearchSellerSku.Text = "TR-1 *" & p & " -> Producto TR-1"
         PressEnter(f, "TxtSearchSellerSku_KeyDown")
         f.DataGridView1.Rows(0).Cells("quantity").Value = 3
@@ -129,13 +123,7 @@ Public Class WarehouseTests
     <Fact>
     Public Sub TransferWithoutEnoughStockIsRefusedAndSavesNothing()
         Dim p = Product("TR-2", 433, 2)
-        Dim main = Start()
-        Dim list = DirectCast(OpenMenu(main.WarehouseTransferListMenuItem), WarehouseTransferList)
-        list.Button1.PerformClick()
-        Pump()
-        Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
-        f.SourceLocationCB.SelectedValue = 433
-        f.DestinationLocationCB.SelectedValue = 434
+        Dim f = NewTransfer()
         f.TxtSearchProductName.Text = "Producto TR-2 *" & p & " -> TR-2"
         PressEnter(f, "TxtSearchProductName_KeyDown")
         f.DataGridView1.Rows(0).Cells("quantity").Value = 5
@@ -150,13 +138,7 @@ Public Class WarehouseTests
     <Fact>
     Public Sub TransferWhoseLinesTogetherExceedTheStockMovesNone()
         Dim p = Product("TR-4", 433, 5)
-        Dim main = Start()
-        Dim list = DirectCast(OpenMenu(main.WarehouseTransferListMenuItem), WarehouseTransferList)
-        list.Button1.PerformClick()
-        Pump()
-        Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
-        f.SourceLocationCB.SelectedValue = 433
-        f.DestinationLocationCB.SelectedValue = 434
+        Dim f = NewTransfer()
         For i = 0 To 1
             f.TxtSearchSellerSku.Text = "TR-4 *" & p & " -> Producto TR-4"
             PressEnter(f, "TxtSearchSellerSku_KeyDown")
@@ -169,6 +151,17 @@ Public Class WarehouseTests
         Assert.Equal(5, Stock(p, 433))
         Assert.Equal(1, CInt(Db.Scalar("SELECT current_status FROM transfer_header WHERE reference = 'TR-0004' ORDER BY transfer_id DESC LIMIT 1")))
     End Sub
+
+    ''' <summary>A new transfer opened from the transfer list, from location 433 to 434.</summary>
+    Private Function NewTransfer() As WarehouseTransferForm
+        Dim list = DirectCast(OpenMenu(Start().WarehouseTransferListMenuItem), WarehouseTransferList)
+        list.Button1.PerformClick()
+        Pump()
+        Dim f As WarehouseTransferForm = Forms.WarehouseTransferForm
+        f.SourceLocationCB.SelectedValue = 433
+        f.DestinationLocationCB.SelectedValue = 434
+        Return f
+    End Function
 
     <Fact>
     Public Sub TransferListOpensASavedTransferWithItsLines()
