@@ -122,7 +122,10 @@ namespace MerchantBLLWPF.Tests
         {
             var label = Etiqueta(new Rectangle(288, 432), "DHL\nGUIA 5566");
             File.Delete(Path.Combine(TestDb.Guias(), "7021.pdf"));
-            var texto = Texto(Convert.FromBase64String(new clsPDF().Base64Convert(Convert.ToBase64String(label), "7021", "P-21", "SKU-21", 3, "DHL", 1, "REF-21")));
+            var salida = Convert.FromBase64String(new clsPDF().Base64Convert(Convert.ToBase64String(label), "7021", "P-21", "SKU-21", 3, "DHL", 1, "REF-21"));
+            var texto = Texto(salida);
+            // The PDF ends at its %%EOF, with none of the stream's spare capacity after it.
+            Assert.EndsWith("%%EOF", System.Text.Encoding.ASCII.GetString(salida).TrimEnd());
             foreach (var t in new[] { "GUIA 5566", "SO: 7021", "Reference: REF-21", "SKU: P-21", "SKU-21", "QTY: 3" }) Assert.Contains(t, texto);
             Assert.False(File.Exists(Path.Combine(TestDb.Guias(), "7021.pdf")));
         }
@@ -153,12 +156,16 @@ namespace MerchantBLLWPF.Tests
         {
             var label = Convert.ToBase64String(Etiqueta(PageSize.Letter, "GUIA 7023", "GUIA 7024"));
             var pdf = new clsPDF();
-            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(pdf.ConviertePDFEditable(label))))
+            var imagenes = Convert.FromBase64String(pdf.ConviertePDFEditable(label));
+            Assert.EndsWith("%%EOF", System.Text.Encoding.ASCII.GetString(imagenes).TrimEnd());
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(imagenes))
             {
                 Assert.Equal(2, d.NumberOfPages);
                 Assert.All(d.GetPages(), p => { Assert.Empty(p.GetWords()); Assert.NotEmpty(p.GetImages()); });
             }
-            using (var d = UglyToad.PdfPig.PdfDocument.Open(Convert.FromBase64String(pdf.ConviertePDFEditableShopee(label))))
+            imagenes = Convert.FromBase64String(pdf.ConviertePDFEditableShopee(label));
+            Assert.EndsWith("%%EOF", System.Text.Encoding.ASCII.GetString(imagenes).TrimEnd());
+            using (var d = UglyToad.PdfPig.PdfDocument.Open(imagenes))
             {
                 Assert.Equal(2, d.NumberOfPages);
                 Assert.Empty(d.GetPage(1).GetWords());

@@ -585,7 +585,7 @@ namespace MerchantBLLWPF.Modelos
 
                 stamper.Close();
                 reader.Close();
-                string base64 = Convert.ToBase64String(memoryStream.GetBuffer());
+                string base64 = Convert.ToBase64String(memoryStream.ToArray());
 
                 return base64;
             }
@@ -650,8 +650,8 @@ namespace MerchantBLLWPF.Modelos
                     document.Open();
 
                     foreach (string bases in archivos)
+                    using (MagickImageCollection collection = new MagickImageCollection())
                     {
-                        MagickImageCollection collection = new MagickImageCollection();
 
                         // Each page is rendered at 300 dpi in monochrome. Every resulting image is
                         // written as its own one-page PDF and appended in order.
@@ -716,8 +716,8 @@ namespace MerchantBLLWPF.Modelos
                 // Only customer 100 is processed. For every other customer the input comes back
                 // unchanged.
                 if (Int32.Parse(row["customer_id"].ToString()) == 100)
+                using (MagickImageCollection imageCollection = new MagickImageCollection())
                 {
-                    MagickImageCollection imageCollection = new MagickImageCollection();
                     imageCollection.Read(Convert.FromBase64String(origenBase64), new MagickReadSettings
                     {
                         Density = new Density(300, 300),
@@ -919,10 +919,11 @@ namespace MerchantBLLWPF.Modelos
 
                     { PdfReader pagina = new PdfReader(memoryStream.GetBuffer()); for (int n = 1; n <= pagina.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(pagina, n)); }
                 }
+                collection.Dispose();
 
                 document.Close();
 
-                string base64 = Convert.ToBase64String(stream.GetBuffer());
+                string base64 = Convert.ToBase64String(stream.ToArray());
 
                 return base64;
             }
@@ -968,10 +969,11 @@ namespace MerchantBLLWPF.Modelos
 
                     { PdfReader pagina = new PdfReader(memoryStream.GetBuffer()); for (int n = 1; n <= pagina.NumberOfPages; n++) pdf.AddPage(pdf.GetImportedPage(pagina, n)); }
                 }
+                collection.Dispose();
 
                 document.Close();
 
-                string base64 = Convert.ToBase64String(stream.GetBuffer());
+                string base64 = Convert.ToBase64String(stream.ToArray());
 
                 return base64;
             }
