@@ -32,9 +32,10 @@ namespace MerchantBLLWPF.Tests
         public void AWrongKeyOrOrderStateIsRefused()
         {
             var shopee = new mdlShopee();
-            // HTTP 403 for a bad signature: the caller gets null.
+            // HTTP 403 for a bad signature: the caller gets null, not the error body as a label.
             TestDb.Config("SHOPEE_SECRET_KEY", "wrong");
             Assert.Null(shopee.CreateShipping("240501ABCD01", "MX24050100001"));
+            Assert.Null(shopee.GetLabel("240501ABCD01", "MX24050100001", "8701"));
             TestDb.Config("SHOPEE_SECRET_KEY", "shpk-test-secret");
             Assert.Contains("order_status_error", shopee.CreateShipping("240501ABCD02", ""));
         }

@@ -163,9 +163,9 @@ namespace MerchantBLLWPF.Modelos
                 var data = client.DownloadData(response.Request);
 
 
-                // RawBytes is the body of the first Execute call; if it is null, Convert throws
-                // and the method returns null.
-                return Convert.ToBase64String(response.RawBytes);
+                // RawBytes is the body of the first Execute call; an error status, or no body
+                // (Convert throws), returns null.
+                return response.IsSuccessful ? Convert.ToBase64String(response.RawBytes) : null;
             }
             catch (Exception e)
             {
