@@ -362,7 +362,9 @@ Public Class ReturnsForm
                         ' the id shown in the final message.
                         return_id = _addReturn(row_id, product_id_replacement, reference_order_number, channel_id, tracking_number, carrier_id, return_status_id, reason_id, merchandise_state_id, quantity_id, comments)
                     Else
-                        return_id = ReturnIdTXT.Text
+                        ' Row 0 is the return being edited. A product added while editing becomes a
+                        ' return of its own, created as new returns are (status 1) and then saved below.
+                        If x = 0 Then return_id = ReturnIdTXT.Text Else return_id = _addReturn(row_id, product_id_replacement, reference_order_number, channel_id, tracking_number, carrier_id, 1, reason_id, merchandise_state_id, quantity_id, comments)
 
                         ' Only status 5 moves stock, and only for users with warehouse_changestock
                         ' = 1.

@@ -235,6 +235,27 @@ Public Class ReturnsTests
     End Sub
 
     <Fact>
+    Public Sub AProductAddedWhileEditingBecomesAReturnOfItsOwn()
+        Dim product = NewProduct("DEV-ADD")
+        Dim other = NewProduct("DEV-ADD2")
+        Dim id = AddReturn(product, "DEV-ADD", "TRK-7451")
+        Dim list = Search(Start(), "DEV-ADD")
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+        f.TxtSearchSellerSku.Text = "DEV-ADD2 *" & other & " -> DEV-ADD2"
+        Handler(f, "TxtSearchSellerSku_KeyDown", f.TxtSearchSellerSku, New KeyEventArgs(Keys.Enter))
+        f.ReturnStatusIdCB.SelectedValue = 5
+        ChooseLocation(431)
+        ChooseLocation(431)
+        f.Button1.PerformClick()
+        ' The edited return keeps its product and quantity; the added one is entered as its own return of the package.
+        Assert.Equal({product, 2, 5, 431}, Db.Table("SELECT product_id, quantity, current_status, location_id FROM `return` WHERE id_return = @p0", id).Rows(0).ItemArray)
+        Assert.Equal({other, 1, 5, 431}, Db.Table("SELECT product_id, quantity, current_status, location_id FROM `return` WHERE tracking_number = 'TRK-7451' AND id_return <> @p0", id).Rows(0).ItemArray)
+        Assert.Equal(1, Db.Scalar("SELECT quantity FROM product_location WHERE product_id = @p0 AND location_id = 431", other))
+    End Sub
+
+    <Fact>
     Public Sub Status5NeedsTheStockRight()
         Dim product = NewProduct("DEV-RIGHT")
         Dim id = AddReturn(product, "DEV-RIGHT", "TRK-7501")
