@@ -216,8 +216,8 @@ Public Class SaleOrderExtraction
         End If
     End Sub
     Private Sub TxtSearchSKU_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtSearchSKU.KeyDown
-        If e.KeyCode = Keys.Return Then
-            Dim skuSearch As Integer = ModelMain._ScrapBetween(TxtSearchSKU.Text, "", " *")
+        If e.KeyCode = Keys.Return AndAlso ds_product_location_selected IsNot Nothing Then
+            Dim skuSearch As String = ModelMain._ScrapBetween(TxtSearchSKU.Text, "", " *")
 
             For i As Integer = 0 To ds_product_location_selected.Tables(0).Rows.Count - 1
                 If skuSearch = ds_product_location_selected.Tables(0).Rows(i)("product_id").ToString() Then
@@ -232,9 +232,8 @@ Public Class SaleOrderExtraction
     End Sub
 
     Private Sub TxtSearchSellerSku_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtSearchSellerSku.KeyDown
-        If e.KeyCode = Keys.Return Then
-            ' Assigning to Integer throws if the text between the markers is not numeric.
-            Dim skuSearch As Integer = ModelMain._ScrapBetween(TxtSearchSellerSku.Text, "*", " -")
+        If e.KeyCode = Keys.Return AndAlso ds_product_location_selected IsNot Nothing Then
+            Dim skuSearch As String = ModelMain._ScrapBetween(TxtSearchSellerSku.Text, "*", " -")
 
             For i As Integer = 0 To ds_product_location_selected.Tables(0).Rows.Count - 1
                 ' Every matching row is added on each Enter, so pressing Enter again for the same
@@ -289,6 +288,13 @@ Public Class SaleOrderExtraction
             MsgBox("Solo puede hacer extracciones de G1 en MX-Lormelix")
             Exit Sub
         End If
+        ' Every requested quantity is checked before any row is written or posted.
+        For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            If Not IsNumeric(DataGridView1.Rows(i).Cells("quantity_requested").Value) Then
+                MsgBox("Escriba una cantidad valida")
+                Exit Sub
+            End If
+        Next
 
         Dim Token As String = _RefreshZohoToken()
         ' Converting an empty box throws. Selecting customer 1 fills it, and only customer 1 gets
@@ -318,7 +324,6 @@ Public Class SaleOrderExtraction
             ' the earlier rows were already processed.
             sale_order_id = _addSaleOrderHeader(customerid, saleOrderTypeId,
                                         1, "", num_contenedor, pedimento, warehouseId)
-            ' Typed text that is not numeric throws on this conversion.
             quantity = DataGridView1.Rows(i).Cells("quantity_requested").Value
             product_id = DataGridView1.Rows(i).Cells("product_id").Value
             c1 = DataGridView1.Rows(i).Cells("c1").Value

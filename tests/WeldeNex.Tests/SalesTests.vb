@@ -449,14 +449,36 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub SaleOrderExtraction_ANonNumericQuantitySavesNoLine()
+        Dim ex = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
+        ex.CustomerIDCB.SelectedValue = 1
+        ex.CustomerWarehouseIDCB.SelectedValue = 398
+        ex.NoContenedorTxt.Text = "CONT" & tag
+        For Each q In {"4", "dos"}
+            ex.DataGridView1.Rows.Add(CStr(productId), "SKU-" & tag, "Silla", "10", q, "0", "100", "110", "0.00", "CONT" & tag, "PED" & tag, "0.00", "R1", "QZ1", "PZ1")
+        Next
+        ex.Button1.PerformClick()
+        Assert.Equal({"Escriba una cantidad valida"}, Ui.Messages)
+        Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM sale_order_header WHERE num_contenedor = @p0", "CONT" & tag))
+    End Sub
+
+    <Fact>
     Public Sub SaleOrderExtraction_SkuBoxAddsTheLineOfItsProduct()
         Dim loc = CInt(Db.Exec("INSERT INTO location (location_name, warehouse_id, location_type_id, active) VALUES (@p0, 11, 1, 1)", "CONT" & tag))
         Db.Exec("INSERT INTO product_location (product_id, location_id, quantity) VALUES (@p0, @p1, 5)", productId, loc)
         Dim po = Db.Exec("INSERT INTO purchase_order_header (reference, date_created) VALUES (@p0, NOW())", "CONT" & tag)
         Db.Exec("INSERT INTO purchase_order_detail (purchase_order_id, product_id, quantity, num_ralvenor) VALUES (@p0, @p1, 5, 'R1')", po, productId)
         Dim ex = DirectCast(OpenMenu(main.SaleOrderExtractionMenuItem), SaleOrderExtraction)
+        ' Enter before any container search, or on a SKU not picked from the suggestions, adds no line.
+        ex.TxtSearchSKU.Text = CStr(productId)
+        Invoke(ex, "TxtSearchSKU_KeyDown", ex.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
         ex.NoContenedorSearchTxt.Text = "CONT" & tag & " -> 5"
         Invoke(ex, "NoContenedorSearchTxt_KeyDown", ex.NoContenedorSearchTxt, New KeyEventArgs(Keys.Enter))
+        ex.TxtSearchSellerSku.Text = "SKU-" & tag
+        Invoke(ex, "TxtSearchSellerSku_KeyDown", ex.TxtSearchSellerSku, New KeyEventArgs(Keys.Enter))
+        ex.TxtSearchSKU.Text = "SKU-" & tag
+        Invoke(ex, "TxtSearchSKU_KeyDown", ex.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
+        Assert.Equal(0, ex.DataGridView1.Rows.Count)
         ' Only the SKU box is filled, with its suggestion "product_id *seller_sku -> reference".
         ex.TxtSearchSKU.Text = productId & " *SKU-" & tag & " -> "
         Invoke(ex, "TxtSearchSKU_KeyDown", ex.TxtSearchSKU, New KeyEventArgs(Keys.Enter))
