@@ -926,7 +926,7 @@ Public Class BitacoraVentasCS
             If DataGridView1.Rows(i).Cells("chk").Value Then
 
 
-                SO_Ref = DataGridView1.Rows(i).Cells("reference_order_number").Value
+                SO_Ref = DataGridView1.Rows(i).Cells("reference_order_number").Value.ToString()
                 ' The endpoint depends on the row's customer_id. The first checked row with any
                 ' other customer stops the loop, and rows already sent before it stay sent.
                 warehouse_id = DataGridView1.Rows(i).Cells("customer_id").Value

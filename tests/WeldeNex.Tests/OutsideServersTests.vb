@@ -453,8 +453,8 @@ Public Class OutsideServersTests
     Public Sub BitacoraVentasCSSendsTheCheckedOrdersToInvoicingAndShowsTheRefusals()
         SeedListings()
         Dim stamp = DateTime.Now.ToString("MMddHHmmssfff")
-        Dim orders = {New Object() {990601, 27, "21" & stamp}, New Object() {990602, 53, "701-0000000-0000099"}, New Object() {990603, 81, "31" & stamp},
-                      New Object() {990604, 96, "EK-9" & stamp}}
+        Dim orders = {New Object() {990600, 27, Nothing}, New Object() {990601, 27, "21" & stamp}, New Object() {990602, 53, "701-0000000-0000099"},
+                      New Object() {990603, 81, "31" & stamp}, New Object() {990604, 96, "EK-9" & stamp}}
         For Each o In orders
             Db.Exec("DELETE FROM sale_order_detail WHERE sale_order_id = @p0", o(0))
             Db.Exec("DELETE FROM sale_order_header WHERE sale_order_id = @p0", o(0))
@@ -463,25 +463,26 @@ Public Class OutsideServersTests
         Next
         Dim main = Login()
         Dim screen = DirectCast(OpenMenu(main.BitacoraVentasCSMenuItem), BitacoraVentasCS)
-        screen.SearchTxt.Text = String.Join(",", orders.Select(Function(o) CStr(o(2))))
+        screen.SearchTxt.Text = String.Join(",", orders.Select(Function(o) CStr(If(o(2), o(0)))))
         screen.Button3.PerformClick()
         Pump()
-        Assert.Equal(4, screen.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal(5, screen.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         For Each row As DataGridViewRow In screen.DataGridView1.Rows
             row.Cells("chk").Value = True
         Next
         Ui.Messages.Clear()
         screen.Button1.PerformClick()
         Pump()
-        ' Mercado Libre and Walmart are accepted silently; Amazon reports the order cancelled; the EK
-        ' order has no endpoint here and stops the run.
+        ' The order without a reference is refused; Mercado Libre and Walmart are accepted silently; Amazon
+        ' reports the order cancelled; the EK order has no endpoint here and stops the run.
         Assert.Equal({"¿Esta a punto de hacer un cambio masivo en MERCHANT, desea continuar?",
+                      "Ocurrio un error al enviar este pedido: Falta la referencia del pedido",
                       "Ocurrio un error al enviar este pedido: El pedido 701-0000000-0000099 esta cancelado en Amazon",
                       "Aun no podemos facturar los pedidos de esta plataforma"}, Ui.Messages)
         Dim calls = Sent("pilotoautomatico")
-        Assert.Equal({"/sendOrderML.php", "/sendOrderAZ.php", "/sendOrderWM.php"}, calls.Select(Function(r) CStr(r("path"))).ToArray())
-        Assert.Equal({CStr(orders(0)(2)), "701-0000000-0000099", CStr(orders(2)(2))}, calls.Select(Function(r) CStr(r("query")("ref"))).ToArray())
-        Assert.Equal({0, 1, 0}, calls.Select(Function(r) CInt(JObject.Parse(CStr(r("response")))("error"))).ToArray())
+        Assert.Equal({"/sendOrderML.php", "/sendOrderML.php", "/sendOrderAZ.php", "/sendOrderWM.php"}, calls.Select(Function(r) CStr(r("path"))).ToArray())
+        Assert.Equal({"", CStr(orders(1)(2)), "701-0000000-0000099", CStr(orders(3)(2))}, calls.Select(Function(r) CStr(r("query")("ref"))).ToArray())
+        Assert.Equal({1, 0, 1, 0}, calls.Select(Function(r) CInt(JObject.Parse(CStr(r("response")))("error"))).ToArray())
     End Sub
 
     ' ---- WarehousePurchaseOrderFormOLD: e-mail through SMTP ----
