@@ -20,9 +20,8 @@ Module ModelSrEnvios
                 End Using
             End Using
         Catch ex As Exception
-            ' Any failure, including an HTTP error status, returns the message text where the
-            ' quote JSON would otherwise be.
-            Return ex.Message
+            ' Any failure, including an HTTP error status, goes on to the caller, which shows it.
+            Throw
         End Try
 
     End Function

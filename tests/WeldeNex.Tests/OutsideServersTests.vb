@@ -130,8 +130,9 @@ Public Class OutsideServersTests
         QuoteParcel(quote, "90", "30", "20", "15")
         Assert.Equal(2, Ui.Messages.Count)
         Assert.Equal("No se pudo cotizar Lormelix-Fedex: Package 1 - Weight exceeds the maximum of 68 kg for this service.", Ui.Messages(0))
-        ' SrEnvios refuses with 422; the job gets the error text instead of a JSON list.
+        ' SrEnvios refuses with 422, and the message says so.
         Assert.StartsWith("Ocurrio un error al consultar API SrEnvios: ", Ui.Messages(1))
+        Assert.Contains("(422)", Ui.Messages(1))
         ' The two-day freight service carries up to 1000 kg: 398 + 89 * 10.40 = 1323.60, + 112.51 fuel,
         ' + 229.78 IVA = 1665.89.
         Assert.Equal({"Lormelix", "Fedex", "FEDEX_2_DAY_FREIGHT", "5", "1665.89"}, GridRows(quote.ShippmentQuoteDataGridView).Single())
