@@ -402,10 +402,9 @@ Public Class Binacle
     Private Sub exchangeTypeTxt_KeyDown(sender As Object, e As KeyEventArgs) Handles exchangeTypeTxt.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Converts the pending USD total to pesos when Enter is pressed: 1,250.00 × 19.50 =
-            ' 24,375.00. The rate goes through CDec unguarded, so a non-numeric rate raises an
-            ' error.
+            ' 24,375.00. An empty or non-numeric rate counts as 0, as on leaving the box.
             Dim num1 As Decimal = CDec(AccumulatedTtx.Text)
-            Dim num2 As Decimal = CDec(exchangeTypeTxt.Text)
+            Dim num2 As Decimal = If(IsNumeric(exchangeTypeTxt.Text), CDec(exchangeTypeTxt.Text), 0D)
             Dim Total As Decimal = num1 * num2
             amountMxnTxt.Text = Total.ToString("0,0.00")
         End If

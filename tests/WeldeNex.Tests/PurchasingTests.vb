@@ -530,6 +530,9 @@ Public Class PurchasingTests
         bn.exchangeTypeTxt.Text = "20"
         Invoke(bn, "exchangeTypeTxt_Leave", bn.exchangeTypeTxt, EventArgs.Empty)
         Assert.Equal("1,000.00", bn.amountMxnTxt.Text)
+        bn.exchangeTypeTxt.Text = ""
+        Invoke(bn, "exchangeTypeTxt_KeyDown", bn.exchangeTypeTxt, New KeyEventArgs(Keys.Enter))
+        Assert.Equal("00.00", bn.amountMxnTxt.Text)
 
         ' A second line (10 x 2 USD, not in a container), then a subtotal (type 3) note applied to the whole order (AplicarPago):
         ' the quotes and the container lines show it; each quote has its share of it still to pay (50 - 25, 20 - 10), counted once.
