@@ -30,14 +30,13 @@ Module Container
     End Function
 
     ''' <summary>
-    ''' Overwrites the editable fields of one container, found by container_id. company_id is not
-    ''' touched (the form does not pass it when editing).
+    ''' Overwrites the editable fields of one container, company_id included, found by container_id.
     ''' </summary>
-    Public Function _UpdContainer(ByVal container_name, ByVal departure_city, ByVal container_type_id, ByVal cbm, ByVal date_production, ByVal date_delivery, ByVal date_arrival, ByVal status_id, ByVal user_id, ByVal warehouse_id, ByVal container_id) As Boolean
+    Public Function _UpdContainer(ByVal container_name, ByVal departure_city, ByVal container_type_id, ByVal cbm, ByVal date_production, ByVal date_delivery, ByVal date_arrival, ByVal status_id, ByVal user_id, ByVal warehouse_id, ByVal company_id, ByVal container_id) As Boolean
         Dim cmd As New MySqlCommand
         cmd.CommandText = "UPDATE container SET container_name = @container_name, departure_city = @departure_city, " &
             "container_type_id = @container_type_id, CBM = @cbm, date_production = @date_production, date_delivery = @date_delivery, " &
-            "date_arrival = @date_arrival, status_id = @status_id, user_id = @user_id, warehouse_id = @warehouse_id " &
+            "date_arrival = @date_arrival, status_id = @status_id, user_id = @user_id, warehouse_id = @warehouse_id, company_id = @company_id " &
             "WHERE container_id = @container_id"
         cmd.Parameters.AddWithValue("@container_name", container_name)
         cmd.Parameters.AddWithValue("@departure_city", departure_city)
@@ -49,6 +48,7 @@ Module Container
         cmd.Parameters.AddWithValue("@status_id", status_id)
         cmd.Parameters.AddWithValue("@user_id", user_id)
         cmd.Parameters.AddWithValue("@warehouse_id", warehouse_id)
+        cmd.Parameters.AddWithValue("@company_id", company_id)
         cmd.Parameters.AddWithValue("@container_id", container_id)
         Return _InsertUpdateData(cmd)
     End Function

@@ -578,7 +578,7 @@ Public Class ContainerForm
             If NewCont = 0 Then
                 Dim contId As Integer = nbrContainerTxt.Text
                 If WeldeNex.Container._UpdContainer(nameContainer, departureCity, kindCont, CBMTotal, dateProduction, dateDelivery,
-                                    dateArrival, statusCont, MDIParent1.UserID_lbl.Text, warehouseId, contId) Then
+                                    dateArrival, statusCont, MDIParent1.UserID_lbl.Text, warehouseId, company_id, contId) Then
 
                     MsgBox("Contenedor Actualizado", vbInformation, "Aviso")
                 Else

@@ -373,6 +373,7 @@ Public Class PurchasingTests
         OnDialog(Of ContainerForm)(Sub(cf)
                                        Assert.Equal("CONT-" & tag & "-58", cf.nameContainerTxt.Text)
                                        cf.DepartureCityTxt.Text = "Qingdao"
+                                       Pick(cf.companyCbx, 2)
                                        cf.SaveContainerBtn.PerformClick()
                                    End Sub)
         Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
@@ -395,6 +396,7 @@ Public Class PurchasingTests
         Invoke(cl, "DataGridView1_CellDoubleClick", cl.DataGridView1, New DataGridViewCellEventArgs(1, row.Index))
         Assert.Contains("Contenedor Actualizado", Ui.Messages)
         Assert.Equal("Qingdao", CStr(Db.Scalar("SELECT departure_city FROM container WHERE container_id = @p0", c)))
+        Assert.Equal(2, CInt(Db.Scalar("SELECT company_id FROM container WHERE container_id = @p0", c)))
         Dim pay = Db.Table("SELECT n.amount_usd, n.exchange_type, p.payment_type_id FROM payment_note_purchase p JOIN payment_note n ON n.payment_note_id = p.payment_note_id WHERE p.source = 'CONT' AND p.soource_id = @p0", c)
         Assert.Equal(1, pay.Rows.Count)
         Assert.Equal(1500D, CDec(pay.Rows(0)("amount_usd")))
