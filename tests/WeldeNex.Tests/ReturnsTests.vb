@@ -60,6 +60,13 @@ Public Class ReturnsTests
                            End Sub)
     End Sub
 
+    ''' <summary>Opens the list's first return in ReturnsForm, as a double click on it does.</summary>
+    Private Function Edit(list As ReturnList) As ReturnsForm
+        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
+        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
+        Return Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+    End Function
+
     Private Function Search(main As MDIParent1, text As String, Optional days As Integer = 0) As ReturnList
         Dim list = DirectCast(OpenMenu(main.ReturnListMenuItem), ReturnList)
         list.SearchTxt.Text = text
@@ -178,9 +185,7 @@ Public Class ReturnsTests
         AddReturn(product, "DEV-RO", "TRK-7351")
         Dim list = Search(Start("menu_warehouse=1"), "DEV-RO")
         Assert.False(list.Button1.Enabled Or list.Button2.Enabled Or list.ActionMerchantCB.Enabled)
-        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
-        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
-        Assert.False(Global.WeldeNex.My.MyProject.Forms.ReturnsForm.Button1.Enabled)
+        Assert.False(Edit(list).Button1.Enabled)
     End Sub
 
     <Fact>
@@ -206,12 +211,7 @@ Public Class ReturnsTests
         Dim product = NewProduct("DEV-EDIT")
         Dim id = AddReturn(product, "DEV-EDIT", "TRK-7401")
         Dim main = Start()
-        Dim open = Function() As ReturnsForm
-                       Dim list = Search(main, "DEV-EDIT")
-                       list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
-                       Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
-                       Return Global.WeldeNex.My.MyProject.Forms.ReturnsForm
-                   End Function
+        Dim open = Function() Edit(Search(main, "DEV-EDIT"))
         Dim f = open()
         Assert.Equal("TRK-7401", f.TrackingNumberTXT.Text)
         f.ReturnStatusIdCB.SelectedValue = 2
@@ -239,10 +239,7 @@ Public Class ReturnsTests
         Dim product = NewProduct("DEV-ADD")
         Dim other = NewProduct("DEV-ADD2")
         Dim id = AddReturn(product, "DEV-ADD", "TRK-7451")
-        Dim list = Search(Start(), "DEV-ADD")
-        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
-        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
-        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+        Dim f = Edit(Search(Start(), "DEV-ADD"))
         f.TxtSearchSellerSku.Text = "DEV-ADD2 *" & other & " -> DEV-ADD2"
         Handler(f, "TxtSearchSellerSku_KeyDown", f.TxtSearchSellerSku, New KeyEventArgs(Keys.Enter))
         f.ReturnStatusIdCB.SelectedValue = 5
@@ -260,10 +257,7 @@ Public Class ReturnsTests
         Dim product = NewProduct("DEV-RIGHT")
         Dim id = AddReturn(product, "DEV-RIGHT", "TRK-7501")
         Dim main = Start("menu_warehouse=1, warehouse_returns=1")
-        Dim list = Search(main, "DEV-RIGHT")
-        list.DataGridView1.CurrentCell = list.DataGridView1.Rows(0).Cells(1)
-        Handler(list, "DataGridView1_CellDoubleClick", list.DataGridView1, New DataGridViewCellEventArgs(1, 0))
-        Dim f = Global.WeldeNex.My.MyProject.Forms.ReturnsForm
+        Dim f = Edit(Search(main, "DEV-RIGHT"))
         f.ReturnStatusIdCB.SelectedValue = 5
         f.Button1.PerformClick()
         Assert.Equal("No tiene privilegios para modificar el inventario (warehouse_changestock=0)", Ui.Messages.Last())
